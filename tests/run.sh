@@ -1,0 +1,10 @@
+#!/bin/bash
+# Installs what is missing, builds the solution and runs the tests under Mono.
+set -e
+cd "$(dirname "$0")/.."
+if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null; then
+  apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq mono-complete xvfb >/dev/null
+fi
+dotnet build WebCreatorParts.sln -nologo -v q -clp:ErrorsOnly
+export MONO_IOMAP=all
+xvfb-run -a mono "$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" tests/bin/Debug/net48/Tests.dll -noshadow "$@"
