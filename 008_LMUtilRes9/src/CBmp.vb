@@ -388,7 +388,7 @@ Public Class CBmp
          For x = 0 To w - 1
             ' When src is a value, bmdata stays zero and c keeps the constant grey for every
             ' pixel.
-            If bmdata.ToInt32 <> 0 Then
+            If bmdata <> IntPtr.Zero Then
                c = Marshal.ReadByte(bmdata, y * bmpsrc.Stride + x * 3)
             End If
             ' Pure black and pure white shading pixels are copied as opaque grey, and the masks
@@ -406,10 +406,10 @@ Public Class CBmp
                ' it is about 1.5 times brighter before the clamp.
                alpf = c / 127.0
                If c <= 127 Then
-                  r1 = g1 = b1 = 0
+                  r1 = 0 : g1 = 0 : b1 = 0
                   t1 = 1.0 - alpf
                Else
-                  r1 = g1 = b1 = 255
+                  r1 = 255 : g1 = 255 : b1 = 255
                   t1 = (c - 127) / 127.0
                End If
                For idxcm = 0 To listcount - 1
