@@ -3,7 +3,9 @@ Imports System.IO
 Public Class FormMain
     Inherits System.Windows.Forms.Form
 
-    Public Declare Function GetTickCount Lib "Kernel32" () As Integer
+    Public Shared Function GetTickCount() As Integer
+        Return Environment.TickCount
+    End Function
     Public ResMan As Resources.ResourceManager
     Private m_abortBatch As Boolean = False
     Public Const DATE_FORMAT = "yyyy-MM-dd HH:mm:ss" 'Date format used in flags files

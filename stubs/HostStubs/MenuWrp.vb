@@ -59,10 +59,10 @@ Namespace LMHypMenuWRP9
         Property UseNormalStyle() As Boolean
     End Interface
 
-    ' Text look; colours are kept as "ARGB:AARRGGBB" names.
+    ' Text look; colours are kept as "r,g,b" strings, as the colour and font editors read them.
     Public Class CLMLabel
         Implements ILMLabel
-        Public TextColorStr As String = "ARGB:FF000000"
+        Public TextColorStr As String = "0,0,0"
         Public FontStr As String = ""
         Public Position As Integer
         Public Style As Integer = 1
@@ -70,13 +70,12 @@ Namespace LMHypMenuWRP9
         Private m_font As Long
 
         Friend Shared Function ColorToStr(ByVal r As Integer, ByVal g As Integer, ByVal b As Integer) As String
-            Return "ARGB:" & Color.FromArgb(r, g, b).ToArgb().ToString("X8")
+            Return r & "," & g & "," & b
         End Function
 
         Friend Shared Function StrToColor(ByVal s As String) As Color
-            If s IsNot Nothing AndAlso s.StartsWith("ARGB:") AndAlso s.Length = 13 Then
-                Return Color.FromArgb(Convert.ToInt32(s.Substring(5), 16))
-            End If
+            Dim p() As String = Split(s & "", ",")
+            If p.Length = 3 Then Return Color.FromArgb(CInt(p(0)), CInt(p(1)), CInt(p(2)))
             Return Color.Black
         End Function
 
@@ -101,8 +100,8 @@ Namespace LMHypMenuWRP9
     Public Class CLMMenuProps
         Inherits CLMLabel
         Implements ILMMenuProps
-        Public BgColorStr As String = "ARGB:FFFFFFFF"
-        Public FrameColorStr As String = "ARGB:FF000000"
+        Public BgColorStr As String = "255,255,255"
+        Public FrameColorStr As String = "0,0,0"
         Public BgColorInvisible As Boolean
         Public FrameColorInvisible As Boolean
         Public FrameWidth As Integer = 1
@@ -223,7 +222,7 @@ Namespace LMHypMenuWRP9
         Public Property sizingSub As SizingType Implements ILMMenu.sizingSub
         Public Property UseNormalLook As Boolean Implements ILMMenu.UseNormalLook
         Public Property UseNormalStyle As Boolean Implements ILMMenu.UseNormalStyle
-        Private m_frameColor As String = "ARGB:FF000000"
+        Private m_frameColor As String = "0,0,0"
         Private m_frameWebSafe As Boolean
         Private m_propsNormal As New CLMMenuProps
         Private m_propsOver As New CLMMenuProps
@@ -257,6 +256,12 @@ Namespace LMHypMenuWRP9
 
         Public Sub RemoveMenuItem(ByVal index As Integer)
             m_items.RemoveAt(index)
+        End Sub
+
+        Public Sub MoveMenuItem(ByVal index As Integer, ByVal newIndex As Integer)
+            Dim item As CLMMenuItem = m_items(index)
+            m_items.RemoveAt(index)
+            m_items.Insert(newIndex, item)
         End Sub
 
         Public Sub GetMenuItemsCount(ByRef n As Integer)

@@ -1,0 +1,3 @@
+Public Class FormWait
+
+End Class
