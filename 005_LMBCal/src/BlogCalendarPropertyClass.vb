@@ -106,6 +106,48 @@ Public Class BlogCalendarPropertyClass
 
 #End Region ' Link property
 
+#Region " Colors "
+
+    ' The editors write the colour into OBJBCal themselves; the grid's write-back is ignored.
+
+    <GlobalizedCategory("CAT_OWNPROP", GetType(BlogCalendarPropertyClass)), Editor(GetType(CChooseColorEditorHF_BKC), GetType(UITypeEditor))> _
+    Public Property HeaderBackColor() As String
+        Get
+            Return m_blogcalendar.m_color_hf_bkc
+        End Get
+        Set(ByVal Value As String)
+        End Set
+    End Property
+
+    <GlobalizedCategory("CAT_OWNPROP", GetType(BlogCalendarPropertyClass)), Editor(GetType(CChooseColorEditorHF_TC), GetType(UITypeEditor))> _
+    Public Property HeaderTextColor() As String
+        Get
+            Return m_blogcalendar.m_color_hf_tc
+        End Get
+        Set(ByVal Value As String)
+        End Set
+    End Property
+
+    <GlobalizedCategory("CAT_OWNPROP", GetType(BlogCalendarPropertyClass)), Editor(GetType(CChooseColorEditorC_BKC), GetType(UITypeEditor))> _
+    Public Property CalendarBackColor() As String
+        Get
+            Return m_blogcalendar.m_color_c_bkc
+        End Get
+        Set(ByVal Value As String)
+        End Set
+    End Property
+
+    <GlobalizedCategory("CAT_OWNPROP", GetType(BlogCalendarPropertyClass)), Editor(GetType(CChooseColorEditorC_TC), GetType(UITypeEditor))> _
+    Public Property CalendarTextColor() As String
+        Get
+            Return m_blogcalendar.m_color_c_tc
+        End Get
+        Set(ByVal Value As String)
+        End Set
+    End Property
+
+#End Region ' Colors
+
 #End Region ' Properties
 
 #Region "Dialog defining background color of header"

@@ -271,7 +271,7 @@ Public Class OBJBCal
             Dim stmp As String
             stmp = m_blogname
             stmp = lmtool.ValidateNameForFTP(stmp, "")
-            tmp = tmp & stmp & ","
+            tmp = tmp & """" & stmp & ""","
         End If
 
 

@@ -48,9 +48,6 @@ Public Class OBJTabCtl
     Private Const TRANSPARENT As Integer = 1
 
 
-	Public Declare Function GetDeviceCaps Lib "gdi32.dll" (ByVal hDC As IntPtr, ByVal nIndex As Integer) As Integer 
-	Public Declare Function GetDC Lib "User32.dll" (ByVal hwnd As IntPtr) As Integer
-	Public Declare Function ReleaseDC Lib "User32.dll" (ByVal hDC As IntPtr) As Integer
     Private Const LOGPIXELSY As Integer = 90
     Private Const FF_SWISS As Integer = 32
 
@@ -120,11 +117,9 @@ Public Class OBJTabCtl
         m_objectwrp.autoheight = False
         m_objectwrp.IsCanBeParent = False
 
-		Dim v_hdc As Integer
 		Dim v_screenres As integer
-		v_hdc = GetDC(0)
 		m_logfont.lfWidth = 0
-		v_screenres = GetDeviceCaps( v_hdc, LOGPIXELSY ) 
+		v_screenres = Graphics.FromHwnd(IntPtr.Zero).DpiY
 		' A negative LOGFONT height selects character height. 14 pt at 96 dpi gives -18.67, stored
 		' as -19.
 		m_logfont.lfHeight = -(14* v_screenres / 72)
@@ -140,7 +135,6 @@ Public Class OBJTabCtl
 		m_logfont.lfQuality = DEFAULT_QUALITY 
 		m_logfont.lfPitchAndFamily = VARIABLE_PITCH Or FF_SWISS 
 		m_logfont.lfFaceName = "Arial"
-		ReleaseDC(v_hdc)
         SupportsApparition = True
     End Sub
 
@@ -228,7 +222,7 @@ Public Class OBJTabCtl
         m_butAlign = CInt(arrS(1))
 
 		fio.LoadStringW(temp)
-        arrS = temp.Split(New Char() {" "c})
+        arrS = temp.Split(New Char() {" "c}, 14)
 		m_logfont.lfHeight = CInt(arrS(0))
         m_logfont.lfWidth = CInt(arrS(1))
         m_logfont.lfEscapement = CInt(arrS(2))
@@ -242,7 +236,7 @@ Public Class OBJTabCtl
         m_logfont.lfClipPrecision = CInt(arrS(10))
         m_logfont.lfQuality = CInt(arrS(11))
         m_logfont.lfPitchAndFamily = CInt(arrS(12))
-        ' The face name is the last token, in the field order of the LOGFONT structure.
+        ' The face name is the rest of the line, in the field order of the LOGFONT structure.
         m_logfont.lfFaceName = arrS(13)
 
 		fio.LoadStringW(m_fontColor)
@@ -315,9 +309,7 @@ Public Class OBJTabCtl
         Dim a As Integer
         Dim alpha As Integer
         m_kernel.FindColorInPalette(m_fontColor, a, r, g, b, alpha, 0)
-		Dim dc As IntPtr = GetDC(0)
-        Dim _screenres As Integer = GetDeviceCaps(dc, LOGPIXELSY)
-        ReleaseDC(dc)
+        Dim _screenres As Integer = Graphics.FromHwnd(IntPtr.Zero).DpiY
 
 		Dim h As Double = -(m_logfont.lfHeight * 72 / _screenres)
 		h -= h Mod 0.5
@@ -522,9 +514,7 @@ Public Class OBJTabCtl
         End If
 
 
-        Dim dc As IntPtr = GetDC(0)
-        Dim _screenres As Integer = GetDeviceCaps(dc, LOGPIXELSY)
-        ReleaseDC(dc)
+        Dim _screenres As Integer = Graphics.FromHwnd(IntPtr.Zero).DpiY
         Dim strfontWeight As String
         If m_logfont.lfWeight = FW_BOLD Then
             strfontWeight = "bold"
@@ -990,11 +980,7 @@ Public Class OBJTabCtl
         Dim tab As CTab
 		Dim fs As FontStyle 
 		Dim wfont As Font 
-		Dim v_hdc As IntPtr
-		Dim v_screenres As Integer
-		v_hdc = GetDC(0)
-		v_screenres = GetDeviceCaps(v_hdc, LOGPIXELSY )
-		ReleaseDC(v_hdc)
+		Dim v_screenres As Integer = Graphics.FromHwnd(IntPtr.Zero).DpiY
 		' Converts the negative LOGFONT height back to points and rounds down to a multiple of
 		' 0.5. For example, -19 at 96 dpi gives 14.25, which becomes 14.
 		Dim fh As Double = -(m_logfont.lfHeight * 72 / v_screenres)

@@ -51,22 +51,6 @@ Public Class TabTabCtl
     Private Const FW_BOLD As Integer = 700
     Private Const FW_NORMAL As Integer = 400
 
-    <DllImport("gdi32.dll", EntryPoint:="GetDeviceCaps")> _
-    Public Shared Function GetDeviceCaps(ByVal hDC As IntPtr, ByVal nIndex As Integer) As Integer
-    End Function
-
-    <DllImport("User32.dll", EntryPoint:="GetDC", ExactSpelling:=True, CharSet:=CharSet.Auto, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GetDC(ByVal hwnd As IntPtr) As Integer
-    End Function
-
-    <DllImport("User32.dll", EntryPoint:="ReleaseDC", ExactSpelling:=True, CharSet:=CharSet.Auto, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function ReleaseDC(ByVal hDC As IntPtr) As Integer
-    End Function
-
-    <DllImport("User32.dll", EntryPoint:="ReleaseDC", ExactSpelling:=True, CharSet:=CharSet.Auto, CallingConvention:=CallingConvention.StdCall)> _
-    Private Shared Function ReleaseDC(ByVal hwnd As IntPtr, ByVal hDC As IntPtr) As Integer
-    End Function
-
     ''' <summary>
     ''' Shared by all instances, so installed fonts are enumerated once per process and reused by
     ''' every later panel.
@@ -243,12 +227,8 @@ Public Class TabTabCtl
         ' list can be displayed.
         cboFontFace.Text = m_tabctl.m_logfont.lfFaceName
 
-        ' DPI is read from the screen DC, so the point size shown depends on the current display.
-        Dim hDC As IntPtr = CType(GetDC(CType(0, IntPtr)), System.IntPtr)
-
-        Dim pxy As Integer = GetDeviceCaps(hDC, LOGPIXELSY)
-
-        ReleaseDC(IntPtr.Zero, hDC)
+        ' DPI is read from the screen, so the point size shown depends on the current display.
+        Dim pxy As Integer = Graphics.FromHwnd(IntPtr.Zero).DpiY
 
         ' A negative lfHeight is the character height in pixels. For example, -16 at 96 DPI gives
         ' 16 * 72 / 96 = 12 points.
@@ -659,9 +639,9 @@ Public Class TabTabCtl
             Else
                 ListBox1.SelectedIndex = i
             End If
-            UpdateTabs()
-            UpdatePreview()
         End If
+        UpdateTabs()
+        UpdatePreview()
 
 
     End Sub
@@ -870,11 +850,7 @@ Public Class TabTabCtl
         If Not m_blnInitDone = True Then Exit Sub
 
         ' DPI is read again on each change, so the height matches the current screen.
-        Dim hDC As IntPtr = CType(GetDC(CType(0, IntPtr)), System.IntPtr)
-
-        Dim pxy As Integer = GetDeviceCaps(hDC, LOGPIXELSY)
-
-        ReleaseDC(IntPtr.Zero, hDC)
+        Dim pxy As Integer = Graphics.FromHwnd(IntPtr.Zero).DpiY
 
         m_kernel.PushUndoModifyObject(m_objwrp, False)
 

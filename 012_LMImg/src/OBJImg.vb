@@ -439,7 +439,7 @@ Public Class OBJImg
     ''' and shifts the shape.
     ''' </summary>
     Function BuildShadow(ByVal wi As Integer, ByVal hi As Integer) As Bitmap
-        Dim LMbox1 As LMBox.OBJBox = New LMBox.OBJBox
+        Dim LMbox1 As OBJImg = Me
         Dim sizex, sizey As Integer
         sizex = wi - m_shadow_hozizontal
         sizey = hi - m_shadow_vertical
@@ -755,7 +755,7 @@ Public Class OBJImg
             Dim bmpwi, bmphi As Integer
             bmpwi = Me.m_bmpThumbnail.Width
             bmphi = Me.m_bmpThumbnail.Height
-            graf.DrawImage(Me.m_bmpThumbnail, xi + (wi - bmpwi) / 2, yi + (hi - bmphi) / 2, bmpwi, bmphi)
+            graf.DrawImage(Me.m_bmpThumbnail, xi + (wi - bmpwi) \ 2, yi + (hi - bmphi) \ 2, bmpwi, bmphi)
 
             Return
         End If

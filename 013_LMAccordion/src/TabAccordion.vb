@@ -467,7 +467,7 @@ Public Class TabAccordion
             ' Gradients Styles
             m_objAccordion.m_code += passiveGradStylecbox.SelectedIndex & ","
             m_objAccordion.m_code += activeGradStylecbox.SelectedIndex & ","
-            m_objAccordion.m_code += hovergradstylecbox.SelectedIndex
+            m_objAccordion.m_code &= hovergradstylecbox.SelectedIndex
         End If
         m_objAccordion.CalculateDraw()
 
@@ -687,17 +687,17 @@ Public Class TabAccordion
         UpdateObject()
     End Sub
 
-    <System.Runtime.InteropServices.DllImport("gdi32.dll")> _
        Public Shared Function GetDeviceCaps(ByVal hDC As IntPtr, _
                                             ByVal nIndex As Integer) As Integer
+        Return Graphics.FromHwnd(hDC).DpiY
     End Function
 
-    <System.Runtime.InteropServices.DllImport("User32.dll", ExactSpelling:=True, CharSet:=CharSet.Auto, CallingConvention:=CallingConvention.StdCall)> _
     Public Shared Function GetDC(ByVal hwnd As IntPtr) As Integer
+        Return hwnd
     End Function
 
-    <System.Runtime.InteropServices.DllImport("User32.dll", ExactSpelling:=True, CharSet:=CharSet.Auto, CallingConvention:=CallingConvention.StdCall)> _
     Public Shared Function ReleaseDC(ByVal hDC As IntPtr) As Integer
+        Return 1
     End Function
 
 End Class

@@ -333,6 +333,12 @@ Public Class FormMenu
         Return False
     End Function
 
+    ' Under Mono without a window manager the window is never activated, so loading starts here too.
+    Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        MyBase.OnLoad(e)
+        OnActivated(e)
+    End Sub
+
     Protected Overrides Sub OnActivated(ByVal e As System.EventArgs)
         MyBase.OnActivated(e)
 
@@ -430,8 +436,8 @@ Public Class FormMenu
             Exit Sub
         End If
 
-        ' "Page" is refused as well as any name the kernel already holds.
-        If (m_kernel.IsObjectNameExist(txtName.Text) = True) Or _
+        ' "Page" is refused as well as any name another object of the kernel already holds.
+        If (m_kernel.IsObjectNameExist(txtName.Text) = True And txtName.Text <> m_menu.ObjectName) Or _
                 txtName.Text = "Page" Then
             MsgBox(ResMan.GetString("RES_BAD_NAME_EXISTS"), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR"))
             e.Cancel = True

@@ -9,7 +9,6 @@ Imports System.Reflection
 Imports LMUtilCOM9
 
 #Region "Classes"
-<ComClass("6F7483F3-D324-4495-A7CF-CB261D2C7982", "5CEAA0C3-1DD0-4380-89A0-43A978463F64", "34F9283B-F3C3-4944-A48A-AA54234CD3A0")> _
 Partial Public Class NETComClass
     Inherits ClassBasePropertiesObject
 

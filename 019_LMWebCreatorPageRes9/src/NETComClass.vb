@@ -4,12 +4,6 @@ Imports LMHypKernelWrp9
 Imports RalreRel
 Imports LMWebCreatorButtonLibRes9
 
-''' <summary>
-''' The GUID here must stay equal to ClassId, because both identify this class to COM clients that
-''' registered it.
-''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
-<Guid("F03FA227-A365-4C6C-9741-A33F55FFA0AC")> _
 <ComClass(NETComClass.ClassId, NETComClass.InterfaceId, NETComClass.EventsId)> _
 Public Class NETComClass
     Inherits ClassBasePropertiesObject
@@ -96,7 +90,7 @@ Public Class NETComClass
     Public Overloads ReadOnly Property Floating() As String
         Get
             ' Tableau de conversion
-            Floating = m_ResFloating.Item(m_object.floating)
+            Floating = m_ResFloating(m_object.floating)
         End Get
     End Property
 

@@ -145,7 +145,7 @@ Public Class TabButton
             Catch
             End Try
         End If
-        VBHelpers.LMInitControls(Me.Controls, m_kernel)
+        RalreRel.VBHelpers.LMInitControls(Me.Controls, m_kernel)
         ' Add any initialization after the InitializeComponent() call.
         Tab2DRaised.BackColor = Color.FromKnownColor(KnownColor.Control)
         Tab2DRaised.ForeColor = Color.FromKnownColor(KnownColor.WindowText)

@@ -99,6 +99,7 @@ Public Class OBJjQButton
         m_data_roundedcorners = CBool(splits(4))
         m_disabled = CBool(splits(5))
 
+        m_Icon = Nothing
         CalculateSize()
         Return True
     End Function
@@ -190,9 +191,9 @@ Public Class OBJjQButton
         kernel(kernelRadius, kernelRadius) = Ashadow
 
         For y As Integer = 0 To sizeY - 1
-            scanline = CType(scan0.ToInt32() + y * stride, IntPtr)
+            scanline = CType(scan0.ToInt64() + y * stride, IntPtr)
             For x As Integer = 0 To sizeX - 1
-                Dim p As IntPtr = CType((scanline.ToInt32() + x * bytes), IntPtr)
+                Dim p As IntPtr = CType((scanline.ToInt64() + x * bytes), IntPtr)
                 c = Marshal.ReadByte(p, 3)
                 ' Only pixels whose alpha equals the shadow alpha exactly count as solid shadow
                 ' and spread the kernel. Antialiased edge pixels with lower alpha do not spread.
@@ -205,8 +206,8 @@ Public Class OBJjQButton
                         If rr >= sizeY Then
                             Continue For
                         End If
-                        scanlineout = CType(scan0.ToInt32() + rr * stride, IntPtr)
-                        scanlineborder = CType(scan0r.ToInt32() + rr * stride, IntPtr)
+                        scanlineout = CType(scan0.ToInt64() + rr * stride, IntPtr)
+                        scanlineborder = CType(scan0r.ToInt64() + rr * stride, IntPtr)
                         For i As Integer = -kernelRadius To kernelRadius
                             If j = 0 And i = 0 Then
                                 Continue For
@@ -219,14 +220,14 @@ Public Class OBJjQButton
                                 Continue For
                             End If
                             Try
-                                p = CType(scanlineborder.ToInt32() + cc * bytes, IntPtr)
+                                p = CType(scanlineborder.ToInt64() + cc * bytes, IntPtr)
                                 c = Marshal.ReadByte(p, 3)
                                 ' Skips pixels covered by the button shape, so the blur never
                                 ' darkens the area the button paints over.
                                 If c = Ashadow Then
                                     Continue For
                                 End If
-                                p = CType(scanlineout.ToInt32() + cc * bytes, IntPtr)
+                                p = CType(scanlineout.ToInt64() + cc * bytes, IntPtr)
                                 c = Marshal.ReadByte(p, 3)
                                 If c = Ashadow Then
                                     Continue For
@@ -569,8 +570,8 @@ Public Class OBJjQButton
     End Sub
 
     Public Overrides Sub CopyFrom(ByVal obj As KernelManageObject.CLMManageObject)
-        ' Copies only the button settings, not the bitmaps or the cached icon. The source must be
-        ' an OBJjQButton, or CType throws.
+        ' Copies the button settings, not the bitmaps; the cached icon is reloaded. The source must
+        ' be an OBJjQButton, or CType throws.
         Dim obj2 As OBJjQButton = CType(obj, OBJjQButton)
         m_label = obj2.m_label
         m_data_theme = obj2.m_data_theme
@@ -582,6 +583,7 @@ Public Class OBJjQButton
         m_data_shadow = obj2.m_data_shadow
         m_data_roundedcorners = obj2.m_data_roundedcorners
         m_disabled = obj2.m_disabled
+        m_Icon = Nothing
     End Sub
 
     Public Overrides Sub GetDefaultWH(ByRef w As Integer, ByRef h As Integer)

@@ -164,7 +164,7 @@ Public Class OBJLine
             ' swallowed and no temporary file is written.
             Draw(grf, 0, 0, w, h)
 
-            bmp.Save(imgToDelete)
+            bmp.Save(imgToDelete.Replace("\", Path.DirectorySeparatorChar))
         Catch ex As Exception
         End Try
 
@@ -444,9 +444,9 @@ Public Class OBJLine
         ' Each pixel is 4 bytes (jdeb) and each row is stride bytes, which can be larger than w *
         ' 4.
         For k = 0 To h - 1
-            off = ptr.ToInt32 + k * stride
+            off = ptr.ToInt64 + k * stride
             For j = 0 To w - 1
-                pixval = off.ToInt32 + j * jdeb
+                pixval = off.ToInt64 + j * jdeb
                 Aval = Marshal.ReadByte(pixval, 3)
                 ' Only pixels whose alpha is exactly Ashadow seed the spread, so anti-aliased or
                 ' partly covered pixels are not blurred from.
@@ -463,7 +463,7 @@ Public Class OBJLine
                             Continue For
                         End If
 
-                        offnear = ptr.ToInt32 + jjj * stride
+                        offnear = ptr.ToInt64 + jjj * stride
                         For i = -dddec To dddec
                             If (iii = 0 And i = 0) Then
                                 Continue For
@@ -479,7 +479,7 @@ Public Class OBJLine
                             End If
 
                             Try
-                                pixval = offnear.ToInt32 + kdeb * jdeb
+                                pixval = offnear.ToInt64 + kdeb * jdeb
                                 Aval = Marshal.ReadByte(pixval, 3)
                                 If Aval = Ashadow Then Continue For
                                 minValblur = intens(iii + dddec, i + dddec)

@@ -64,7 +64,7 @@ Namespace LMHypKernelWrp9
         Public PageVersion As Double
         Public CurrentPageFile As String
         Public CurrentHTMLName As String = ""
-        Public m_WebPath As String
+        Private m_WebPath As String
         Public Language As String = "en-US"
         Public LMScript As String = ""
         Public MaskColors As New List(Of CMaskColor)
@@ -94,13 +94,20 @@ Namespace LMHypKernelWrp9
 
         ' The host calls these around writing and reading a page file
         Public Sub BeginSave(Optional ByVal pageFile As String = "")
-            If pageFile <> "" Then CurrentPageFile = Path.GetFullPath(Norm(pageFile))
+            SetPageFile(pageFile)
             PageVersion = VersionStringToDouble(CurrentVersion)
         End Sub
 
         Public Sub BeginLoad(Optional ByVal pageFile As String = "", Optional ByVal version As String = CurrentVersion)
-            If pageFile <> "" Then CurrentPageFile = Path.GetFullPath(Norm(pageFile))
+            SetPageFile(pageFile)
             PageVersion = VersionStringToDouble(version)
+        End Sub
+
+        ' The page takes the name of its file
+        Private Sub SetPageFile(ByVal pageFile As String)
+            If pageFile = "" Then Return
+            CurrentPageFile = Path.GetFullPath(Norm(pageFile))
+            Page.objectname = Path.GetFileNameWithoutExtension(CurrentPageFile)
         End Sub
 
         Public Sub SetWebPath(ByVal dir As String)
@@ -545,7 +552,7 @@ Namespace LMHypKernelWrp9
         Public ReadOnly Property NBranch() As Integer
             Get
                 Dim n As Integer = 0
-                If ManageObject IsNot Nothing Then n = CInt(ManageObject.WantLink())
+                If ManageObject IsNot Nothing Then n = CType(ManageObject, KernelManageObject.CLMManageObject).WantLink()
                 Return Math.Max(n, Branches.Count)
             End Get
         End Property
@@ -610,7 +617,7 @@ Namespace LMHypKernelWrp9
 
         Public Sub GetDefaultWH(ByRef dw As Integer, ByRef dh As Integer)
             If ManageObject IsNot Nothing Then
-                ManageObject.GetDefaultWH(dw, dh)
+                CType(ManageObject, KernelManageObject.CLMManageObject).GetDefaultWH(dw, dh)
             Else
                 dw = w : dh = h
             End If

@@ -1,0 +1,15 @@
+Imports LMHypKernelWrp9
+Imports RalreRel
+
+''' <summary>
+''' Dialog for one list entry: its value and optional associated value.
+''' </summary>
+Public Class FormItem
+
+    Public Sub New(ByVal kernel As CLMKernel)
+        MyBase.New()
+        InitializeComponent()
+        VBHelpers.LMInitControls(Me.Controls, kernel)
+    End Sub
+
+End Class

@@ -1,0 +1,128 @@
+Imports RalreRel
+Imports LMHypKernelWrp9
+
+''' <summary>
+''' Settings panel for one line object. Each change pushes an undo step, then regenerates the line.
+''' </summary>
+Public Class TabLine
+    Inherits System.Windows.Forms.UserControl
+
+    Public m_objwrp As CLMObject
+    Public m_line As OBJLine
+    Public m_kernel As CLMKernel
+    Dim m_blnInitDone As Boolean = False
+
+    Public Sub New(ByVal objmanage As OBJLine, ByVal obj As CLMObject)
+        m_line = objmanage
+        m_objwrp = obj
+        m_objwrp.GetKernel(m_kernel)
+        InitializeComponent()
+        VBHelpers.LMInitControls(Me.Controls, m_kernel)
+    End Sub
+
+    Public Sub Init()
+        If m_blnInitDone Then Exit Sub
+
+        UcLibColorGrad1.Init(m_kernel)
+        UcLibColorGrad2.Init(m_kernel)
+        UcLibColorShadow.Init(m_kernel)
+        FillLineTab()
+        m_blnInitDone = True
+    End Sub
+
+    Private Sub FillLineTab()
+        NumThickness.Value = m_line.m_Thickness
+        UcLibColorGrad1.Couleur = m_line.m_GradientColor1
+        UcLibColorGrad2.Couleur = m_line.m_GradientColor2
+        ComboDashStyle.SelectedIndex = m_line.m_DashStyle
+        ComboDashCap.SelectedIndex = m_line.m_DashCap
+        ComboStartCap.SelectedIndex = m_line.m_StartCap
+        ComboEndCap.SelectedIndex = m_line.m_EndCap
+        UcLibColorShadow.Couleur = m_line.m_ShadowColor
+        NumAngle.Value = m_line.m_LightAngle
+        NumElevation.Value = m_line.m_Elevation
+        NumBlur.Value = m_line.m_ShadowBlur
+    End Sub
+
+    Private Sub UpdatePreview()
+        m_line.ReGenerate()
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+    End Sub
+
+    Private Sub NumThickness_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumThickness.ValueChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_line.m_Thickness = NumThickness.Value
+        UpdatePreview()
+    End Sub
+
+    Private Sub UcLibColorGrad1_SettingChanged() Handles UcLibColorGrad1.SettingChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_line.m_GradientColor1 = UcLibColorGrad1.Couleur
+        UpdatePreview()
+    End Sub
+
+    Private Sub UcLibColorGrad2_SettingChanged() Handles UcLibColorGrad2.SettingChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_line.m_GradientColor2 = UcLibColorGrad2.Couleur
+        UpdatePreview()
+    End Sub
+
+    Private Sub ComboDashStyle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboDashStyle.SelectedIndexChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_line.m_DashStyle = ComboDashStyle.SelectedIndex
+        UpdatePreview()
+    End Sub
+
+    Private Sub ComboDashCap_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboDashCap.SelectedIndexChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_line.m_DashCap = ComboDashCap.SelectedIndex
+        UpdatePreview()
+    End Sub
+
+    Private Sub ComboStartCap_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboStartCap.SelectedIndexChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_line.m_StartCap = ComboStartCap.SelectedIndex
+        UpdatePreview()
+    End Sub
+
+    Private Sub ComboEndCap_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboEndCap.SelectedIndexChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_line.m_EndCap = ComboEndCap.SelectedIndex
+        UpdatePreview()
+    End Sub
+
+    Private Sub UcLibColorShadow_SettingChanged() Handles UcLibColorShadow.SettingChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_line.m_ShadowColor = UcLibColorShadow.Couleur
+        UpdatePreview()
+    End Sub
+
+    Private Sub NumAngle_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumAngle.ValueChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_line.m_LightAngle = NumAngle.Value
+        UpdatePreview()
+    End Sub
+
+    Private Sub NumElevation_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumElevation.ValueChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_line.m_Elevation = NumElevation.Value
+        UpdatePreview()
+    End Sub
+
+    Private Sub NumBlur_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumBlur.ValueChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_line.m_ShadowBlur = NumBlur.Value
+        UpdatePreview()
+    End Sub
+End Class

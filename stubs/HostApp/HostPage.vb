@@ -1,0 +1,163 @@
+' Host stand-in: the page model of the host program (insert, save, open, export, draw).
+
+Public Class HostPage
+
+    Public Kernel As CLMKernel
+    Public Objects As New List(Of CLMManageObject)
+    Public Grid As PropertyGrid
+
+    Public Sub New(ByVal projectDir As String)
+        Directory.CreateDirectory(projectDir)
+        Kernel = New CLMKernel(projectDir)
+    End Sub
+
+    ' Every page-object class (CLMManageObject subclass) of the assemblies beside the program.
+    Public Shared Function PageObjectTypes() As List(Of Type)
+        Dim list As New List(Of Type)
+        For Each dll As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.dll")
+            Dim types() As Type
+            Try
+                types = Assembly.LoadFrom(dll).GetTypes()
+            Catch ex As ReflectionTypeLoadException
+                types = ex.Types
+            Catch ex As Exception
+                Continue For
+            End Try
+            For Each t As Type In types
+                If t IsNot Nothing AndAlso t.IsSubclassOf(GetType(CLMManageObject)) AndAlso Not t.IsAbstract Then list.Add(t)
+            Next
+        Next
+        list.Sort(Function(a, b) String.Compare(a.FullName, b.FullName))
+        Return list
+    End Function
+
+    Public Function WrapperOf(ByVal obj As CLMManageObject) As CLMObject
+        Return obj.m_privateobjectwrp
+    End Function
+
+    Private Function Create(ByVal typeName As String, ByVal name As String) As CLMManageObject
+        Dim t As Type = PageObjectTypes().Find(Function(x) x.FullName = typeName)
+        Dim obj As CLMManageObject = Activator.CreateInstance(t)
+        Dim wrp As New CLMObject(Kernel)
+        wrp.ManageObject = obj
+        If name = "" Then
+            Dim n As Integer = 1
+            While Kernel.Page.Objects.Exists(Function(o) o.objectname = obj.GetPresetName() & n)
+                n += 1
+            End While
+            name = obj.GetPresetName() & n
+        End If
+        wrp.objectname = name
+        Kernel.Page.Objects.Add(wrp)
+        Objects.Add(obj)
+        obj.Init(wrp)
+        Return obj
+    End Function
+
+    Public Function Insert(ByVal typeName As String) As CLMManageObject
+        Dim obj As CLMManageObject = Create(typeName, "")
+        Dim wrp As CLMObject = WrapperOf(obj)
+        Dim w As Integer, h As Integer
+        obj.GetDefaultWH(w, h)
+        wrp.x = 10 + 20 * (Objects.Count - 1)
+        wrp.y = wrp.x
+        wrp.w = w
+        wrp.h = h
+        InitPropertyClass(obj)
+        Return obj
+    End Function
+
+    Public Sub InitPropertyClass(ByVal obj As CLMManageObject)
+        Dim props As Object = obj.GetPropertyClass()
+        If props Is Nothing Then Return
+        If Grid Is Nothing Then Grid = New PropertyGrid
+        props.Init(Kernel, Grid)
+    End Sub
+
+    Public Sub Remove(ByVal obj As CLMManageObject)
+        Kernel.Page.Objects.Remove(WrapperOf(obj))
+        Objects.Remove(obj)
+    End Sub
+
+    Public Sub Save(ByVal file As String)
+        Dim fio As New KernFileIO.KernFileIO()
+        fio.OpenWrite(file)
+        Kernel.BeginSave(file)
+        For Each obj As CLMManageObject In Objects
+            Dim wrp As CLMObject = WrapperOf(obj)
+            obj.PreSave()
+            fio.WriteString(obj.SetPageMarkerTag())
+            fio.WriteString(obj.GetType().FullName & " " & wrp.objectname & " " & wrp.x & " " & wrp.y & " " & wrp.w & " " & wrp.h)
+            obj.Save(fio)
+            fio.WriteString("}")
+        Next
+        fio.Close()
+    End Sub
+
+    Public Sub Open(ByVal file As String)
+        Objects.Clear()
+        Kernel.Page.Objects.Clear()
+        Dim fio As New KernFileIO.KernFileIO()
+        fio.OpenRead(file)
+        Kernel.BeginLoad(file)
+        Dim marker As String = "", host As String = "", line As String = ""
+        While fio.LoadStringW(marker)
+            If marker.Trim() = "" Then Continue While
+            fio.LoadStringW(host)
+            Dim f() As String = host.Split(" "c)
+            Dim obj As CLMManageObject = Create(f(0), f(1))
+            Dim wrp As CLMObject = WrapperOf(obj)
+            wrp.x = CInt(f(2)) : wrp.y = CInt(f(3)) : wrp.w = CInt(f(4)) : wrp.h = CInt(f(5))
+            obj.Load(fio)
+            ' A plug-in may read its block's closing line itself.
+            line = fio.LastLine
+            While line.Trim() <> "}" AndAlso fio.LoadStringW(line)
+            End While
+            InitPropertyClass(obj)
+        End While
+        fio.Close()
+    End Sub
+
+    Public Sub Draw(ByVal g As Graphics)
+        For Each obj As CLMManageObject In Objects
+            Dim wrp As CLMObject = WrapperOf(obj)
+            obj.Draw(g, wrp.x, wrp.y, wrp.w, wrp.h)
+        Next
+    End Sub
+
+    ' Writes <page>.html, <page>.css and <page>.js into the web folder (or dir).
+    Public Function Export(Optional ByVal dir As String = "") As String
+        If dir <> "" Then Kernel.SetWebPath(dir)
+        Dim htmlName As String = ""
+        Kernel.GetCurrentHTMLName(htmlName)
+        Directory.CreateDirectory(Path.GetDirectoryName(htmlName))
+        Dim baseName As String = Path.Combine(Path.GetDirectoryName(htmlName), Path.GetFileNameWithoutExtension(htmlName))
+        Dim css As New KernFileIO.KernFileIO(), html As New KernFileIO.KernFileIO(), js As New KernFileIO.KernFileIO()
+        css.OpenWrite(baseName & ".css")
+        html.OpenWrite(htmlName)
+        js.OpenWrite(baseName & ".js")
+        html.WriteString("<!DOCTYPE html>")
+        html.WriteString("<html><head><meta charset=""utf-8""><title>" & Path.GetFileNameWithoutExtension(htmlName) & "</title>")
+        html.WriteString("<link rel=""stylesheet"" type=""text/css"" href=""" & Path.GetFileName(baseName) & ".css"">")
+        html.WriteString("</head><body>")
+        js.WriteString("var LMObjects = new Array(); var objindex = 0;")
+        Dim z As Integer = 1
+        For Each obj As CLMManageObject In Objects
+            Dim wrp As CLMObject = WrapperOf(obj)
+            Dim id As String = wrp.objectname
+            Dim rule As String = "#" & id & " {position:absolute;left:" & wrp.x & "px;top:" & wrp.y & "px;width:" & wrp.w & "px;height:" & wrp.h & "px;z-index:" & z & ";visibility:visible;}"
+            obj.ExportCSSObject(css, rule, "", id, z, wrp.IsInitialyVisible, wrp.x, wrp.y, wrp.w, wrp.h)
+            Dim tabs As Integer = 1
+            obj.ExportHTMLLayoutObjectPre(html, "", "", wrp.TextToolTip, id, tabs)
+            obj.ExportHTMLLayoutObjectNext(html, "", tabs)
+            obj.ExportToDHTML(js, id, "'" & id & "'," & wrp.x & "," & wrp.y & "," & wrp.w & "," & wrp.h & ",'" & wrp.TextToolTip & "'," & -CInt(wrp.IsInitialyVisible))
+            obj.ExportDHTMLOtherScriptNext(html, z, js)
+            z += 1
+        Next
+        html.WriteString("<script type=""text/javascript"" src=""" & Path.GetFileName(baseName) & ".js""></script>")
+        html.WriteString("</body></html>")
+        css.Close() : html.Close() : js.Close()
+        Return htmlName
+    End Function
+
+End Class

@@ -1,0 +1,168 @@
+' Host stand-in: the main window (page canvas, object tabs, property grid, host menus).
+Public Class MainForm
+    Inherits Form
+
+    Private m_page As HostPage
+    Private m_file As String
+    Private m_canvas As New Canvas
+    Private m_tabs As New TabControl With {.Dock = DockStyle.Fill}
+    Private m_grid As New PropertyGrid With {.Dock = DockStyle.Fill}
+    Private m_selected As CLMManageObject
+    Private m_last As Point
+    Private m_dragging As Boolean
+    Private m_timer As New Timer With {.Interval = 300}
+    Private m_notified As Integer
+
+    Private Class Canvas
+        Inherits Panel
+        Public Sub New()
+            DoubleBuffered = True
+            BackColor = Color.White
+            Dock = DockStyle.Fill
+        End Sub
+    End Class
+
+    Public Sub New(ByVal page As HostPage, ByVal file As String)
+        m_page = page
+        m_file = file
+        m_page.Grid = m_grid
+        m_page.Kernel.PagePanel = m_canvas
+        Text = "Host stand-in - " & m_page.Kernel.ScnPath
+        Size = New Size(1200, 800)
+        Dim split As New SplitContainer With {.Dock = DockStyle.Fill, .SplitterDistance = 700}
+        Dim right As New SplitContainer With {.Dock = DockStyle.Fill, .Orientation = Orientation.Horizontal}
+        split.Panel1.Controls.Add(m_canvas)
+        right.Panel1.Controls.Add(m_tabs)
+        right.Panel2.Controls.Add(m_grid)
+        split.Panel2.Controls.Add(right)
+        Controls.Add(split)
+        Dim menu As New MenuStrip
+        Dim mFile As New ToolStripMenuItem("&File")
+        mFile.DropDownItems.Add("&Open page...", Nothing, AddressOf OpenPage)
+        mFile.DropDownItems.Add("&Save page...", Nothing, AddressOf SavePage)
+        mFile.DropDownItems.Add("&Export page", Nothing, Sub() MessageBox.Show(Me, m_page.Export()))
+        mFile.DropDownItems.Add("E&xit", Nothing, Sub() Close())
+        Dim mInsert As New ToolStripMenuItem("&Insert")
+        For Each t As Type In HostPage.PageObjectTypes()
+            Dim typeName As String = t.FullName
+            mInsert.DropDownItems.Add(typeName, Nothing, Sub() SelectObject(m_page.Insert(typeName)))
+        Next
+        Dim mEdit As New ToolStripMenuItem("&Edit")
+        mEdit.DropDownItems.Add("&Delete object", Nothing, AddressOf DeleteSelected)
+        Dim mHost As New ToolStripMenuItem("&Host")
+        HostMenu.Fill(mHost, m_page, Me)
+        menu.Items.AddRange(New ToolStripItem() {mFile, mInsert, mEdit, mHost})
+        Controls.Add(menu)
+        MainMenuStrip = menu
+        AddHandler m_canvas.Paint, AddressOf CanvasPaint
+        AddHandler m_canvas.MouseDown, AddressOf CanvasMouseDown
+        AddHandler m_canvas.MouseMove, AddressOf CanvasMouseMove
+        AddHandler m_canvas.MouseUp, Sub() m_dragging = False
+        AddHandler m_canvas.MouseDoubleClick, AddressOf CanvasDoubleClick
+        AddHandler m_timer.Tick, AddressOf CheckNotifications
+        m_timer.Start()
+    End Sub
+
+    Private Sub CheckNotifications(ByVal sender As Object, ByVal e As EventArgs)
+        If m_page.Kernel.Notifications.Count <> m_notified Then
+            m_notified = m_page.Kernel.Notifications.Count
+            m_canvas.Invalidate()
+        End If
+    End Sub
+
+    Private Sub CanvasPaint(ByVal sender As Object, ByVal e As PaintEventArgs)
+        m_page.Draw(e.Graphics)
+        If m_selected IsNot Nothing Then
+            Dim wrp As CLMObject = m_page.WrapperOf(m_selected)
+            e.Graphics.DrawRectangle(Pens.Blue, wrp.x - 1, wrp.y - 1, wrp.w + 1, wrp.h + 1)
+        End If
+    End Sub
+
+    Private Function HitTest(ByVal p As Point) As CLMManageObject
+        For i As Integer = m_page.Objects.Count - 1 To 0 Step -1
+            Dim wrp As CLMObject = m_page.WrapperOf(m_page.Objects(i))
+            If New Rectangle(wrp.x, wrp.y, wrp.w, wrp.h).Contains(p) Then Return m_page.Objects(i)
+        Next
+        Return Nothing
+    End Function
+
+    Private Sub CanvasMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+        Dim obj As CLMManageObject = HitTest(e.Location)
+        If obj IsNot m_selected Then SelectObject(obj)
+        m_dragging = obj IsNot Nothing
+        m_last = e.Location
+        m_canvas.Focus()
+    End Sub
+
+    Private Sub CanvasMouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+        If Not m_dragging Then Return
+        Dim wrp As CLMObject = m_page.WrapperOf(m_selected)
+        wrp.x += e.X - m_last.X
+        wrp.y += e.Y - m_last.Y
+        m_last = e.Location
+        m_canvas.Invalidate()
+    End Sub
+
+    Private Sub CanvasDoubleClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+        If m_selected Is Nothing Then Return
+        Dim wrp As CLMObject = m_page.WrapperOf(m_selected)
+        m_selected.DoubleClick(e.X - wrp.x, e.Y - wrp.y)
+        m_canvas.Invalidate()
+    End Sub
+
+    Public Sub SelectObject(ByVal obj As CLMManageObject)
+        If m_selected IsNot Nothing Then m_selected.UnSelected()
+        m_selected = obj
+        m_tabs.TabPages.Clear()
+        m_grid.SelectedObject = Nothing
+        If obj IsNot Nothing Then
+            Dim tp As New TabPage(obj.GetPresetName())
+            m_tabs.TabPages.Add(tp)
+            obj.ShowTabElement(tp)
+            Dim general As Object = New RalreRel.LMTabGeneral
+            general.SetKernel(m_page.Kernel)
+            AddHostTab("Options", general, AddressOf obj.SetTabOptions)
+            AddHostTab("Position", New RalreRel.LMTabPosition, AddressOf obj.SetTabPosition)
+            AddHostTab("Actions", New HostTab, AddressOf obj.SetTabActions)
+            AddHostTab("Roll-over", New HostTab, AddressOf obj.SetTabRollOver)
+            m_page.InitPropertyClass(obj)
+            m_grid.SelectedObject = obj.GetPropertyClass()
+            obj.OnActivated()
+        End If
+        m_canvas.Invalidate()
+    End Sub
+
+    Private Sub AddHostTab(ByVal title As String, ByVal tab As Control, ByVal setTab As Action(Of Object))
+        Dim tp As New TabPage(title)
+        tab.Dock = DockStyle.Fill
+        tab.Visible = False
+        tp.Controls.Add(tab)
+        setTab(tab)
+        If tab.Visible Then m_tabs.TabPages.Add(tp)
+    End Sub
+
+    Private Sub DeleteSelected(ByVal sender As Object, ByVal e As EventArgs)
+        If m_selected Is Nothing Then Return
+        m_page.Remove(m_selected)
+        SelectObject(Nothing)
+    End Sub
+
+    Private Sub OpenPage(ByVal sender As Object, ByVal e As EventArgs)
+        Using dlg As New OpenFileDialog With {.InitialDirectory = m_page.Kernel.ScnPath}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            m_file = dlg.FileName
+            SelectObject(Nothing)
+            m_page.Open(m_file)
+        End Using
+        m_canvas.Invalidate()
+    End Sub
+
+    Private Sub SavePage(ByVal sender As Object, ByVal e As EventArgs)
+        Using dlg As New SaveFileDialog With {.InitialDirectory = m_page.Kernel.ScnPath, .FileName = If(m_file = "", "page.pag", Path.GetFileName(m_file))}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            m_file = dlg.FileName
+            m_page.Save(m_file)
+        End Using
+    End Sub
+
+End Class

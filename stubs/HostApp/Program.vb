@@ -1,0 +1,32 @@
+' Host stand-in: the start. HostApp [project folder] [page file [--export DIR] [--save FILE]]
+Public Module Program
+
+    <STAThread>
+    Public Function Main(ByVal args() As String) As Integer
+        Dim project As String = "", pageFile As String = "", exportDir As String = "", saveFile As String = ""
+        Dim i As Integer = 0
+        While i < args.Length
+            Select Case args(i)
+                Case "--export" : i += 1 : exportDir = args(i)
+                Case "--save" : i += 1 : saveFile = args(i)
+                Case Else
+                    If File.Exists(args(i)) Then pageFile = args(i) Else project = args(i)
+            End Select
+            i += 1
+        End While
+        If project = "" And pageFile <> "" Then project = Path.GetDirectoryName(Path.GetFullPath(pageFile))
+        If project = "" Then project = Path.Combine(Path.GetTempPath(), "HostApp_" & DateTime.Now.ToString("yyyyMMdd_HHmmss"))
+        Dim page As New HostPage(project)
+        If pageFile <> "" Then page.Open(pageFile)
+        If exportDir <> "" Or saveFile <> "" Then
+            If exportDir <> "" Then Console.WriteLine(page.Export(exportDir))
+            If saveFile <> "" Then page.Save(saveFile)
+            Return 0
+        End If
+        HostingService.BridgeService.Start()
+        Application.EnableVisualStyles()
+        Application.Run(New MainForm(page, pageFile))
+        Return 0
+    End Function
+
+End Module

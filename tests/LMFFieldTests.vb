@@ -1,0 +1,138 @@
+Imports System.ComponentModel
+Imports System.Drawing.Design
+Imports System.Windows.Forms.Design
+Imports LMFField
+
+Public Class LMFFieldTests
+
+    ' The grid's editor service: UCItems is answered with two entries, the second checked, and OK.
+    Private Class FillItems
+        Implements IWindowsFormsEditorService, IServiceProvider, ITypeDescriptorContext
+        Public Props As Object
+        Public Function ShowDialog(ByVal dialog As Form) As DialogResult Implements IWindowsFormsEditorService.ShowDialog
+            Dim lst As CheckedListBox = dialog.Controls("PanelComboField").Controls("CheckedListBoxCombo")
+            lst.Items.Add("Red  [r]")
+            lst.SetItemChecked(lst.Items.Add("Blue"), True)
+            dialog.DialogResult = DialogResult.OK
+            Return DialogResult.OK
+        End Function
+        Public Sub CloseDropDown() Implements IWindowsFormsEditorService.CloseDropDown
+        End Sub
+        Public Sub DropDownControl(ByVal control As Control) Implements IWindowsFormsEditorService.DropDownControl
+        End Sub
+        Public Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
+            Return Me
+        End Function
+        Public ReadOnly Property Container As IContainer Implements ITypeDescriptorContext.Container
+        Public ReadOnly Property Instance As Object Implements ITypeDescriptorContext.Instance
+            Get
+                Return Props
+            End Get
+        End Property
+        Public ReadOnly Property PropertyDescriptor As PropertyDescriptor Implements ITypeDescriptorContext.PropertyDescriptor
+        Public Sub OnComponentChanged() Implements ITypeDescriptorContext.OnComponentChanged
+        End Sub
+        Public Function OnComponentChanging() As Boolean Implements ITypeDescriptorContext.OnComponentChanging
+            Return True
+        End Function
+    End Class
+
+    Private Function Sig(ByVal f As OBJFField) As String
+        Dim s As String = String.Join("|", f.m_Variable, f.m_OwnerForm, f.m_type, f.m_enabled, f.m_required, f.m_mustdigit, f.m_mustalpha, f.m_mustmail, _
+            f.m_password, f.m_multilines, f.m_Value, f.m_size, f.m_maxlength, f.m_cols, f.m_rows, f.m_wraptype, f.m_allowmultiselect, f.m_buttonaction, f.m_checked)
+        For Each v As OBJFField.CValue In f.m_ListValue
+            s &= "|" & v.m_value & "[" & v.m_associatevalue & "]" & v.m_selected
+        Next
+        Return s
+    End Function
+
+    Private Function Tab(ByVal f As OBJFField) As Control
+        Dim tp As New TabPage
+        f.ShowTabElement(tp)
+        Return tp.Controls(0)
+    End Function
+
+    <Fact>
+    Public Sub EachTypeEditedRoundTripsAndExports()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "ffield_" & Guid.NewGuid().ToString("N"))
+        Dim page As New HostApp.HostPage(dir)
+        Dim radios() As String = {"RadioText", "RadioList", "RadioCombo", "RadioButton", "RadioCheck", "RadioRadio", "RadioHidden"}
+        For i As Integer = 0 To 6
+            Dim f As OBJFField = page.Insert("LMFField.OBJFField")
+            Dim t As Control = Tab(f)
+            CType(t.Controls(radios(i)), RadioButton).Checked = True
+            Assert.Equal(i, CInt(f.m_type))
+            f.m_Value = "v" & i
+            Select Case i
+                Case 0
+                    CType(t.Controls("PanelTextField").Controls("RadioTextMultiLines"), RadioButton).Checked = True
+                    CType(t.Controls("PanelTextField").Controls("ComboTextWrap"), ComboBox).SelectedIndex = 2
+                    f.m_Value = "a" & vbCrLf & "b"
+                    f.m_cols = 30
+                Case 1
+                    CType(t.Controls("PanelListField").Controls("CheckBoxListMultipleSelection"), CheckBox).Checked = True
+                    Dim props As FormFieldPropertyClass = f.GetPropertyClass()
+                    Dim pd As PropertyDescriptor = TypeDescriptor.GetProperties(props)("Values")
+                    Dim svc As New FillItems With {.Props = props}
+                    pd.SetValue(props, CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(svc, svc, pd.GetValue(props)))
+                    Assert.Equal("Red|r|False|Blue||True", String.Join("|", f.m_ListValue.Select(Function(v) v.m_value & "|" & v.m_associatevalue & "|" & v.m_selected)))
+                Case 3
+                    CType(t.Controls("PanelButtonField").Controls("RadioBoxReset"), RadioButton).Checked = True
+                Case 4
+                    CType(t.Controls("PanelCheckField").Controls("CheckBoxCheck"), CheckBox).Checked = True
+            End Select
+        Next
+        Dim pag As String = Path.Combine(dir, "p.pag")
+        page.Save(pag)
+
+        Dim page2 As New HostApp.HostPage(dir)
+        page2.Open(pag)
+        For i As Integer = 0 To 6
+            Assert.Equal(Sig(page.Objects(i)), Sig(page2.Objects(i)))
+        Next
+        Dim html As String = File.ReadAllText(page2.Export(Path.Combine(dir, "web")))
+        Assert.Contains("<textarea id=""Field1Field"" name=""vField1"" form=""form1"" cols=""30"" wrap=""hard""", html)
+        Assert.Contains(">a" & vbCrLf & "b</textarea>", html)
+        Assert.Contains("multiple=""multiple""", html)
+        Assert.Contains("<option value=""r"">Red</option>", html)
+        Assert.Contains("<option selected=""selected"">Blue</option>", html)
+        Assert.Contains("<input type=""reset"" id=""Field4Field""", html)
+        Assert.Contains("<input type=""checkbox"" id=""Field5Field"" name=""vField5"" form=""form1"" checked=""checked"" value=""v4""", html)
+        Assert.Contains("<input type=""radio"" id=""Field6Field""", html)
+        Assert.Contains("<input type=""hidden"" id=""Field7Field""", html)
+        Assert.Equal(1, Split(html, "<form id=""form1""").Length - 1)
+    End Sub
+
+    ' Runs the box's validation with the warning answered OK; returns whether the input was refused.
+    Private Function Refused(ByVal box As Control, ByVal text As String) As Boolean
+        box.Text = text
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each fm As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                    fm.DialogResult = DialogResult.OK
+                                Next
+                            End Sub
+        tm.Start()
+        Dim e As New CancelEventArgs
+        box.GetType().GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {e})
+        tm.Stop()
+        Return e.Cancel
+    End Function
+
+    <Fact>
+    Public Sub TabRejectsBadNameAndSizes()
+        Dim page As New HostApp.HostPage(Path.Combine(Path.GetTempPath(), "ffield_" & Guid.NewGuid().ToString("N")))
+        Dim f As OBJFField = page.Insert("LMFField.OBJFField")
+        Dim t As Control = Tab(f)
+        Dim txt As Control = t.Controls("PanelTextField")
+        Assert.True(Refused(t.Controls("ComboBoxVariable"), "1bad"))
+        Assert.True(Refused(txt.Controls("TextBoxSize"), "-2"))
+        Assert.True(Refused(txt.Controls("TextBoxCols"), "2"))
+        Assert.True(Refused(txt.Controls("TextBoxMax"), "abc"))
+        Assert.Equal({"vField1", "-1", "-1", "-1"}, {f.m_Variable, CStr(f.m_size), CStr(f.m_cols), CStr(f.m_maxlength)})
+        Assert.False(Refused(t.Controls("ComboBoxVariable"), "email"))
+        Assert.False(Refused(txt.Controls("TextBoxSize"), "20"))
+        Assert.Equal({"email", "20"}, {f.m_Variable, CStr(f.m_size)})
+    End Sub
+
+End Class

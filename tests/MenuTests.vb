@@ -1,0 +1,155 @@
+Imports System.ComponentModel
+Imports System.Windows.Forms.Design
+Imports LMHypKernelWrp9
+Imports LMHypMenuWRP9
+Imports LMWebCreatorMenuRes9
+
+<Collection("Forms")>
+Public Class MenuTests
+
+    Private Shared ReadOnly Res As New Resources.ResourceManager("LMWebCreatorMenuRes9.strings", GetType(FormMenu).Assembly)
+
+    ' A page with menu "Menu1" (one item "Item1") and pictures "Pic1", "Pic2".
+    Private Shared Function NewMenu(ByRef kernel As CLMKernel) As CLMMenu
+        kernel = New CLMKernel(Path.Combine(Path.GetTempPath(), "menu_" & Guid.NewGuid().ToString("N")))
+        Dim menu As New CLMMenu(kernel) With {.objectname = "Menu1"}
+        kernel.Page.Objects.Add(menu)
+        kernel.Page.Objects.Add(New CLMObject(kernel) With {.objectname = "Pic1"})
+        kernel.Page.Objects.Add(New CLMObject(kernel) With {.objectname = "Pic2"})
+        menu.AddMenuItem("Item1", "Home")
+        Return menu
+    End Function
+
+    Private Shared Function Ctl(frm As Control, name As String) As Control
+        Return frm.Controls.Find(name, True)(0)
+    End Function
+
+    Private Shared Sub Press(frm As Control, name As String)
+        CType(Ctl(frm, name), Button).PerformClick()
+    End Sub
+
+    Private Shared Function Texts(ParamArray keys() As String) As String()
+        Return keys.Select(Function(k) Res.GetString(k)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub MenuNameRefusesEmptyBadAndTaken()
+        Dim kernel As CLMKernel = Nothing
+        Dim menu As CLMMenu = NewMenu(kernel)
+        Dim frm As New FormMenu(menu, "en-US")
+        frm.Show()
+        Dim seen As New List(Of String)
+        Dim tm As Timer = DialogsTests.Answer("", DialogResult.OK, seen)
+        For Each name As String In {"Menu1", "", "1 menu", "Pic1", "Page", "MainMenu"}
+            Ctl(frm, "txtName").Text = name
+            frm.ValidateChildren()
+        Next
+        tm.Dispose()
+        Assert.Equal(Texts("RES_EMPTY_NAME", "RES_BAD_JAVASCRIPT_NAME", "RES_BAD_NAME_EXISTS", "RES_BAD_NAME_EXISTS"), seen)
+        Assert.Equal("MainMenu", menu.objectname)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub MenuOkNeedsSizesTemplateAndImages()
+        Dim kernel As CLMKernel = Nothing
+        Dim menu As CLMMenu = NewMenu(kernel)
+        menu.Style = MenuStyle.MenuStyleImage
+        Dim frm As New FormMenu(menu, "en-US")
+        frm.Show()
+        Dim seen As New List(Of String)
+        Dim tm As Timer = DialogsTests.Answer("", DialogResult.OK, seen)
+        Dim ok As Button = Ctl(frm, "ButOk")
+        CType(Ctl(frm, "radRootFixed"), RadioButton).Checked = True
+        Ctl(frm, "txtRootWidth").Text = "0"
+        ok.PerformClick()
+        Ctl(frm, "txtRootWidth").Text = "120"
+        ok.PerformClick()
+        Ctl(frm, "txtFilename").Text = Path.Combine(kernel.ProjectDir, "menu.mnu")
+        ok.PerformClick()
+        Dim props As CLMMenuProps = Nothing
+        menu.GetPropsNormal(props)
+        props.BmpFilename = "menu.png"
+        ok.PerformClick()
+        Assert.Equal(DialogResult.None, frm.DialogResult)
+        Dim item As CLMMenuItem = Nothing
+        menu.GetMenuItem(0, item)
+        item.PropsNormal.BmpFilename = "item.png"
+        ok.PerformClick()
+        tm.Dispose()
+        Assert.Equal(Texts("RES_MUST_SUPPLY_ROOT_WIDTH", "RES_MUST_SUPPLY_TEMPLATE_NAME", "RES_MUST_SUPPLY_IMAGE", "RES_MUST_SUPPLY_IMAGE_FOR_CUSTOM_ITEMS"), seen)
+        Assert.Equal(DialogResult.OK, frm.DialogResult)
+        Assert.Equal(SizingType.stFixed, menu.sizingRoot)
+        Assert.Equal(120, menu.widthRoot)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ItemsAddedMovedAndDeleted()
+        Dim kernel As CLMKernel = Nothing
+        Dim menu As CLMMenu = NewMenu(kernel)
+        Dim frm As New FormItems(menu)
+        frm.Show()
+        Press(frm, "butAdd")
+        Press(frm, "butIndent")
+        Press(frm, "butAdd")
+        Press(frm, "butUp")
+        Dim seen As New List(Of String)
+        Dim tm As Timer = DialogsTests.Answer("", DialogResult.Yes, seen)
+        Press(frm, "butDelete")
+        tm.Dispose()
+        Dim n As Integer, item As CLMMenuItem = Nothing
+        menu.GetMenuItemsCount(n)
+        menu.GetMenuItem(1, item)
+        Assert.Equal(Texts("RES_DELETE_ITEMS_CONFIRM"), seen)
+        Assert.Equal(2, n)
+        Assert.Equal("Item2", item.LogicalName)
+        Assert.Equal(1, item.Level)
+        frm.Close()
+    End Sub
+
+    ' Editor service and context of the item grid: the rollover list gets Pic1 ticked instead of Pic2.
+    Private Class Editing
+        Implements ITypeDescriptorContext, IWindowsFormsEditorService
+        Public Property Instance As Object Implements ITypeDescriptorContext.Instance
+        Public ReadOnly Property Container As IContainer Implements ITypeDescriptorContext.Container
+        Public ReadOnly Property PropertyDescriptor As PropertyDescriptor Implements ITypeDescriptorContext.PropertyDescriptor
+        Public Sub OnComponentChanged() Implements ITypeDescriptorContext.OnComponentChanged
+        End Sub
+        Public Function OnComponentChanging() As Boolean Implements ITypeDescriptorContext.OnComponentChanging
+            Return True
+        End Function
+        Public Function GetService(t As Type) As Object Implements IServiceProvider.GetService
+            Return Me
+        End Function
+        Public Sub CloseDropDown() Implements IWindowsFormsEditorService.CloseDropDown
+        End Sub
+        Public Sub DropDownControl(c As Control) Implements IWindowsFormsEditorService.DropDownControl
+        End Sub
+        Public Function ShowDialog(f As Form) As DialogResult Implements IWindowsFormsEditorService.ShowDialog
+            Dim lb As RalreRel.LMCheckedList = CType(f, RalreRel.UCRollOver).lbRollOver
+            lb.SetItemChecked(lb.Items.IndexOf("Pic2"), False)
+            lb.SetItemChecked(lb.Items.IndexOf("Pic1"), True)
+            f.DialogResult = DialogResult.OK
+            Return f.DialogResult
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub ItemRollOverRewritesEnterAndLeaveFunctions()
+        Dim kernel As CLMKernel = Nothing
+        Dim menu As CLMMenu = NewMenu(kernel)
+        kernel.LMScript = "function Menu1_Item1_OnMouseEnter() {" & vbCrLf & "Pic2.RollOver(true);" & vbCrLf & "}" & vbCrLf
+        Dim item As CLMMenuItem = Nothing
+        menu.GetMenuItem(0, item)
+        Dim netitem As New NETComClassMenuItem
+        netitem.Init(kernel, New PropertyGrid, menu, item, New ListBox)
+        Assert.Equal("Pic2", netitem.RollOver)
+        Dim ctx As New Editing With {.Instance = netitem}
+        Call New CMenuItemRollOverEditor().EditValue(ctx, ctx, netitem.RollOver)
+        Assert.Equal("Pic1", netitem.RollOver)
+        Assert.Contains("function Menu1_Item1_OnMouseLeave() {" & vbCrLf & "Pic1.RollOver(false);" & vbCrLf & "}", kernel.LMScript)
+        Assert.DoesNotContain("Pic2", kernel.LMScript)
+    End Sub
+
+End Class
