@@ -23,9 +23,16 @@ Public Class LMImgTests
         Dim page As HostApp.HostPage = NewPage(dir)
         Dim img As OBJImg = page.Insert("LMImg.OBJImg")
         img.Filename = Png(Path.Combine(dir, "pics", "a.png"), Color.Red)
-        Dim tp As New TabPage
-        img.ShowTabElement(tp)
-        Dim tab As Control = tp.Controls(0)
+        Dim tabs As New TabControl, pos As New RalreRel.LMTabPosition
+        For i As Integer = 0 To 5
+            tabs.TabPages.Add(New TabPage)
+        Next
+        tabs.TabPages(5).Controls.Add(pos)
+        img.ShowTabElement(tabs.TabPages(0))
+        Dim tab As Control = tabs.TabPages(0).Controls(0)
+        CType(tab.Controls("chkKeepAspect"), CheckBox).Checked = False
+        CType(tab.Controls("chkKeepAspect"), CheckBox).Checked = True
+        Assert.Equal({240, 120, 2}, {page.WrapperOf(img).w, page.WrapperOf(img).h, pos.m_propWsurH})
         CType(tab.Controls("ComboBorderLineStyle"), ComboBox).SelectedIndex = 3
         CType(tab.Controls("CheckBorderRadius"), CheckBox).Checked = True
         CType(tab.Controls("CheckShadow"), CheckBox).Checked = True
@@ -47,7 +54,7 @@ Public Class LMImgTests
         page2.Open(pag)
         Dim i2 As OBJImg = page2.Objects(0), m2 As OBJImg = page2.Objects(1)
         Assert.Equal(Path.GetFullPath(img.m_filename), Path.GetFullPath(i2.m_filename.Replace("\", "/")))
-        Assert.Equal({3, 1, 1, 1, 40, 20}, {i2.m_border_style, -CInt(i2.m_border_radius_check), -CInt(i2.m_shadow_check), -CInt(i2.m_expendonclick), i2.m_PopupW, i2.m_PopupH})
+        Assert.Equal({3, 1, 1, 1, 40, 20, 120}, {i2.m_border_style, -CInt(i2.m_border_radius_check), -CInt(i2.m_shadow_check), -CInt(i2.m_expendonclick), i2.m_PopupW, i2.m_PopupH, page2.WrapperOf(i2).h})
         Assert.Equal(img.m_shadowcolor, i2.m_shadowcolor)
         Assert.Equal("GlobalColor2", m2.m_masks(0).maskcolor.name)
         Assert.Equal("", m2.m_filename)
@@ -98,6 +105,20 @@ Public Class LMImgTests
         img.ExpandPopupSyncroJavscript()
         Assert.DoesNotContain("PopUp", page.Kernel.LMScript)
         Assert.Contains("Go();", page.Kernel.LMScript)
+    End Sub
+
+    ' The grid's AspectRatio is locked while the ratio is kept; set, it gives the height.
+    <Fact>
+    Public Sub GridAspectRatioFollowsKeepRatio()
+        Dim dir As String = ""
+        Dim page As HostApp.HostPage = NewPage(dir)
+        Dim img As OBJImg = page.Insert("LMImg.OBJImg")
+        Dim pd As ComponentModel.PropertyDescriptor = ComponentModel.TypeDescriptor.GetProperties(img.GetPropertyClass())("AspectRatio")
+        Assert.True(pd.IsReadOnly)
+        img.m_keepratio = 0
+        Assert.False(pd.IsReadOnly)
+        pd.SetValue(img.GetPropertyClass(), 3.0)
+        Assert.Equal(80, page.WrapperOf(img).h)
     End Sub
 
 End Class

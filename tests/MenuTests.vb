@@ -108,6 +108,37 @@ Public Class MenuTests
         frm.Close()
     End Sub
 
+    ' The items dialog of the menu grid: an item is added, then the dialog is closed with button.
+    Private Shared Function EditItems(nc As NETComClass, button As String) As Integer
+        Dim tm As New Timer With {.Interval = 150}
+        AddHandler tm.Tick, Sub()
+                                Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) TypeOf x Is FormItems)
+                                If f Is Nothing Then Return
+                                tm.Stop()
+                                Press(f, "butAdd")
+                                Press(f, button)
+                            End Sub
+        tm.Start()
+        Dim ctx As New Editing With {.Instance = nc}
+        Call New CItemsEditor().EditValue(ctx, ctx, "")
+        tm.Dispose()
+        Dim n As Integer
+        CType(nc.m_object, CLMMenu).GetMenuItemsCount(n)
+        Return n
+    End Function
+
+    <Fact>
+    Public Sub ItemsEditorKeepsCopyUntilOk()
+        Dim kernel As CLMKernel = Nothing
+        Dim menu As CLMMenu = NewMenu(kernel)
+        Dim nc As New NETComClass
+        nc.SetObject(menu)
+        nc.Init(kernel, New PropertyGrid)
+        Assert.Equal(1, EditItems(nc, "ButCancel"))
+        Assert.Equal(2, EditItems(nc, "ButOK"))
+        Assert.Contains("PushUndoModifyObject True", kernel.Notifications)
+    End Sub
+
     ' Editor service and context of the item grid: the rollover list gets Pic1 ticked instead of Pic2.
     Private Class Editing
         Implements ITypeDescriptorContext, IWindowsFormsEditorService

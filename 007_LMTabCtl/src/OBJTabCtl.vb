@@ -818,9 +818,9 @@ Public Class OBJTabCtl
         Dim trouve As Integer
 
         For i = 0 To ht - 1
-            Dim currentLine As IntPtr = CType(ptrDest.ToInt32 + (i * StrideDest), IntPtr)
+            Dim currentLine As IntPtr = CType(ptrDest.ToInt64 + (i * StrideDest), IntPtr)
             For j = 0 To wd - 1
-                Dim currentPixel As IntPtr = CType(currentLine.ToInt32 + (j * pixelSize), IntPtr)
+                Dim currentPixel As IntPtr = CType(currentLine.ToInt64 + (j * pixelSize), IntPtr)
                 trouve = Marshal.ReadByte(currentPixel, 3)
                 ' Only pixels whose alpha equals Ashadow exactly act as seeds, so anti-aliased
                 ' edge pixels of the shadow do not spread.
@@ -838,8 +838,8 @@ Public Class OBJTabCtl
                         If ipos < 0 Then Continue For
                         If ipos >= ht Then Continue For
 
-                        current2Line = CType(ptrDest.ToInt32 + (ipos * StrideDest), IntPtr)
-                        current3Line = CType(ptrSrc.ToInt32 + (ipos * StrideDest), IntPtr)
+                        current2Line = CType(ptrDest.ToInt64 + (ipos * StrideDest), IntPtr)
+                        current3Line = CType(ptrSrc.ToInt64 + (ipos * StrideDest), IntPtr)
 
                         For jdif = -intervalcalc To intervalcalc
 
@@ -853,13 +853,13 @@ Public Class OBJTabCtl
                             Try
 
 
-                                currentPixel = CType(current3Line.ToInt32 + (jpos * pixelSize), IntPtr)
+                                currentPixel = CType(current3Line.ToInt64 + (jpos * pixelSize), IntPtr)
                                 valalphanew = Marshal.ReadByte(currentPixel, 3)
 
                                 ' Neighbours covered by the body in the mask are skipped so the
                                 ' blur never spills under the shape.
                                 If valalphanew = Ashadow Then Continue For
-                                currentPixel = CType(current2Line.ToInt32 + (jpos * pixelSize), IntPtr)
+                                currentPixel = CType(current2Line.ToInt64 + (jpos * pixelSize), IntPtr)
                                 valalphaold = Marshal.ReadByte(currentPixel, 3)
 
                                 If valalphaold = Ashadow Then Continue For

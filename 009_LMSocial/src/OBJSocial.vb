@@ -229,32 +229,32 @@ Public Class OBJSocial
     End Function
 
     ''' <summary>
-    ''' Bitmaps are loaded from lib\Socialmedia next to the executable. A missing file makes the
+    ''' Bitmaps are loaded from Lib\Socialmedia next to the executable. A missing file makes the
     ''' Bitmap constructor throw, so Init fails. The keys added to imagemap are the same codes used
     ''' in m_socorder.
     ''' </summary>
     Public Sub PreloadImages()
         Dim finfo As FileInfo = New FileInfo(Application.ExecutablePath)
         GC.WaitForPendingFinalizers()
-        sharebmp = New Bitmap(finfo.Directory.FullName + "\lib\Socialmedia\share.png")
+        sharebmp = New Bitmap(Path.Combine(finfo.Directory.FullName, "Lib", "Socialmedia", "share.png"))
         GC.WaitForPendingFinalizers()
-        facebmp = New Bitmap(finfo.Directory.FullName + "\lib\Socialmedia\fbStandard.png")
+        facebmp = New Bitmap(Path.Combine(finfo.Directory.FullName, "Lib", "Socialmedia", "fbStandard.png"))
         GC.WaitForPendingFinalizers()
-        twitbmp = New Bitmap(finfo.Directory.FullName + "\lib\Socialmedia\twStandard.png")
+        twitbmp = New Bitmap(Path.Combine(finfo.Directory.FullName, "Lib", "Socialmedia", "twStandard.png"))
         GC.WaitForPendingFinalizers()
-        stumbmp = New Bitmap(finfo.Directory.FullName + "\lib\Socialmedia\stStandard.png")
+        stumbmp = New Bitmap(Path.Combine(finfo.Directory.FullName, "Lib", "Socialmedia", "stStandard.png"))
         GC.WaitForPendingFinalizers()
-        tumbbmp = New Bitmap(finfo.Directory.FullName + "\lib\Socialmedia\tuStandard.png")
+        tumbbmp = New Bitmap(Path.Combine(finfo.Directory.FullName, "Lib", "Socialmedia", "tuStandard.png"))
         GC.WaitForPendingFinalizers()
-        reddbmp = New Bitmap(finfo.Directory.FullName + "\lib\Socialmedia\reStandard.png")
+        reddbmp = New Bitmap(Path.Combine(finfo.Directory.FullName, "Lib", "Socialmedia", "reStandard.png"))
         GC.WaitForPendingFinalizers()
-        diggbmp = New Bitmap(finfo.Directory.FullName + "\lib\Socialmedia\diStandard.png")
+        diggbmp = New Bitmap(Path.Combine(finfo.Directory.FullName, "Lib", "Socialmedia", "diStandard.png"))
         GC.WaitForPendingFinalizers()
-        googbmp = New Bitmap(finfo.Directory.FullName + "\lib\Socialmedia\goStandard.png")
+        googbmp = New Bitmap(Path.Combine(finfo.Directory.FullName, "Lib", "Socialmedia", "goStandard.png"))
         GC.WaitForPendingFinalizers()
-        linkbmp = New Bitmap(finfo.Directory.FullName + "\lib\Socialmedia\liStandard.png")
+        linkbmp = New Bitmap(Path.Combine(finfo.Directory.FullName, "Lib", "Socialmedia", "liStandard.png"))
         GC.WaitForPendingFinalizers()
-        delibmp = New Bitmap(finfo.Directory.FullName + "\lib\Socialmedia\deStandard.png")
+        delibmp = New Bitmap(Path.Combine(finfo.Directory.FullName, "Lib", "Socialmedia", "deStandard.png"))
 
         imagemap.Add(facebmp, "fb")
         imagemap.Add(twitbmp, "tw")
@@ -858,9 +858,9 @@ Public Class OBJSocial
 
         m_kernel.GetCurrentHTMLName(strFileName)
         Dim finfo As System.IO.FileInfo = New FileInfo(strFileName)
-        System.IO.Directory.CreateDirectory(finfo.DirectoryName + "\images")
+        System.IO.Directory.CreateDirectory(Path.Combine(finfo.DirectoryName, "images"))
 
-        Return finfo.DirectoryName + "\images\" + finfo.Name.Substring(0, finfo.Name.Length - finfo.Extension.Length) + "_" + m_objectwrp.objectname + suffix + ".png"
+        Return Path.Combine(finfo.DirectoryName, "images", finfo.Name.Substring(0, finfo.Name.Length - finfo.Extension.Length) + "_" + m_objectwrp.objectname + suffix + ".png")
     End Function
 
     ''' <summary>

@@ -10,7 +10,7 @@ Public Class OBJPopup
     Public m_netcomclass As PopupPropertyClass  ' The property class ( Interface )
 
     ' Object Properties
-    Public m_src As String
+    Public m_src As String = ""
     Public m_modal As Boolean
     Public m_caption As Boolean
     Public m_moveable As Boolean
@@ -30,10 +30,10 @@ Public Class OBJPopup
     ' jQuery image
     Public m_jqueryImg As Bitmap
     ' jQuery Effects
-    Public m_ListjQueryEffects As jQueryEffectList
+    Public m_ListjQueryEffects As New jQueryEffectList
 
     ' Resources
-    Private m_ResMan As Resources.ResourceManager
+    Private m_ResMan As New Resources.ResourceManager("LMPopup.strings", Me.GetType().Assembly)
 
     ''' <summary>
     ''' Replaces the kernel's action list with Show and Hide only, at fixed slots 0 and 1. An action
@@ -342,7 +342,7 @@ Public Class OBJPopup
                 ' Width and height
                 sizemargin = "width='100%' height='100%'"
             Else
-                sizemargin = "'0' height='0'"
+                sizemargin = "width='0' height='0'"
             End If
 
             ' Background color

@@ -385,6 +385,15 @@ Partial Public Class NETComClass
         End Get
     End Property
 
+    <GlobalizedCategoryAttribute("CAT_OWNPROP", GetType(NETComClass)), Editor(GetType(CItemsEditor), GetType(UITypeEditor)), TypeConverter(GetType(ItemsNoEditableConverter))> _
+    Public Property Items() As String
+        Get
+            Return ""
+        End Get
+        Set(ByVal Value As String)
+        End Set
+    End Property
+
 End Class
 
 ''' <summary>

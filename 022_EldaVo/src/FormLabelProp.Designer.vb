@@ -47,7 +47,6 @@ Partial Class FormLabelProp
         'radUp
         '
         resources.ApplyResources(Me.radUp, "radUp")
-        Me.radUp.Checked = True
         Me.radUp.Name = "radUp"
         '
         'radDown

@@ -20,7 +20,7 @@ Public Class FormLabelProp
         If s.Length > 1 Then m_slang = s(1)
         radOver.Enabled = overstate
         RalreRel.VBHelpers.LMInitControls(Me.Controls, m_button.m_kernel)
-        ShowLabel(0)
+        radUp.Checked = True
     End Sub
 
     Private Function GetLabel(ByVal idx As Integer) As OBJBut.Label

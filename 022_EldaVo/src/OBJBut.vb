@@ -770,7 +770,7 @@ Public Class OBJBut
 
         ' For example, index.html in C:\site with object But1 and suffix "dn" gives
         ' C:\site\buttons\index_But1dn.png. The buttons folder is created if missing.
-        ExportCreateFilename = rep.DirectoryName + "\buttons\" + rep.Name.Substring(0, rep.Name.Length - rep.Extension.Length) + "_" + m_objectwrp.objectname + suffix + ".png"
+        ExportCreateFilename = Path.Combine(rep.DirectoryName, "buttons", rep.Name.Substring(0, rep.Name.Length - rep.Extension.Length) + "_" + m_objectwrp.objectname + suffix + ".png")
 
     End Function
     Public Function ExportDrawToFile(ByVal butidx As Integer, ByVal backtrans As Boolean) As String

@@ -1,8 +1,48 @@
 ' Host stand-in: the other host entry points of the parts, offered from the Host menu.
 Public Module HostMenu
 
-    Public Sub Fill(ByVal menu As ToolStripMenuItem, ByVal page As HostPage, ByVal owner As Form)
+    Public Sub Fill(ByVal menu As ToolStripMenuItem, ByVal page As HostPage, ByVal owner As Form, ByVal grid As PropertyGrid, ByVal tabs As TabControl)
         Dim kernel As CLMKernel = page.Kernel
+        menu.DropDownItems.Add("Pa&ge properties", Nothing,
+            Sub()
+                Dim pc As New LMWebCreatorPageRes9.NETComClass
+                pc.SetObject(kernel.Page)
+                pc.Init(kernel, grid)
+                grid.SelectedObject = pc
+            End Sub)
+        menu.DropDownItems.Add("Menu-s&ystem properties", Nothing,
+            Sub()
+                Dim ms As New LMHypMenuSystemWRP9.CLMMenuSystem(kernel) With {.objectname = "MenuSystem"}
+                Dim mc As New LMWebCreatorMenuSystemRes9.NETComClass
+                mc.SetObjectBase(ms)
+                mc.Init(kernel, grid)
+                grid.SelectedObject = mc
+            End Sub)
+        menu.DropDownItems.Add("&Menu properties", Nothing,
+            Sub()
+                Dim m As LMHypMenuWRP9.CLMMenu = PageMenu(kernel)
+                Dim nc As New LMWebCreatorMenuRes9.NETComClass
+                nc.SetObject(m)
+                nc.Init(kernel, grid)
+                grid.SelectedObject = nc
+                tabs.TabPages.Clear()
+                Dim tp As New TabPage("Menu")
+                tp.Controls.Add(New LMWebCreatorMenuRes9.TabMenu(m))
+                tabs.TabPages.Add(tp)
+            End Sub)
+        menu.DropDownItems.Add("Modify m&enu...", Nothing,
+            Sub()
+                Dim m As LMHypMenuWRP9.CLMMenu = PageMenu(kernel)
+                Dim lang As String = ""
+                kernel.GetAppliactionLanguage(lang)
+                kernel.PushUndoModifyObject(m, False)
+                If New LMWebCreatorMenuRes9.NETComClass().ModifyDialog(m, lang) Then
+                    m.RecalcWH()
+                    kernel.ReflectSizeChange(m.objectname)
+                Else
+                    kernel.UndoClick()
+                End If
+            End Sub)
         menu.DropDownItems.Add("&Palette...", Nothing, Sub() ShowPalette(kernel, owner))
         menu.DropDownItems.Add("P&ublish...", Nothing,
             Sub()
@@ -17,6 +57,19 @@ Public Module HostMenu
         menu.DropDownItems.Add("Link (blog view)...", Nothing, Sub() ShowText(New LMBView.FormLink(NewOwner(kernel)), "tbLink", owner))
         menu.DropDownItems.Add("RSS name...", Nothing, Sub() ShowText(New BELVOTO.FormRSSName(NewOwner(kernel)), "txtRSSName", owner))
     End Sub
+
+    ' The page's menu (a host object): the first one, or a new one with two items.
+    Private Function PageMenu(ByVal kernel As CLMKernel) As LMHypMenuWRP9.CLMMenu
+        For Each o As CLMObject In kernel.Page.Objects
+            If TypeOf o Is LMHypMenuWRP9.CLMMenu Then Return o
+        Next
+        Dim m As New LMHypMenuWRP9.CLMMenu(kernel) With {.objectname = "Menu1"}
+        kernel.Page.Objects.Add(m)
+        m.AddMenuItem("Item1", "Home")
+        m.AddMenuItem("Item2", "Contact")
+        m.RecalcWH()
+        Return m
+    End Function
 
     Private Sub ShowPalette(ByVal kernel As CLMKernel, ByVal owner As Form)
         Dim f As New Form With {.Text = "Palette", .Size = New Size(420, 560)}

@@ -50,7 +50,7 @@ Public Class MainForm
         Dim mEdit As New ToolStripMenuItem("&Edit")
         mEdit.DropDownItems.Add("&Delete object", Nothing, AddressOf DeleteSelected)
         Dim mHost As New ToolStripMenuItem("&Host")
-        HostMenu.Fill(mHost, m_page, Me)
+        HostMenu.Fill(mHost, m_page, Me, m_grid, m_tabs)
         menu.Items.AddRange(New ToolStripItem() {mFile, mInsert, mEdit, mHost})
         Controls.Add(menu)
         MainMenuStrip = menu

@@ -154,7 +154,7 @@ Namespace LMHypKernelWrp9
         End Function
 
         Public Function FileToRelatifPathWeb(ByVal s As String) As String
-            If Not IsAbsolute(s) Then Return s.Replace("\", "/")
+            If Not IsAbsolute(s) Then Return If(s, "").Replace("\", "/")
             Dim html As String = ""
             GetCurrentHTMLName(html)
             Dim baseUri As New Uri(Path.GetDirectoryName(Norm(html)) & Path.DirectorySeparatorChar)
@@ -404,8 +404,11 @@ Namespace LMHypKernelWrp9
             Notifications.Add(s)
         End Sub
 
+        ' Undo of a whole object: a copy of a menu is kept and UndoClick copies it back.
+        Private m_undoMenus As New Stack(Of LMHypMenuWRP9.CLMMenu())
         Public Overrides Sub PushUndoModifyObject(ByVal obj As Object, ByVal b As Boolean)
             Record("PushUndoModifyObject", b)
+            If TypeOf obj Is LMHypMenuWRP9.CLMMenu Then m_undoMenus.Push({obj, obj.Duplicate})
         End Sub
         Public Sub PushUndoPropertyBSTR(ByVal objName As String, ByVal propName As String, ByVal oldValue As String, ByVal b As Boolean)
             Record("PushUndoPropertyBSTR", objName, propName, oldValue)
@@ -436,6 +439,10 @@ Namespace LMHypKernelWrp9
         End Sub
         Public Overrides Sub UndoClick()
             Record("UndoClick")
+            If m_undoMenus.Count > 0 Then
+                Dim u() As LMHypMenuWRP9.CLMMenu = m_undoMenus.Pop()
+                u(1).CopyTo(u(0))
+            End If
         End Sub
         Public Sub ReflectPropertyChange(ByVal objName As String)
             Record("ReflectPropertyChange", objName)
