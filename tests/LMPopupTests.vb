@@ -3,12 +3,12 @@ Imports LMPopup
 <Collection("Forms")>
 Public Class LMPopupTests
 
-    ' Picks item in the chooser the tab opens and closes it with OK.
-    Private Shared Sub Choose(ByVal tab As Control, ByVal button As String, ByVal list As String, ByVal item As String)
+    ' Answers the dialog the tab's button opens and closes it with OK.
+    Private Shared Sub Choose(ByVal tab As Control, ByVal button As String, ByVal answer As Action(Of Form))
         Dim tm As New Timer With {.Interval = 100}
         AddHandler tm.Tick, Sub()
                                 For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                    CType(f.Controls.Find(list, True)(0), ListBox).SelectedItem = item
+                                    answer(f)
                                     f.DialogResult = DialogResult.OK
                                 Next
                             End Sub
@@ -36,11 +36,11 @@ Public Class LMPopupTests
             Next
             Dim tab1 As Control = tc.TabPages(0).Controls(0), tab2 As Control = tc.TabPages(1).Controls(0)
             tc.SelectedIndex = 0
-            Choose(tab1, "butPage", "lstPages", other)
+            Choose(tab1, "butPage", Sub(f) CType(f.Controls.Find("lstPages", True)(0), ListBox).SelectedItem = other)
             CType(tab1.Controls("CheckModal"), CheckBox).Checked = True
             CType(tab1.Controls("ComboOpenEffect"), ComboBox).SelectedIndex = 1
             tc.SelectedIndex = 1
-            Choose(tab2, "butObj", "lstObjects", "Text1")
+            Choose(tab2, "butObj", Sub(f) CType(f.Controls.Find("lstObjects", True)(0), ListBox).SelectedItem = "Text1")
         End Using
         Dim props As PopupPropertyClass = pops(1).GetPropertyClass()
         props.CloseEffect = "Explode"
@@ -78,12 +78,17 @@ Public Class LMPopupTests
     End Sub
 
     <Fact>
-    Public Sub EmptySourceGivesZeroSizedFrameAndUrlIsKept()
+    Public Sub EmptySourceGivesZeroSizedFrameAndUrlFromTabIsKept()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "pop_" & Guid.NewGuid().ToString("N"))
         Dim page As New HostApp.HostPage(dir)
         Dim pop As OBJPopup = page.Insert("LMPopup.OBJPopup")
         Assert.Contains("<iframe src='' width='0' height='0' ", File.ReadAllText(page.Export(Path.Combine(dir, "w1"))))
-        pop.m_src = "http://example.com/a.html"
+        Using host As New Form, tp As New TabPage
+            host.Show()
+            pop.ShowTabElement(tp)
+            host.Controls.Add(tp.Controls(0))
+            Choose(host.Controls(0), "butUrl", Sub(f) CType(f.Controls.Find("txtURL", True)(0), TextBox).Text = "http://example.com/a.html")
+        End Using
         Assert.Contains("<iframe src='http://example.com/a.html' width='100%' ", File.ReadAllText(page.Export(Path.Combine(dir, "w2"))))
     End Sub
 

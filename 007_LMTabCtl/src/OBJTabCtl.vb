@@ -119,7 +119,7 @@ Public Class OBJTabCtl
 
 		Dim v_screenres As integer
 		m_logfont.lfWidth = 0
-		v_screenres = Graphics.FromHwnd(IntPtr.Zero).DpiY
+		v_screenres = Graphics.FromImage(New Bitmap(1, 1)).DpiY
 		' A negative LOGFONT height selects character height. 14 pt at 96 dpi gives -18.67, stored
 		' as -19.
 		m_logfont.lfHeight = -(14* v_screenres / 72)
@@ -309,7 +309,7 @@ Public Class OBJTabCtl
         Dim a As Integer
         Dim alpha As Integer
         m_kernel.FindColorInPalette(m_fontColor, a, r, g, b, alpha, 0)
-        Dim _screenres As Integer = Graphics.FromHwnd(IntPtr.Zero).DpiY
+        Dim _screenres As Integer = Graphics.FromImage(New Bitmap(1, 1)).DpiY
 
 		Dim h As Double = -(m_logfont.lfHeight * 72 / _screenres)
 		h -= h Mod 0.5
@@ -423,13 +423,13 @@ Public Class OBJTabCtl
 		m_kernel.GetCurrentHTMLName(hreffile)
 		hreffile = hreffile.ToLower
 		Dim fi As New FileInfo(hreffile)
-		Dim dirimgs As String = fi.DirectoryName & "\images"
+		Dim dirimgs As String = fi.DirectoryName & Path.DirectorySeparatorChar & "images"
 		dirimgs = dirimgs.ToLower
 		If (Directory.Exists(dirimgs) = False) Then
 			Directory.CreateDirectory(dirimgs)
 		End If
-		hreffile = dirimgs & "\" & fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length).ToLower() & "_" & m_objectwrp.objectname.ToLower & ".png"
-		Dim tmpfile As String = dirimgs & "\" & fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length).ToLower & "_" & m_objectwrp.objectname.ToLower & "tmp.png"
+		hreffile = dirimgs & Path.DirectorySeparatorChar & fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length).ToLower() & "_" & m_objectwrp.objectname.ToLower & ".png"
+		Dim tmpfile As String = dirimgs & Path.DirectorySeparatorChar & fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length).ToLower & "_" & m_objectwrp.objectname.ToLower & "tmp.png"
 
 		GC.WaitForPendingFinalizers()
 
@@ -458,13 +458,13 @@ Public Class OBJTabCtl
 		m_kernel.GetCurrentHTMLName(hreffile)
 		hreffile = hreffile.ToLower
 		fi = New FileInfo(hreffile)
-		dirimgs = fi.DirectoryName & "\images"
+		dirimgs = fi.DirectoryName & Path.DirectorySeparatorChar & "images"
 		dirimgs = dirimgs.ToLower
 		If (Directory.Exists(dirimgs) = False) Then
 			Directory.CreateDirectory(dirimgs)
 		End If
-		hreffile = dirimgs & "\" & fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length).ToLower() & "_" & m_objectwrp.objectname.ToLower & "_hover.png"
-		tmpfile = dirimgs & "\" & fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length).ToLower & "_" & m_objectwrp.objectname.ToLower & "_hovertmp.png"
+		hreffile = dirimgs & Path.DirectorySeparatorChar & fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length).ToLower() & "_" & m_objectwrp.objectname.ToLower & "_hover.png"
+		tmpfile = dirimgs & Path.DirectorySeparatorChar & fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length).ToLower & "_" & m_objectwrp.objectname.ToLower & "_hovertmp.png"
 
 		GC.WaitForPendingFinalizers()
 
@@ -514,7 +514,7 @@ Public Class OBJTabCtl
         End If
 
 
-        Dim _screenres As Integer = Graphics.FromHwnd(IntPtr.Zero).DpiY
+        Dim _screenres As Integer = Graphics.FromImage(New Bitmap(1, 1)).DpiY
         Dim strfontWeight As String
         If m_logfont.lfWeight = FW_BOLD Then
             strfontWeight = "bold"
@@ -980,7 +980,7 @@ Public Class OBJTabCtl
         Dim tab As CTab
 		Dim fs As FontStyle 
 		Dim wfont As Font 
-		Dim v_screenres As Integer = Graphics.FromHwnd(IntPtr.Zero).DpiY
+		Dim v_screenres As Integer = Graphics.FromImage(New Bitmap(1, 1)).DpiY
 		' Converts the negative LOGFONT height back to points and rounds down to a multiple of
 		' 0.5. For example, -19 at 96 dpi gives 14.25, which becomes 14.
 		Dim fh As Double = -(m_logfont.lfHeight * 72 / v_screenres)

@@ -228,7 +228,7 @@ Public Class TabTabCtl
         cboFontFace.Text = m_tabctl.m_logfont.lfFaceName
 
         ' DPI is read from the screen, so the point size shown depends on the current display.
-        Dim pxy As Integer = Graphics.FromHwnd(IntPtr.Zero).DpiY
+        Dim pxy As Integer = Graphics.FromImage(New Bitmap(1, 1)).DpiY
 
         ' A negative lfHeight is the character height in pixels. For example, -16 at 96 DPI gives
         ' 16 * 72 / 96 = 12 points.
@@ -850,7 +850,7 @@ Public Class TabTabCtl
         If Not m_blnInitDone = True Then Exit Sub
 
         ' DPI is read again on each change, so the height matches the current screen.
-        Dim pxy As Integer = Graphics.FromHwnd(IntPtr.Zero).DpiY
+        Dim pxy As Integer = Graphics.FromImage(New Bitmap(1, 1)).DpiY
 
         m_kernel.PushUndoModifyObject(m_objwrp, False)
 

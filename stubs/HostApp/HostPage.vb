@@ -64,6 +64,7 @@ Public Class HostPage
         wrp.w = w
         wrp.h = h
         InitPropertyClass(obj)
+        obj.OnActivated()
         Return obj
     End Function
 
@@ -114,6 +115,7 @@ Public Class HostPage
             While line.Trim() <> "}" AndAlso fio.LoadStringW(line)
             End While
             InitPropertyClass(obj)
+            obj.OnActivated()
         End While
         fio.Close()
     End Sub
@@ -150,7 +152,8 @@ Public Class HostPage
             Dim tabs As Integer = 1
             obj.ExportHTMLLayoutObjectPre(html, "", "", wrp.TextToolTip, id, tabs)
             obj.ExportHTMLLayoutObjectNext(html, "", tabs)
-            obj.ExportToDHTML(js, id, "'" & id & "'," & wrp.x & "," & wrp.y & "," & wrp.w & "," & wrp.h & ",'" & wrp.TextToolTip & "'," & -CInt(wrp.IsInitialyVisible))
+            ' Base parameters: id, box, tooltip, visibility, then the position on the page and the z-index.
+            obj.ExportToDHTML(js, id, "'" & id & "'," & wrp.x & "," & wrp.y & "," & wrp.w & "," & wrp.h & ",'" & wrp.TextToolTip & "'," & -CInt(wrp.IsInitialyVisible) & "," & wrp.XRelativeToPage & "," & wrp.YRelativeToPage & "," & z)
             obj.ExportDHTMLOtherScriptNext(html, z, js)
             z += 1
         Next

@@ -122,9 +122,10 @@ Public Class MainForm
             Dim general As Object = New RalreRel.LMTabGeneral
             general.SetKernel(m_page.Kernel)
             AddHostTab("Options", general, AddressOf obj.SetTabOptions)
-            AddHostTab("Position", New RalreRel.LMTabPosition, AddressOf obj.SetTabPosition)
+            AddHostTab("Link", New HostTab, Sub(t) If obj.GetTabLink(t) IsNot Nothing Then t.Visible = True)
             AddHostTab("Actions", New HostTab, AddressOf obj.SetTabActions)
             AddHostTab("Roll-over", New HostTab, AddressOf obj.SetTabRollOver)
+            AddHostTab("Position", New RalreRel.LMTabPosition, AddressOf obj.SetTabPosition)
             m_page.InitPropertyClass(obj)
             m_grid.SelectedObject = obj.GetPropertyClass()
             obj.OnActivated()

@@ -1,0 +1,50 @@
+Imports QuaroRo
+
+Public Class QuaroRoTests
+
+    <Fact>
+    Public Sub DashedShadowLineRoundTripsAndExports()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "line_" & Guid.NewGuid().ToString("N"))
+        Dim page As New HostApp.HostPage(dir)
+        Dim ln As OBJLine = page.Insert("QuaroRo.OBJLine")
+        Dim tp As New TabPage
+        ln.ShowTabElement(tp)
+        CType(tp.Controls(0).Controls("ComboDashStyle"), ComboBox).SelectedIndex = 1
+        CType(tp.Controls(0).Controls("NumBlur"), NumericUpDown).Value = 7
+        Dim props As LinePropertyClass = ln.GetPropertyClass()
+        props.Thickness = 3
+        props.ShadowColor = "ARGB:FF112233"
+        props.Elevation = 4
+        Using b As New Bitmap(400, 100)
+            page.Draw(Graphics.FromImage(b))
+        End Using
+        Dim pag As String = Path.Combine(dir, "p.pag")
+        page.Save(pag)
+
+        Dim page2 As New HostApp.HostPage(dir)
+        page2.Open(pag)
+        Dim ln2 As OBJLine = page2.Objects(0)
+        Assert.Equal({1, 7, 3, 4, 135}, {ln2.m_DashStyle, ln2.m_ShadowBlur, ln2.m_Thickness, ln2.m_Elevation, ln2.m_LightAngle})
+        Assert.Equal("ARGB:FF112233", ln2.m_ShadowColor)
+        ln2.OnActivated()
+        Dim html As String = page2.Export(Path.Combine(dir, "web"))
+        Dim png As String = Directory.GetFiles(Path.Combine(dir, "web"), "*_" & ln2.ObjectName & ".png", SearchOption.AllDirectories).Single()
+        Assert.Contains(Path.GetFileName(png) & "');background-repeat:no-repeat;", File.ReadAllText(Path.ChangeExtension(html, ".css")))
+        Assert.Contains("LMDiv(", File.ReadAllText(Path.ChangeExtension(html, ".js")))
+    End Sub
+
+    <Fact>
+    Public Sub TabEditRegeneratesLine()
+        Dim page As New HostApp.HostPage(Path.Combine(Path.GetTempPath(), "line_" & Guid.NewGuid().ToString("N")))
+        Dim ln As OBJLine = page.Insert("QuaroRo.OBJLine")
+        Dim tp As New TabPage
+        ln.ShowTabElement(tp)
+        ln.ReGenerate()
+        Dim before As Bitmap = ln.m_bmpline
+        CType(tp.Controls(0).Controls("NumThickness"), NumericUpDown).Value = 6
+        Assert.Equal(6, ln.m_Thickness)
+        Assert.NotSame(before, ln.m_bmpline)
+        Assert.True(ln.m_bmpline.Height > before.Height)
+    End Sub
+
+End Class
