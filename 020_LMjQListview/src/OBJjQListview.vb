@@ -416,8 +416,8 @@ Public Class OBJjQListview
                 itemstr = "<li" & icon & ">" + itemA + item.m_caption
                 If item.m_bubbleVisible Then
                     itemstr += "<span class=""ui-li-count"""
-                    If m_themeBubbleCategorie <> "None" Then
-                        itemstr += " data-count-theme=""" + m_themeBubbleCategorie + """"
+                    If m_themeBubbleItem <> "None" Then
+                        itemstr += " data-count-theme=""" + m_themeBubbleItem + """"
                     End If
                     itemstr += ">" & item.m_bubbleCount & "</span>"
                 End If
@@ -609,7 +609,7 @@ Public Class OBJjQListview
     ''' Theme letters "b" and "c" stand in for headers and items when their theme is "None".
     ''' </summary>
     Public Function GetDrawParam(ByVal item As jQListItem) As CjQueryDrawParameter
-        Dim idx As Integer
+        Dim idx As Integer = m_items.IndexOf(item)
         Dim param As New CjQueryDrawParameter
         param.m_label = item.m_caption
         param.m_data_icon = item.m_data_icon
@@ -674,7 +674,7 @@ Public Class OBJjQListview
         End If
     End Sub
 
-    Public Sub GetKernel(ByVal kern As CLMKernel)
+    Public Sub GetKernel(ByRef kern As CLMKernel)
         m_objectwrp.GetKernel(kern)
     End Sub
 

@@ -63,6 +63,7 @@ Public Class TabjQListview
     End Sub
     Private Sub RedrawObject()
         m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+        m_jQListview.ReLoadInBrowser()
     End Sub
 
 

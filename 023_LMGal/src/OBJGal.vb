@@ -151,8 +151,8 @@ Partial Public Class OBJGal
                 If v = "NULL" Then v = "" 'code for empty filename.
                 Dim dllid As String = v
                 gi.effectid = m_kernel.DllId2EffectId(dllid, effectid)
-                m_images.Add(gi)
             End If
+            m_images.Add(gi)
         Next i
         ' Must run after the list is complete: it copies images into the photos folder and
         ' rebuilds missing thumbnails.
@@ -223,9 +223,9 @@ Partial Public Class OBJGal
         Dim w As Integer
         Dim pen As New Pen(Color.Black)
         pen.DashStyle = Drawing2D.DashStyle.Dot
-        If ShowFriseThumbnail Then graf.DrawLine(pen, m_rectSlideFrise.Left, m_rectSlideFrise.Top, m_rectSlideFrise.Width, m_rectSlideFrise.Top)
+        If ShowFriseThumbnail Then graf.DrawLine(pen, m_rectSlideFrise.Left, m_rectSlideFrise.Top, m_rectSlideFrise.Right, m_rectSlideFrise.Top)
 
-        If ShowDescription Then graf.DrawLine(pen, m_rectSlideDesc.Left, m_rectSlideDesc.Top, m_rectSlideDesc.Width, m_rectSlideDesc.Top)
+        If ShowDescription Then graf.DrawLine(pen, m_rectSlideDesc.Left, m_rectSlideDesc.Top, m_rectSlideDesc.Right, m_rectSlideDesc.Top)
 
         ' 4:3 box, so 500 wide gives 375.
         Dim freeheight As Double = wi * 0.75    '4:3 ratio
@@ -258,7 +258,7 @@ Partial Public Class OBJGal
 
             Dim r As New Rectangle
             bmp.GetBmpBestFitRect(m_rectSlide.Width, m_rectSlide.Height, r)
-            bmp.Draw(graf, r.X, r.Y, r.Width, r.Height)
+            bmp.Draw(graf, m_rectSlide.X + r.X, m_rectSlide.Y + r.Y, r.Width, r.Height)
         End If
 
         w = 250
@@ -341,7 +341,7 @@ Partial Public Class OBJGal
             Dim fontMP As New Font("Arial", 14, FontStyle.Regular, GraphicsUnit.Pixel)
             Dim s As String = m_ResMan.GetString("RES_MULTIPAGE_CONTROLS")
             Dim sout As SizeF = graf.MeasureString(s, fontMP)
-            TextRenderer.DrawText(graf, s, fontMP, New Point(CInt(xi + (wi / 2) - (sout.Width / 2)), yi + hi - GetControlHeight(False) + 5), Color.Black)
+            TextRenderer.DrawText(graf, s, fontMP, New Point(CInt(xi + (wi / 2) - (sout.Width / 2)), yi + hi - GetControlHeight(True) + 5), Color.Black)
         End If
     End Sub
     Public Sub DrawClipRectangle(ByVal graf As Graphics, ByVal xi As Integer, ByVal yi As Integer, ByVal wi As Integer, ByVal hi As Integer)
@@ -603,7 +603,7 @@ Partial Public Class OBJGal
             ' A missing thumbnail is regenerated from the web image at 100x75.
             If File.Exists(gi.webfilename) And Not File.Exists(gi.thumbfilename) Then
                 Dim bmp As New LMUtilRes9.CBmp(gi.webfilename)
-                If Not bmp.Active Then Exit For
+                If Not bmp.Active Then Continue For
                 ProcessImage(bmp, gi.thumbfilename, 100, 75)
             End If
         Next i
@@ -678,7 +678,7 @@ Partial Public Class OBJGal
             ' Appends _1, _2, ... until the name is free, so an existing photo is never
             ' overwritten here.
             Do While File.Exists(testname)
-                testname = photofolder & realnameOrig & "_" & CStr(cnt) & ".jpg"
+                testname = photofolder & realnameOrig & "_" & CStr(cnt) & Path.GetExtension(imgfilename)
                 cnt += 1
             Loop
             imgfilename = testname
