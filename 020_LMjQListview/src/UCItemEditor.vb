@@ -79,9 +79,9 @@ Public Class UCItemEditor
             Dim param As CjQueryDrawParameter = m_jQListview.GetDrawParam(child.m_jQListItem)
             m_jQListview.CalculateElementSize(child.m_jQListItem, param, w, h)
             child.m_rect = New Rectangle(4, y, Me.Width - 8, h)
-            y += h
             m_rows.Add(child)
             RefreshTree(child)
+            y = m_rows(m_rows.Count - 1).m_rect.Bottom
         Next
         If mis Is MIstruct.root Then
             Me.Height = Math.Max(y + 6, m_panel.ClientSize.Height)

@@ -229,13 +229,14 @@ Public Class UCImageList
             ind = .Index
             liNew = .Index - 1
             If liNew < 0 Then Exit Sub
-            ' The same ListViewItem is moved; gal moves the image from its old index afterwards.
+            ' The same ListViewItem is moved; gal moves the image first, so the selection
+            ' events of the move write back to the right index.
+            RaiseEvent GalWillChange()
+            gal.MoveUp(ind)
             .Remove()
             ListView1.Items.Insert(liNew, li)
             .Focused = True
 
-            RaiseEvent GalWillChange()
-            gal.MoveUp(ind)
             CheckControlContext()
             RaiseEvent ContentsChanged()
         End With
@@ -253,11 +254,11 @@ Public Class UCImageList
             index = .Index
             liNew = .Index + 1
             If liNew > ListView1.Items.Count - 1 Then Exit Sub
+            RaiseEvent GalWillChange()
+            gal.MoveDown(index)
             .Remove()
             ListView1.Items.Insert(liNew, li)
             .Focused = True
-            RaiseEvent GalWillChange()
-            gal.MoveDown(index)
             CheckControlContext()
             RaiseEvent ContentsChanged()
         End With

@@ -19,8 +19,8 @@ Public Module Program
         Dim page As New HostPage(project)
         If pageFile <> "" Then page.Open(pageFile)
         If exportDir <> "" Or saveFile <> "" Then
-            If exportDir <> "" Then Console.WriteLine(page.Export(exportDir))
             If saveFile <> "" Then page.Save(saveFile)
+            If exportDir <> "" Then Console.WriteLine(page.Export(exportDir))
             Return 0
         End If
         HostingService.BridgeService.Start()

@@ -23,7 +23,7 @@ Namespace WebKit
             Dim rows As Integer = 0
             Dim i As Integer = html.IndexOf("<li", StringComparison.OrdinalIgnoreCase)
             While i >= 0
-                rows += 1
+                If String.Compare(html, i, "<link", 0, 5, True) <> 0 Then rows += 1
                 i = html.IndexOf("<li", i + 3, StringComparison.OrdinalIgnoreCase)
             End While
             RaiseEvent OnPageHeightChanged(rows * ROW_HEIGHT + PAGE_PADDING)
