@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>
 ''' Picks a button design from the library folder (Lib\Buttons beside the program). Each *.btn file
 ''' there is one design: its description on the first line, then "Raise|Press|Over file" lines,

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 <Collection("Forms")>
 Public Class DialogsTests
 

@@ -1,5 +1,3 @@
-Imports EldaVo
-
 Public Class EldaVoTests
 
     Private Shared Function Find(ByVal root As Control, ByVal name As String) As Object

@@ -1,6 +1,3 @@
-Imports Microsoft.Win32
-Imports GALLETO
-
 <Collection("Forms")>
 Public Class GalletoTests
 

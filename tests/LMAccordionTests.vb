@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports LMAccordion
-
 Public Class LMAccordionTests
 
     Private Shared Function NewAccordion(ByRef page As HostApp.HostPage, ByVal dir As String) As OBJAccordion

@@ -1,8 +1,3 @@
-Imports System.ComponentModel
-Imports System.Drawing.Design
-Imports System.Windows.Forms.Design
-Imports LMBCal
-
 Public Class LMBCalTests
 
     ' The grid's editor service: the dialog is answered with a colour and OK.

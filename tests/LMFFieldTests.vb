@@ -1,8 +1,3 @@
-Imports System.ComponentModel
-Imports System.Drawing.Design
-Imports System.Windows.Forms.Design
-Imports LMFField
-
 Public Class LMFFieldTests
 
     ' The grid's editor service: UCItems is answered with two entries, the second checked, and OK.

@@ -1,5 +1,3 @@
-Imports LMGal
-
 Public Class LMGalTests
 
     ' A gallery of red a.png, green b.png, blue c.png (200x150), added as the image list adds them.

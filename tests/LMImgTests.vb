@@ -1,5 +1,3 @@
-Imports LMImg
-
 Public Class LMImgTests
 
     Private Function NewPage(ByRef dir As String) As HostApp.HostPage

@@ -1,5 +1,3 @@
-Imports LMPopup
-
 <Collection("Forms")>
 Public Class LMPopupTests
 

@@ -1,5 +1,3 @@
-Imports LMSnd
-
 Public Class LMSndTests
 
     Private Function NewDir() As String

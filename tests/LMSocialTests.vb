@@ -1,5 +1,3 @@
-Imports LMSocial
-
 Public Class LMSocialTests
 
     Private Shared Function Ctl(Of T As Control)(ByVal parent As Control, ByVal name As String) As T

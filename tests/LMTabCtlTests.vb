@@ -1,5 +1,3 @@
-Imports LMTabCtl
-
 <Collection("Forms")>
 Public Class LMTabCtlTests
 

@@ -1,5 +1,3 @@
-Imports LMUtilRes9
-
 Public Class LMUtilRes9Tests
 
     ' A grey shading image (c) through one full mask coloured with palette colour Color9 (CC3333), as OBJBut does.

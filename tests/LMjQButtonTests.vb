@@ -1,5 +1,3 @@
-Imports LMjQButton
-
 Public Class LMjQButtonTests
 
     <Fact>

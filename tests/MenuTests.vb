@@ -1,9 +1,3 @@
-Imports System.ComponentModel
-Imports System.Windows.Forms.Design
-Imports LMHypKernelWrp9
-Imports LMHypMenuWRP9
-Imports LMWebCreatorMenuRes9
-
 <Collection("Forms")>
 Public Class MenuTests
 

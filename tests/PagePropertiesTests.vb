@@ -1,6 +1,3 @@
-Imports System.ComponentModel
-Imports LMHypKernelWrp9
-
 Public Class PagePropertiesTests
 
     Private Shared Function PageProps(ByRef kernel As CLMKernel, Optional mobile As Boolean = False) As LMWebCreatorPageRes9.NETComClass

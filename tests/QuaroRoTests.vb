@@ -1,5 +1,3 @@
-Imports QuaroRo
-
 Public Class QuaroRoTests
 
     <Fact>

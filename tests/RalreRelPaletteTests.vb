@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 Public Class RalreRelPaletteTests
 
     ' The palette panel's grid (CPalette, as UCPalette binds it) writes an edited colour to the kernel's palette.

@@ -1,7 +1,3 @@
-Imports System.ComponentModel
-Imports LMHypKernelWrp9
-Imports RalreRel
-
 Public Class RalreRelTests
 
     ' The element's property object as the host joins it: SetObjectBase, then Init(kernel, grid).

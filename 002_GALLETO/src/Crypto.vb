@@ -1,6 +1,3 @@
-Imports System.Security.Cryptography
-Imports System.Text
-
 Public Class Crypto
 
     Public Enum Providers

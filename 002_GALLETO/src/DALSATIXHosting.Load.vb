@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 Partial Public Class DALSATIXHosting
 
     Public Sub Load()

@@ -1,5 +1,3 @@
-Imports System.IO
-
 'managed equivalents of kernel32's Get/WritePrivateProfileString
 Friend Module ProfileString
 

@@ -1,5 +1,3 @@
-Imports LMHypKernelWrp9
-
 ''' <summary>
 ''' Player of a sound object: its control bar image (whose height is the object's height), its
 ''' drawing in the page and its HTML export. Each subclass writes the markup of one player.

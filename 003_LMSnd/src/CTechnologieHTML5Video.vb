@@ -1,5 +1,3 @@
-Imports LMHypKernelWrp9
-
 ''' <summary>
 ''' HTML5: an audio element with the browser's own controls.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports LMHypKernelWrp9
-
 ''' <summary>
 ''' QuickTime: the ActiveX object with an embed for the browser plug-in. Without context menu the
 ''' player runs in kiosk mode.

@@ -1,5 +1,3 @@
-Imports LMHypKernelWrp9
-
 ''' <summary>
 ''' Flash player: an object running the site's player movie, which reads its options from
 ''' flashvars.

@@ -1,5 +1,3 @@
-Imports LMHypKernelWrp9
-
 ''' <summary>
 ''' Windows Media Player: the ActiveX object with an embed for the browser plug-in.
 ''' </summary>

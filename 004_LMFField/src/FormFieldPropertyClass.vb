@@ -1,9 +1,3 @@
-Imports LMHypKernelWrp9
-Imports KernelManageObject
-Imports RalreRel
-Imports System.ComponentModel
-Imports System.Drawing.Design
-
 ''' <summary>
 ''' Property grid object of a form field: the base options plus the list values, edited with
 ''' UCItems.

@@ -1,6 +1,3 @@
-Imports LMHypKernelWrp9
-Imports RalreRel
-
 ''' <summary>
 ''' Dialog for one list entry: its value and optional associated value.
 ''' </summary>

@@ -1,9 +1,3 @@
-Imports LMHypKernelWrp9
-Imports KernelManageObject
-Imports System.ComponentModel
-Imports System.Drawing.Design
-Imports System.Windows.Forms.Design
-
 ''' <summary>
 ''' Page object for one HTML form field (text, password, multi-line text, list box, combo box,
 ''' button, check box, radio button or hidden). Fields name their owner form; the first field of

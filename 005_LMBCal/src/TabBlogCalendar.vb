@@ -1,6 +1,3 @@
-Imports LMHypKernelWrp9
-Imports RalreRel
-
 ''' <summary>
 ''' Tab of a blog calendar: blog name and the four palette colours. Every edit pushes an undo
 ''' entry before it writes the object and then tells the kernel.

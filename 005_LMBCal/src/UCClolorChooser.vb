@@ -1,7 +1,3 @@
-Imports System.Windows.Forms.Design
-Imports LMHypKernelWrp9
-Imports RalreRel
-
 ''' <summary>
 ''' Colour dialog of the blog calendar's grid editors: one palette colour combo, OK and Cancel.
 ''' The caller reads UcLibColorCombo1.Couleur when DialogResult is OK.

@@ -1,8 +1,3 @@
-Imports LMHypKernelWrp9
-Imports KernelManageObject
-Imports RalreRel
-Imports System.ComponentModel
-
 ''' <summary>
 ''' Property grid object for the image; AspectRatio (width / height) is read-only while the image
 ''' keeps its proportions (see ObjectPropertyDescriptor).

@@ -1,9 +1,3 @@
-Imports KernelManageObject
-Imports LMHypKernelWrp9
-Imports LMUtilRes9
-Imports RalreRel
-Imports System.Drawing.Drawing2D
-
 ''' <summary>
 ''' Accordion page object: a stack of section headers, each opening one page of the site.
 ''' m_code is written by TabAccordion: count, names, pages, h, w, font string, then

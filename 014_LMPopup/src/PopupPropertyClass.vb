@@ -1,6 +1,3 @@
-Imports System.ComponentModel
-Imports RalreRel
-
 ''' <summary>
 ''' Property-panel view of one popup. The effects are listed by their localised names and stored
 ''' under their jQuery names.

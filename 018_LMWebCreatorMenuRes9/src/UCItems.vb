@@ -1,6 +1,3 @@
-Imports LMHypKernelWrp9
-Imports LMHypMenuWRP9
-
 ''' <summary>
 ''' User control editing the items of a menu: add, delete, rename, move and indent them. The rows
 ''' show the normal or the rollover captions, indented by level; the selected items are edited in

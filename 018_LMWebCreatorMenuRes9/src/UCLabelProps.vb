@@ -1,7 +1,3 @@
-Imports LMHypKernelWrp9
-Imports LMHypMenuWRP9
-Imports RalreRel
-
 ''' <summary>
 ''' User control editing the label part of a CLMMenuProps: font and text colour, text position and
 ''' the engraved, flat or embossed text style.

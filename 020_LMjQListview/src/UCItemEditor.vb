@@ -1,6 +1,3 @@
-Imports LMHypKernelWrp9
-Imports RalreRel
-
 ''' <summary>
 ''' Row editor of the list view: categories hold their items in a tree under MIstruct.root, drawn
 ''' as jQuery Mobile rows. Every change is written back to the list view's m_items.

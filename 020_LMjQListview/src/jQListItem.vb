@@ -1,5 +1,3 @@
-Imports LMHypKernelWrp9
-
 ''' <summary>
 ''' One row of the list view: a category (divider) or an item with its bubble, icon and links.
 ''' </summary>

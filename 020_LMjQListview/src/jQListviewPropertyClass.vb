@@ -1,7 +1,3 @@
-Imports LMHypKernelWrp9
-Imports KernelManageObject
-Imports RalreRel
-
 ''' <summary>
 ''' Property grid object for the list view; its items and settings are edited in TabjQListview.
 ''' </summary>

@@ -1,7 +1,3 @@
-Imports LMHypKernelWrp9
-Imports KernelManageObject
-Imports RalreRel
-
 ''' <summary>
 ''' Property grid object for the jQuery Mobile button; its own settings are edited in TabjQButton.
 ''' </summary>

@@ -1,8 +1,3 @@
-Imports LMHypKernelWrp9
-Imports KernelManageObject
-Imports RalreRel
-Imports System.ComponentModel
-
 ''' <summary>
 ''' Property grid object for the line; each setter pushes an undo step, then regenerates the line.
 ''' </summary>

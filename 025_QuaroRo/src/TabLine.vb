@@ -1,6 +1,3 @@
-Imports RalreRel
-Imports LMHypKernelWrp9
-
 ''' <summary>
 ''' Settings panel for one line object. Each change pushes an undo step, then regenerates the line.
 ''' </summary>

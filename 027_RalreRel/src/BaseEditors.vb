@@ -1,7 +1,3 @@
-Imports System.ComponentModel
-Imports System.Drawing.Design
-Imports System.Windows.Forms.Design
-
 ''' <summary>
 ''' Colour "r,g,b" of the selected objects, chosen with Util.ChooseColor; the subclass gives the
 ''' kernel, the owner form and writes the result.

@@ -1,8 +1,3 @@
-Imports System.ComponentModel
-Imports System.Drawing.Design
-Imports System.Windows.Forms.Design
-Imports LMHypKernelWrp9
-
 ''' <summary>
 ''' One link branch of a page element, with what the link editor needs to open FormBranch.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 ''' <summary>
 ''' Grid object of the palette panel: one property a kernel mask colour, shown by its name. A
 ''' colour set in the grid is written to the kernel (with undo), the objects are regenerated and

@@ -1,6 +1,3 @@
-Imports System.ComponentModel
-Imports System.Drawing.Design
-
 ''' <summary>
 ''' One palette colour as the palette grid shows it: its slot (ColorIndex, 0 to 9 preset, from 10
 ''' custom), name and colour. The grid edits it with the application's colour dialog.

@@ -1,5 +1,3 @@
-Imports LMHypKernelWrp9
-
 ''' <summary>
 ''' The application's image file-open dialog.
 ''' </summary>

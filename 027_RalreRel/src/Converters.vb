@@ -1,7 +1,3 @@
-Imports System.ComponentModel
-Imports System.Globalization
-Imports System.Resources
-
 ''' <summary>
 ''' Yes/No texts of RalreRel.strings for a Boolean.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Resources
-
 ''' <summary>
 ''' Describes a property whose value is an index into m_enumlist: enumstring gives the name of
 ''' an index, outList the names left out of the choice for the current value (none here).

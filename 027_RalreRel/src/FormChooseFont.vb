@@ -1,5 +1,3 @@
-Imports LMUtilRes9
-
 ''' <summary>
 ''' Font and colour dialog on a CLogFont string (fontcolorStr): face, height in pixels, bold,
 ''' italic, underline and colour. ChooseFontStr writes the string back on OK.

@@ -1,6 +1,3 @@
-Imports System.ComponentModel
-Imports System.Resources
-
 ''' <summary>
 ''' Category whose text is the resource string of its key: from the given type's resources
 ''' when one is given, else (or when that has no such key) from RalreRel.strings.

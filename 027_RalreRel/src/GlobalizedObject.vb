@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 ''' <summary>
 ''' Base of the property-grid objects. The grid reads the properties through
 ''' DerivedClassGetProperties, so a subclass decides which descriptors it shows.

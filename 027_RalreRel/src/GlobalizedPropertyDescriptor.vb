@@ -1,7 +1,3 @@
-Imports System.ComponentModel
-Imports System.Resources
-Imports LMHypKernelWrp9
-
 ''' <summary>
 ''' Wraps the reflected descriptor of a grid property: values go through it unchanged, the
 ''' display name is the resource string keyed by the property name (the component's own

@@ -1,9 +1,3 @@
-Imports System.ComponentModel
-Imports System.Drawing.Design
-Imports System.Windows.Forms.Design
-Imports LMHypKernelWrp9
-Imports LMScriptParserPrj9
-
 ''' <summary>
 ''' Tooltip text of the selected elements, edited in UCStringEditor next to the grid.
 ''' </summary>

@@ -1,6 +1,3 @@
-Imports System.Windows.Forms.Design
-Imports LMScriptParserPrj9
-
 ''' <summary>
 ''' Drop-down editor of the script actions of an object's events, one action a line. The handler of
 ''' event E is the script function "object" &amp; itemName &amp; "_" &amp; E; SaveToObject writes them all back.

@@ -1,5 +1,3 @@
-Imports System.Windows.Forms.Design
-
 ''' <summary>
 ''' Drop-down list of the page's objects; the ticked ones are the rollover targets.
 ''' </summary>

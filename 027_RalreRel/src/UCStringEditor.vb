@@ -1,5 +1,3 @@
-Imports System.Windows.Forms.Design
-
 ''' <summary>
 ''' Drop-down text editor of the property grid (tool tips, code): OK and Cancel close the drop-down.
 ''' </summary>

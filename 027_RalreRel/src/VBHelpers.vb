@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Text.RegularExpressions
-Imports LMHypKernelWrp9
-
 ''' <summary>
 ''' Helpers shared by the parts: control setup, object names, export files.
 ''' </summary>

@@ -1,5 +1,4 @@
 ' Stand-in for the host kernel's page-file and export stream KernFileIO (not part of the project).
-Imports System.IO
 
 Namespace KernFileIO
 

@@ -1,5 +1,4 @@
 ' Stand-in for the host kernel's COM wrapper LMHypKernelWrp9 (not part of the project).
-Imports System.IO
 
 Namespace LMHypKernelWrp9
 

@@ -1,5 +1,4 @@
 ' Stand-in for the host's page-object base class KernelManageObject (not part of the project).
-Imports System.IO
 
 Namespace KernelManageObject
 

@@ -1,5 +1,4 @@
 ' Stand-in for the host kernel's page wrapper LMHypPageWRP9 (not part of the project).
-Imports System.IO
 
 Namespace LMHypPageWRP9
 

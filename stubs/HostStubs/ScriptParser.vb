@@ -1,6 +1,5 @@
 ' Stand-in for the host's page-script parser LMScriptParserPrj9 (not part of the project).
 ' A script holds functions "function <name>() {" ... "}", one action per body line.
-Imports System.Text.RegularExpressions
 
 Namespace LMScriptParserPrj9
 

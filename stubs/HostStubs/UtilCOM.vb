@@ -1,6 +1,4 @@
 ' Stand-in for the host's utility COM library LMUtilCOM9 (not part of the project).
-Imports System.IO
-Imports System.Text.RegularExpressions
 
 Namespace LMUtilCOM9
 

@@ -1,10 +1,5 @@
 ' Stand-in for the vendor's web service (the bridge.* addresses of GALLETO): web sites of customer accounts and
 ' trial hosting. A plain HTTP listener on this machine; the program's default proxy setting sends the calls to it.
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text
-Imports System.Threading
 
 Public Class BridgeService
 
