@@ -29,13 +29,14 @@ Public Class MainForm
         m_page.Kernel.PagePanel = m_canvas
         Text = "Host stand-in - " & m_page.Kernel.ScnPath
         Size = New Size(1200, 800)
-        Dim split As New SplitContainer With {.Dock = DockStyle.Fill, .SplitterDistance = 700}
+        Dim split As New SplitContainer With {.Dock = DockStyle.Fill}
         Dim right As New SplitContainer With {.Dock = DockStyle.Fill, .Orientation = Orientation.Horizontal}
         split.Panel1.Controls.Add(m_canvas)
         right.Panel1.Controls.Add(m_tabs)
         right.Panel2.Controls.Add(m_grid)
         split.Panel2.Controls.Add(right)
         Controls.Add(split)
+        split.SplitterDistance = 700
         Dim menu As New MenuStrip
         Dim mFile As New ToolStripMenuItem("&File")
         mFile.DropDownItems.Add("&Open page...", Nothing, AddressOf OpenPage)
