@@ -75,6 +75,23 @@ Public Class EldaVoTests
     End Sub
 
     <Fact>
+    Public Sub DoubleClickEditsCaptionOnPage()
+        Dim page As New HostApp.HostPage(Path.Combine(Path.GetTempPath(), "but_" & Guid.NewGuid().ToString("N")))
+        Dim bt As OBJBut = page.Insert("EldaVo.OBJBut")
+        page.Kernel.PagePanel = New Panel
+        Using frm As New Form
+            frm.Controls.Add(page.Kernel.PagePanel)
+            frm.Show()
+            page.WrapperOf(bt).IsSelected = True
+            bt.DoubleClick(5, 5)
+            page.Kernel.PagePanel.Controls(0).Text = "Go"
+            page.Kernel.PagePanel.Focus()
+            bt.UnSelected()
+        End Using
+        Assert.Equal({"Go", "0"}, {bt.m_labelup.text, CStr(page.Kernel.PagePanel.Controls.Count)})
+    End Sub
+
+    <Fact>
     Public Sub OlderPageColoursAndFlagsAreRead()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "but_" & Guid.NewGuid().ToString("N"))
         Dim page As New HostApp.HostPage(dir)

@@ -5,9 +5,9 @@ Public Class GalletoTests
     Private Shared m_service As HostingService.BridgeService
 
     Public Sub New()
-        'the program's proxy setting sends the bridge addresses to the service stand-in
+        'a proxy setting like the program's sends the bridge addresses to the service stand-in (another port than a running program's)
         If m_service Is Nothing Then
-            Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:18731")
+            Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:18732")
             m_service = HostingService.BridgeService.Start()
         End If
     End Sub

@@ -28,6 +28,9 @@ Public Class LMAccordionTests
         page2.Open(Path.Combine(dir, "p.pag"))
         Dim acc2 As OBJAccordion = page2.Objects(0)
         Assert.Equal(acc.m_code, acc2.m_code)
+        Dim c As OBJAccordion = page.Insert("LMAccordion.OBJAccordion")
+        c.CopyFrom(acc2)
+        Assert.Equal(acc.m_code, c.m_code)
         Dim html As String = page2.Export(Path.Combine(dir, "web"))
         Dim id As String = acc2.ObjectName
         Dim text As String = File.ReadAllText(html)

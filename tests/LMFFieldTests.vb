@@ -77,12 +77,14 @@ Public Class LMFFieldTests
                     CType(t.Controls("PanelCheckField").Controls("CheckBoxCheck"), CheckBox).Checked = True
             End Select
         Next
+        Dim pw As OBJFField = page.Insert("LMFField.OBJFField")
+        CType(Tab(pw).Controls("PanelTextField").Controls("RadioTextPassword"), RadioButton).Checked = True
         Dim pag As String = Path.Combine(dir, "p.pag")
         page.Save(pag)
 
         Dim page2 As New HostApp.HostPage(dir)
         page2.Open(pag)
-        For i As Integer = 0 To 6
+        For i As Integer = 0 To 7
             Assert.Equal(Sig(page.Objects(i)), Sig(page2.Objects(i)))
         Next
         Dim html As String = File.ReadAllText(page2.Export(Path.Combine(dir, "web")))
@@ -91,7 +93,9 @@ Public Class LMFFieldTests
         Assert.Contains("multiple=""multiple""", html)
         Assert.Contains("<option value=""r"">Red</option>", html)
         Assert.Contains("<option selected=""selected"">Blue</option>", html)
+        Assert.Contains("<select id=""Field3Field""", html)
         Assert.Contains("<input type=""reset"" id=""Field4Field""", html)
+        Assert.Contains("<input type=""password"" id=""Field8Field""", html)
         Assert.Contains("<input type=""checkbox"" id=""Field5Field"" name=""vField5"" form=""form1"" checked=""checked"" value=""v4""", html)
         Assert.Contains("<input type=""radio"" id=""Field6Field""", html)
         Assert.Contains("<input type=""hidden"" id=""Field7Field""", html)

@@ -54,6 +54,9 @@ Public Class LMPopupTests
         Assert.Equal(Path.GetFullPath(other), Path.GetFullPath(p1.m_src.Replace("\", "/")))
         Assert.Equal({True, False}, {p1.m_modal, p2.m_modal})
         Assert.Equal({"fade", "", "OBJ:Text1", "explode"}, {p1.m_EffectOpen, p1.m_EffectClose, p2.m_src, p2.m_EffectClose})
+        Dim c As OBJPopup = page.Insert("LMPopup.OBJPopup")
+        c.CopyFrom(p2)
+        Assert.Equal({"OBJ:Text1", "explode"}, {c.m_src, c.m_EffectClose})
 
         Dim html As String = File.ReadAllText(page2.Export(Path.Combine(dir, "web")))
         Dim js As String = File.ReadAllText(Path.Combine(dir, "web", "index.js"))

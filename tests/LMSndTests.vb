@@ -17,6 +17,7 @@ Public Class LMSndTests
         CType(tp.Controls(0).Controls("ComboPlayer"), ComboBox).SelectedIndex = OBJSnd.TechoQuicktime
         CType(tp.Controls(0).Controls("CheckLoop"), CheckBox).Checked = True
         CType(tp.Controls(0).Controls("CheckAutostart"), CheckBox).Checked = False
+        CType(tp.Controls(0).Controls("CheckContextMenu"), CheckBox).Checked = False
         Assert.Equal(snd.m_technologieObject.m_bmpCB1.Height, page.WrapperOf(snd).h)
         Using b As New Bitmap(400, 100)
             page.Draw(Graphics.FromImage(b))
@@ -27,7 +28,7 @@ Public Class LMSndTests
         Dim page2 As New HostApp.HostPage(dir)
         page2.Open(pag)
         Dim snd2 As OBJSnd = page2.Objects(0)
-        Assert.Equal({OBJSnd.TechoQuicktime, 1, 0}, {snd2.m_technologieflag, -CInt(snd2.m_loop), -CInt(snd2.m_autostart)})
+        Assert.Equal({OBJSnd.TechoQuicktime, 1, 0, 0}, {snd2.m_technologieflag, -CInt(snd2.m_loop), -CInt(snd2.m_autostart), -CInt(snd2.m_contextmenu)})
         Assert.Equal(Path.GetFullPath(mp3), Path.GetFullPath(snd2.m_filename.Replace("\", "/")))
 
         Dim marks() As String = {"application/x-shockwave-flash", "application/x-ms-wmp", "video/quicktime", "<audio"}

@@ -29,7 +29,10 @@ Public Class LMSocialTests
         Dim page2 As New HostApp.HostPage(dir)
         page2.Open(pag)
         Dim soc2 As OBJSocial = page2.Objects(0)
+        Dim c As OBJSocial = page.Insert("LMSocial.OBJSocial")
+        c.CopyFrom(soc2)
         Assert.Equal({"tw", "fb", "re"}, soc2.m_socorder.ToArray())
+        Assert.Equal({"tw", "fb", "re"}, c.m_socorder.ToArray())
         Assert.False(soc2.m_orientation)
         Assert.Equal({"2", "2"}, {soc2.m_displayBox(3), soc2.m_displayBox(5)})
 

@@ -37,8 +37,13 @@ Public Class LMTabCtlTests
     Public Sub EditSaveReopenKeepsTabsAndSettings()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "tabctl_" & Guid.NewGuid().ToString("N"))
         Dim face As String = ""
-        Dim t As OBJTabCtl = Reopened(dir, face).Objects(0)
-        Assert.Equal({"Home", "Our news", "Web"}, t.tabs.Cast(Of CTab).Select(Function(x) x.title))
+        Dim page As HostApp.HostPage = Reopened(dir, face)
+        Dim t As OBJTabCtl = page.Objects(0), c As OBJTabCtl = page.Insert("LMTabCtl.OBJTabCtl")
+        c.CopyFrom(t)
+        For Each x As OBJTabCtl In {t, c}
+            Assert.Equal({"Home", "Our news", "Web"}, x.tabs.Cast(Of CTab).Select(Function(y) y.title))
+        Next
+        Assert.NotSame(t.tabs(0), c.tabs(0))
         Assert.Equal(Path.Combine(dir, "news.pag"), Path.GetFullPath(CType(t.tabs(1), CTab).url.Replace("\", "/")))
         Assert.Equal("http://example.com/x.html", CType(t.tabs(2), CTab).url)
         Assert.Equal({2, 0, 700}, {t.m_butAlign, t.m_butSizing, t.m_logfont.lfWeight})

@@ -1,6 +1,6 @@
 Public Class LMUtilRes9Tests
 
-    ' A grey shading image (c) through one full mask coloured with palette colour Color9 (CC3333), as OBJBut does.
+    ' A grey shading image (c) through one mask coloured with palette colour GlobalSelect (E07020), as OBJBut does.
     Private Shared Function Colour(c As Integer, mask As String) As Color
         Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(dir)
@@ -14,7 +14,7 @@ Public Class LMUtilRes9Tests
         Dim kernel As New LMHypKernelWrp9.CLMKernel(dir)
         Dim m As New CMask
         m.filename = mask
-        m.maskcolor.name = "Color9"
+        m.maskcolor.name = "GlobalSelect"
         Dim t As Double, r, g, bl, a As Integer
         kernel.FindColorInPalette(m.maskcolor.name, t, r, g, bl, a)
         m.maskcolor.transparence = t : m.maskcolor.r = r : m.maskcolor.g = g : m.maskcolor.b = bl
@@ -26,12 +26,8 @@ Public Class LMUtilRes9Tests
 
     <Fact>
     Public Sub ApplyMaskColorColoursGreyWithPaletteColour()
-        ' Dark shading scales the colour by c/127.
-        Assert.Equal(Color.FromArgb(255, 103, 26, 26), Colour(64, "Value:255"))
-    End Sub
-
-    <Fact>
-    Public Sub ApplyMaskColorLightShadingWithoutMaskIsHalfWhite()
+        ' Dark shading scales the colour by c/127 under a half mask; light shading without mask is half white.
+        Assert.Equal(Color.FromArgb(191, 76, 38, 11), Colour(64, "Value:128"))
         Assert.Equal(Color.FromArgb(129, 255, 255, 255), Colour(191, "Value:0"))
     End Sub
 

@@ -86,6 +86,9 @@ Public Class MenuTests
         frm.Show()
         Press(frm, "butAdd")
         Press(frm, "butIndent")
+        Press(frm, "butRename")
+        Ctl(frm, "txtCaption").Text = "News"
+        Ctl(frm, "lstItems").Select()
         Press(frm, "butAdd")
         Press(frm, "butUp")
         Dim seen As New List(Of String)
@@ -97,27 +100,30 @@ Public Class MenuTests
         menu.GetMenuItem(1, item)
         Assert.Equal(Texts("RES_DELETE_ITEMS_CONFIRM"), seen)
         Assert.Equal(2, n)
-        Assert.Equal("Item2", item.LogicalName)
-        Assert.Equal(1, item.Level)
+        Assert.Equal(New Object() {"Item2", "News", 1}, {item.LogicalName, item.CaptionNormal, item.Level})
         frm.Close()
     End Sub
 
-    ' The items dialog of the menu grid: an item is added, then the dialog is closed with button.
-    Private Shared Function EditItems(nc As NETComClass, button As String) As Integer
+    ' Opens dialog T with open, adds an item (in FormMenu also a rollover look, a position and a template) and closes it with button.
+    Private Shared Function AddItemIn(Of T As Form)(menu As CLMMenu, button As String, open As Action) As Integer
         Dim tm As New Timer With {.Interval = 150}
         AddHandler tm.Tick, Sub()
-                                Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) TypeOf x Is FormItems)
+                                Dim f As Form = Application.OpenForms.OfType(Of T).FirstOrDefault()
                                 If f Is Nothing Then Return
                                 tm.Stop()
                                 Press(f, "butAdd")
+                                If TypeOf f Is FormMenu Then
+                                    CType(Ctl(Ctl(f, "UCLabelPropsMouseOver"), "radEmbossed"), RadioButton).Checked = True
+                                    Ctl(f, "txtPosX").Text = "50"
+                                    Ctl(f, "txtFilename").Text = "menu.mnu"
+                                End If
                                 Press(f, button)
                             End Sub
         tm.Start()
-        Dim ctx As New Editing With {.Instance = nc}
-        Call New CItemsEditor().EditValue(ctx, ctx, "")
+        open()
         tm.Dispose()
         Dim n As Integer
-        CType(nc.m_object, CLMMenu).GetMenuItemsCount(n)
+        menu.GetMenuItemsCount(n)
         Return n
     End Function
 
@@ -128,9 +134,37 @@ Public Class MenuTests
         Dim nc As New NETComClass
         nc.SetObject(menu)
         nc.Init(kernel, New PropertyGrid)
-        Assert.Equal(1, EditItems(nc, "ButCancel"))
-        Assert.Equal(2, EditItems(nc, "ButOK"))
+        Dim ctx As New Editing With {.Instance = nc}
+        Dim edit As Action = Sub() Call New CItemsEditor().EditValue(ctx, ctx, "")
+        Assert.Equal(1, AddItemIn(Of FormItems)(menu, "ButCancel", edit))
+        Assert.Equal(2, AddItemIn(Of FormItems)(menu, "ButOK", edit))
         Assert.Contains("PushUndoModifyObject True", kernel.Notifications)
+    End Sub
+
+    Private Shared Function OverStyle(menu As CLMMenu) As Integer
+        Dim over As CLMMenuProps = Nothing
+        menu.GetPropsMouseOver(over)
+        Return over.Style
+    End Function
+
+    <Fact>
+    Public Sub TabMenuAndModifyDialogOpenFormMenu()
+        Dim kernel As CLMKernel = Nothing
+        Dim menu As CLMMenu = NewMenu(kernel)
+        Dim tab As New TabMenu(menu)
+        Dim host As New Form
+        host.Controls.Add(tab)
+        host.Show()
+        Dim open As Action = Sub() Press(tab, "butProperties")
+        Assert.Equal(1, AddItemIn(Of FormMenu)(menu, "ButCancel", open))
+        Assert.Equal({1, 0}, {OverStyle(menu), menu.x})
+        Assert.Equal(2, AddItemIn(Of FormMenu)(menu, "ButOk", open))
+        Assert.Equal({2, 50, 200}, {OverStyle(menu), menu.x, menu.w})
+        Assert.Contains("ReflectSizeChange Menu1", kernel.Notifications)
+        Dim ok As Boolean
+        Assert.Equal(3, AddItemIn(Of FormMenu)(menu, "ButOk", Sub() ok = New NETComClass().ModifyDialog(menu, "en-US")))
+        Assert.True(ok)
+        host.Close()
     End Sub
 
     ' Editor service and context of the item grid: the rollover list gets Pic1 ticked instead of Pic2.

@@ -87,8 +87,6 @@ Public Class OBJSnd
             m_autostart = split(0)
             m_controlbar = split(1)
             m_contextmenu = split(2)
-            ' Whatever was stored, the context menu is always enabled after loading.
-            m_contextmenu = True
             ' The second line holds the technology flag and the loop flag, in the order Save
             ' writes them.
             fio.LoadStringW(opts)

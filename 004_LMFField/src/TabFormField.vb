@@ -443,12 +443,12 @@ Public Class TabFormField
             Me.TextBoxMax.Visible = False
             Me.TextBoxInputText.Visible = False
             Me.TextBoxInputMultiLinesText.Visible = True
-            Me.ComboTextWrap.Visible = False
+            Me.ComboTextWrap.Visible = True
             Me.LabelSize.Visible = False
             Me.LabelMax.Visible = False
             Me.LabelCols.Visible = True
             Me.LabelRows.Visible = True
-            Me.LabelWrap.Visible = False
+            Me.LabelWrap.Visible = True
             m_kernel.PushUndoModifyObject(m_objwrp, False)
             m_formfield.m_password = False
             m_formfield.m_multilines = True

@@ -1697,7 +1697,8 @@ Public Class OBJBut
             ' The caret is placed at the clicked character, using the mouse point converted to box
             ' coordinates.
             charpos = m_edittextbox.GetCharIndexFromPosition(m_edittextbox.PointToClient(New Point(mx, my)))
-            m_edittextbox.SelectionStart = charpos
+            ' Mono gives -1 for an empty box.
+            m_edittextbox.SelectionStart = Math.Max(charpos, 0)
             m_edittextbox.Focus()
         End If
 

@@ -59,6 +59,9 @@ Public Class HostPage
         Dim wrp As CLMObject = WrapperOf(obj)
         Dim w As Integer, h As Integer
         obj.GetDefaultWH(w, h)
+        ' An object that gives no size of its own gets a mobile page's width.
+        If w <= 0 Then w = 320
+        If h <= 0 Then h = 40
         wrp.x = 10 + 20 * (Objects.Count - 1)
         wrp.y = wrp.x
         wrp.w = w
@@ -76,6 +79,7 @@ Public Class HostPage
     End Sub
 
     Public Sub Remove(ByVal obj As CLMManageObject)
+        obj.Destroy()
         Kernel.Page.Objects.Remove(WrapperOf(obj))
         Objects.Remove(obj)
     End Sub

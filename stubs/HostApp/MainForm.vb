@@ -28,6 +28,7 @@ Public Class MainForm
         m_page.Grid = m_grid
         m_page.Kernel.PagePanel = m_canvas
         Text = "Host stand-in - " & m_page.Kernel.ScnPath
+        Directory.CreateDirectory(m_page.Kernel.ScnPath)
         Size = New Size(1200, 800)
         Dim split As New SplitContainer With {.Dock = DockStyle.Fill}
         Dim right As New SplitContainer With {.Dock = DockStyle.Fill, .Orientation = Orientation.Horizontal}
@@ -58,7 +59,10 @@ Public Class MainForm
         AddHandler m_canvas.Paint, AddressOf CanvasPaint
         AddHandler m_canvas.MouseDown, AddressOf CanvasMouseDown
         AddHandler m_canvas.MouseMove, AddressOf CanvasMouseMove
-        AddHandler m_canvas.MouseUp, Sub() m_dragging = False
+        AddHandler m_canvas.MouseUp, Sub()
+                                         m_dragging = False
+                                         m_grid.Refresh()
+                                     End Sub
         AddHandler m_canvas.MouseDoubleClick, AddressOf CanvasDoubleClick
         AddHandler m_timer.Tick, AddressOf CheckNotifications
         m_timer.Start()
@@ -112,11 +116,12 @@ Public Class MainForm
     End Sub
 
     Public Sub SelectObject(ByVal obj As CLMManageObject)
-        If m_selected IsNot Nothing Then m_selected.UnSelected()
+        If m_selected IsNot Nothing Then m_selected.UnSelected() : m_page.WrapperOf(m_selected).IsSelected = False
         m_selected = obj
         m_tabs.TabPages.Clear()
         m_grid.SelectedObject = Nothing
         If obj IsNot Nothing Then
+            m_page.WrapperOf(obj).IsSelected = True
             Dim tp As New TabPage(obj.GetPresetName())
             m_tabs.TabPages.Add(tp)
             obj.ShowTabElement(tp)

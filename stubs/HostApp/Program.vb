@@ -23,7 +23,11 @@ Public Module Program
             If exportDir <> "" Then Console.WriteLine(page.Export(exportDir))
             Return 0
         End If
-        HostingService.BridgeService.Start()
+        Try
+            HostingService.BridgeService.Start()
+        Catch ex As Net.Sockets.SocketException
+            ' another host program already runs the service on that port
+        End Try
         Application.EnableVisualStyles()
         Application.Run(New MainForm(page, pageFile))
         Return 0

@@ -441,6 +441,7 @@ Namespace LMHypKernelWrp9
             If m_undoMenus.Count > 0 Then
                 Dim u() As LMHypMenuWRP9.CLMMenu = m_undoMenus.Pop()
                 u(1).CopyTo(u(0))
+                u(0).objectname = u(1).objectname : u(0).x = u(1).x : u(0).y = u(1).y
             End If
         End Sub
         Public Sub ReflectPropertyChange(ByVal objName As String)
