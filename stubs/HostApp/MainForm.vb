@@ -122,7 +122,7 @@ Public Class MainForm
         m_grid.SelectedObject = Nothing
         If obj IsNot Nothing Then
             m_page.WrapperOf(obj).IsSelected = True
-            Dim tp As New TabPage(obj.GetPresetName())
+            Dim tp As New TabPage(obj.GetPresetName()) With {.AutoScroll = True}
             m_tabs.TabPages.Add(tp)
             obj.ShowTabElement(tp)
             Dim general As Object = New RalreRel.LMTabGeneral

@@ -84,9 +84,9 @@ Namespace LMHypKernelWrp9
             Page = New LMHypPageWRP9.CLMPage(Me)
             Page.objectname = "index"
             CurrentPageFile = Me.ProjectDir & "index.pag"
-            Dim names() As String = {"GlobalColor1", "GlobalColor2", "GlobalSelect", "Color4", "Color5", "Color6", "Color7", "Color8", "Color9", "Color10"}
-            Dim cols() As Integer = {&H1F3A5F, &HFFFFFF, &HE07020, &H333333, &H6699CC, &H0, &HCCCCCC, &H99CC33, &HCC3333, &HFFCC00}
-            For i As Integer = 0 To 9
+            Dim names() As String = {"GlobalColor1", "GlobalColor2", "GlobalSelect", "GlobalRollover", "Color4", "Color5", "Color6", "Color7", "Color8", "Color9", "Color10"}
+            Dim cols() As Integer = {&H1F3A5F, &HFFFFFF, &HE07020, &HF0A050, &H333333, &H6699CC, &H0, &HCCCCCC, &H99CC33, &HCC3333, &HFFCC00}
+            For i As Integer = 0 To names.Length - 1
                 MaskColors.Add(New CMaskColor(CByte(cols(i) >> 16), CByte((cols(i) >> 8) And 255), CByte(cols(i) And 255), 0, names(i)))
             Next
         End Sub
