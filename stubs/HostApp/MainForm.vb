@@ -65,6 +65,7 @@ Public Class MainForm
                                      End Sub
         AddHandler m_canvas.MouseDoubleClick, AddressOf CanvasDoubleClick
         AddHandler m_timer.Tick, AddressOf CheckNotifications
+        AddHandler m_grid.PropertyValueChanged, AddressOf GridValueChanged
         m_timer.Start()
     End Sub
 
@@ -136,6 +137,14 @@ Public Class MainForm
             m_grid.SelectedObject = obj.GetPropertyClass()
             obj.OnActivated()
         End If
+        m_canvas.Invalidate()
+    End Sub
+
+    ' The object's own tab is shown again so that it holds what the grid changed.
+    Private Sub GridValueChanged(ByVal sender As Object, ByVal e As PropertyValueChangedEventArgs)
+        If m_selected Is Nothing OrElse m_tabs.TabPages.Count = 0 Then Return
+        m_tabs.TabPages(0).Controls.Clear()
+        m_selected.ShowTabElement(m_tabs.TabPages(0))
         m_canvas.Invalidate()
     End Sub
 
