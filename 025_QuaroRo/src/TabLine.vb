@@ -41,85 +41,24 @@ Public Class TabLine
         NumBlur.Value = m_line.m_ShadowBlur
     End Sub
 
-    Private Sub UpdatePreview()
-        m_line.ReGenerate()
-        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
-    End Sub
-
-    Private Sub NumThickness_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumThickness.ValueChanged
+    ' Any setting changed in the tab: one undo step, every setting written back, the line regenerated.
+    Private Sub Setting_Changed() Handles NumThickness.ValueChanged, UcLibColorGrad1.SettingChanged, UcLibColorGrad2.SettingChanged, _
+            ComboDashStyle.SelectedIndexChanged, ComboDashCap.SelectedIndexChanged, ComboStartCap.SelectedIndexChanged, ComboEndCap.SelectedIndexChanged, _
+            UcLibColorShadow.SettingChanged, NumAngle.ValueChanged, NumElevation.ValueChanged, NumBlur.ValueChanged
         If Not m_blnInitDone Then Exit Sub
         m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_line.m_Thickness = NumThickness.Value
-        UpdatePreview()
-    End Sub
-
-    Private Sub UcLibColorGrad1_SettingChanged() Handles UcLibColorGrad1.SettingChanged
-        If Not m_blnInitDone Then Exit Sub
-        m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_line.m_GradientColor1 = UcLibColorGrad1.Couleur
-        UpdatePreview()
-    End Sub
-
-    Private Sub UcLibColorGrad2_SettingChanged() Handles UcLibColorGrad2.SettingChanged
-        If Not m_blnInitDone Then Exit Sub
-        m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_line.m_GradientColor2 = UcLibColorGrad2.Couleur
-        UpdatePreview()
-    End Sub
-
-    Private Sub ComboDashStyle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboDashStyle.SelectedIndexChanged
-        If Not m_blnInitDone Then Exit Sub
-        m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_line.m_DashStyle = ComboDashStyle.SelectedIndex
-        UpdatePreview()
-    End Sub
-
-    Private Sub ComboDashCap_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboDashCap.SelectedIndexChanged
-        If Not m_blnInitDone Then Exit Sub
-        m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_line.m_DashCap = ComboDashCap.SelectedIndex
-        UpdatePreview()
-    End Sub
-
-    Private Sub ComboStartCap_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboStartCap.SelectedIndexChanged
-        If Not m_blnInitDone Then Exit Sub
-        m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_line.m_StartCap = ComboStartCap.SelectedIndex
-        UpdatePreview()
-    End Sub
-
-    Private Sub ComboEndCap_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboEndCap.SelectedIndexChanged
-        If Not m_blnInitDone Then Exit Sub
-        m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_line.m_EndCap = ComboEndCap.SelectedIndex
-        UpdatePreview()
-    End Sub
-
-    Private Sub UcLibColorShadow_SettingChanged() Handles UcLibColorShadow.SettingChanged
-        If Not m_blnInitDone Then Exit Sub
-        m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_line.m_ShadowColor = UcLibColorShadow.Couleur
-        UpdatePreview()
-    End Sub
-
-    Private Sub NumAngle_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumAngle.ValueChanged
-        If Not m_blnInitDone Then Exit Sub
-        m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_line.m_LightAngle = NumAngle.Value
-        UpdatePreview()
-    End Sub
-
-    Private Sub NumElevation_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumElevation.ValueChanged
-        If Not m_blnInitDone Then Exit Sub
-        m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_line.m_Elevation = NumElevation.Value
-        UpdatePreview()
-    End Sub
-
-    Private Sub NumBlur_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumBlur.ValueChanged
-        If Not m_blnInitDone Then Exit Sub
-        m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_line.m_ShadowBlur = NumBlur.Value
-        UpdatePreview()
+        m_line.ReGenerate()
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
     End Sub
 End Class

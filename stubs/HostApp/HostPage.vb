@@ -11,8 +11,11 @@ Public Class HostPage
         Kernel = New CLMKernel(projectDir)
     End Sub
 
-    ' Every page-object class (CLMManageObject subclass) of the assemblies beside the program.
+    Private Shared s_types As List(Of Type)
+
+    ' Every page-object class (CLMManageObject subclass) of the assemblies beside the program, found once.
     Public Shared Function PageObjectTypes() As List(Of Type)
+        If s_types IsNot Nothing Then Return s_types
         Dim list As New List(Of Type)
         For Each dll As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.dll")
             Dim types() As Type
@@ -28,6 +31,7 @@ Public Class HostPage
             Next
         Next
         list.Sort(Function(a, b) String.Compare(a.FullName, b.FullName))
+        s_types = list
         Return list
     End Function
 
