@@ -62,7 +62,7 @@ Public Class LMGalTests
         Dim dir As String = "", page As HostApp.HostPage = Nothing
         Dim gal As OBJGal = NewGallery(dir, page)
         gal.SetImageSpecAt(2, "it's", 0)
-        Dim web As String = Path.Combine(dir, "web")
+        Dim web As String = Path.Combine(dir, "Web")
         Dim html As String = page.Export(web)
         Dim js As String = File.ReadAllText(Path.ChangeExtension(html, ".js"))
         Assert.Contains("Photos[0]= new Photo('photos/a_thumb.jpg','photos/a.png',200,150,'photo 0',LMEffectFade);", js)

@@ -307,7 +307,10 @@ Public Class OBJFField
             For Each f As OBJFField In GetPageFields()
                 If f.m_OwnerForm = m_OwnerForm AndAlso s_fields.IndexOf(f) < s_fields.IndexOf(Me) Then first = False
             Next
-            If first Then fio.WriteString("<form id=""" & Enc(m_OwnerForm) & """ name=""" & Enc(m_OwnerForm) & """ method=""post"" action=""""></form>")
+            If first Then
+                fio.WriteString("<form id=""" & Enc(m_OwnerForm) & """ name=""" & Enc(m_OwnerForm) & """ method=""post"" action="""">")
+                fio.WriteString("</form>")
+            End If
         End If
 
         Select Case m_type

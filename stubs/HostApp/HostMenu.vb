@@ -12,9 +12,8 @@ Public Module HostMenu
             End Sub)
         menu.DropDownItems.Add("Menu-s&ystem properties", Nothing,
             Sub()
-                Dim ms As New LMHypMenuSystemWRP9.CLMMenuSystem(kernel) With {.objectname = "MenuSystem"}
                 Dim mc As New LMWebCreatorMenuSystemRes9.NETComClass
-                mc.SetObjectBase(ms)
+                mc.SetObjectBase(PageMenuSystem(kernel))
                 mc.Init(kernel, grid)
                 grid.SelectedObject = mc
             End Sub)
@@ -39,6 +38,10 @@ Public Module HostMenu
                 If New LMWebCreatorMenuRes9.NETComClass().ModifyDialog(m, lang) Then
                     m.RecalcWH()
                     kernel.ReflectSizeChange(m.objectname)
+                    ' The named template, in the project's data folder where FormSelectMenu lists them
+                    m.MenuFilename = Path.Combine(kernel.ScnPath, m.MenuFilename)
+                    Directory.CreateDirectory(Path.GetDirectoryName(m.MenuFilename))
+                    m.SaveEx()
                 Else
                     kernel.UndoClick()
                 End If
@@ -56,10 +59,13 @@ Public Module HostMenu
                 Directory.CreateDirectory(kernel.ScnPath)
                 Call New GALLETO.LMUploader().UploadSite(owner, kernel, project, False)
             End Sub)
-        menu.DropDownItems.Add("Imported &connections...", Nothing, Sub() Call New GALLETO.FormImportedConnections(project).ShowDialog(owner))
+        menu.DropDownItems.Add("Imported &connections...", Nothing, Sub() ShowImported(New GALLETO.FormImportedConnections(project), owner))
         menu.DropDownItems.Add("&Trial hosting...", Nothing, Sub() ShowServer(New GALLETO.FormDemoWiz(project), owner))
         menu.DropDownItems.Add("&Sub-domain...", Nothing, Sub() ShowServer(New GALLETO.FormSubDomain(project), owner))
         menu.DropDownItems.Add("&Admin area...", Nothing, Sub() GenerateAdmin(kernel, owner))
+        Dim mobile As New ToolStripMenuItem("jQuery Mobile site") With {.CheckOnClick = True, .Checked = kernel.jQueryMobile}
+        AddHandler mobile.CheckedChanged, Sub() kernel.jQueryMobile = mobile.Checked
+        menu.DropDownItems.Add(mobile)
         menu.DropDownItems.Add("Link (RSS editor)...", Nothing, Sub() ShowText(New RSSEditor.FormLink(NewOwner(kernel)), "tbLink", owner))
         menu.DropDownItems.Add("Link (blog view)...", Nothing, Sub() ShowText(New LMBView.FormLink(NewOwner(kernel)), "tbLink", owner))
         menu.DropDownItems.Add("RSS name...", Nothing, Sub() ShowText(New BELVOTO.FormRSSName(NewOwner(kernel)), "txtRSSName", owner))
@@ -78,6 +84,16 @@ Public Module HostMenu
         Return m
     End Function
 
+    ' The page's menu system (a host object): the first one, or a new one.
+    Private Function PageMenuSystem(ByVal kernel As CLMKernel) As LMHypMenuSystemWRP9.CLMMenuSystem
+        For Each o As CLMObject In kernel.Page.Objects
+            If TypeOf o Is LMHypMenuSystemWRP9.CLMMenuSystem Then Return o
+        Next
+        Dim ms As New LMHypMenuSystemWRP9.CLMMenuSystem(kernel) With {.objectname = "MenuSystem"}
+        kernel.Page.Objects.Add(ms)
+        Return ms
+    End Function
+
     Private Sub ShowPalette(ByVal kernel As CLMKernel, ByVal owner As Form)
         Dim f As New Form With {.Text = "Palette", .Size = New Size(420, 560)}
         Dim pal As New RalreRel.UCPalette With {.Dock = DockStyle.Fill}
@@ -90,6 +106,13 @@ Public Module HostMenu
         If f.ShowDialog(owner) = DialogResult.OK AndAlso f.m_server IsNot Nothing Then
             MessageBox.Show(owner, f.m_server.domain & vbCrLf & f.m_server.host & vbCrLf & f.m_server.username)
         End If
+    End Sub
+
+    ' The connection of the row chosen, shown as ShowServer shows a server.
+    Private Sub ShowImported(ByVal f As GALLETO.FormImportedConnections, ByVal owner As Form)
+        If f.ShowDialog(owner) <> DialogResult.OK Then Return
+        Dim s As GALLETO.DALSATIXHostingServer = CType(f.Controls.Find("ListView1", True)(0), ListView).SelectedItems(0).Tag
+        MessageBox.Show(owner, s.domain & vbCrLf & s.host & vbCrLf & s.username)
     End Sub
 
     Private Function NewOwner(ByVal kernel As CLMKernel) As RSSEditor.FormApp
@@ -105,16 +128,21 @@ Public Module HostMenu
             If dlg.ShowDialog(owner) <> DialogResult.OK Then Return
             Dim user As String = InputBox("User name", "Admin area")
             Dim pass As String = InputBox("Password", "Admin area")
-            Dim gen As New LannoRen.adminGenerator(kernel.ProjectDir, dlg.SelectedPath, user, pass)
-            gen.GenerateAdminEssentials()
-            Dim pages() As FileInfo = New DirectoryInfo(kernel.WebPath).GetFiles("*.html")
-            For Each f As FileInfo In pages
-                gen.GeneratePHPAdminPage(f.Name)
-            Next
-            gen.GenerateManage(pages)
-            gen.writeRedirectIndex()
+            GenerateAdmin(kernel, dlg.SelectedPath, user, pass)
             MessageBox.Show(owner, kernel.WebPath & "admin")
         End Using
+    End Sub
+
+    ' The admin area of the exported pages of the web folder.
+    Public Sub GenerateAdmin(ByVal kernel As CLMKernel, ByVal adminFiles As String, ByVal user As String, ByVal pass As String)
+        Dim gen As New LannoRen.adminGenerator(kernel.ProjectDir, adminFiles, user, pass)
+        gen.GenerateAdminEssentials()
+        Dim pages() As FileInfo = New DirectoryInfo(kernel.WebPath).GetFiles("*.html")
+        For Each f As FileInfo In pages
+            gen.GeneratePHPAdminPage(f.Name)
+        Next
+        gen.GenerateManage(pages)
+        gen.writeRedirectIndex()
     End Sub
 
 End Module

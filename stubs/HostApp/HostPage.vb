@@ -9,6 +9,14 @@ Public Class HostPage
     Public Sub New(ByVal projectDir As String)
         Directory.CreateDirectory(projectDir)
         Kernel = New CLMKernel(projectDir)
+        AddHandler Kernel.Notified, AddressOf KernelNotified
+    End Sub
+
+    ' A size or palette change: the objects concerned build their bitmaps again (the window redraws).
+    Private Sub KernelNotified(ByVal name As String, ByVal objName As String)
+        For Each obj As CLMManageObject In Objects
+            If name = "RegenerateObjects" Or (name = "ReflectSizeChange" And WrapperOf(obj).objectname = objName) Then obj.ReGenerate()
+        Next
     End Sub
 
     Private Shared s_types As List(Of Type)
@@ -75,6 +83,25 @@ Public Class HostPage
         Return obj
     End Function
 
+    ' A new object of obj's class, inserted as Insert does, with obj's size and settings.
+    Public Function Copy(ByVal obj As CLMManageObject) As CLMManageObject
+        Dim dup As CLMManageObject = Insert(obj.GetType().FullName)
+        WrapperOf(dup).w = WrapperOf(obj).w
+        WrapperOf(dup).h = WrapperOf(obj).h
+        dup.CopyFrom(obj)
+        Return dup
+    End Function
+
+    ' A dropped file: an object of the first class that takes it, inserted at (x, y); Nothing when none does.
+    Public Function Drop(ByVal file As String, ByVal x As Integer, ByVal y As Integer) As CLMManageObject
+        Dim t As Type = PageObjectTypes().Find(Function(c) CType(Activator.CreateInstance(c), CLMManageObject).SupportFileDropped(file))
+        If t Is Nothing Then Return Nothing
+        Dim obj As CLMManageObject = Insert(t.FullName)
+        WrapperOf(obj).x = x
+        WrapperOf(obj).y = y
+        Return obj
+    End Function
+
     Public Sub InitPropertyClass(ByVal obj As CLMManageObject)
         Dim props As Object = obj.GetPropertyClass()
         If props Is Nothing Then Return
@@ -96,10 +123,24 @@ Public Class HostPage
             Dim wrp As CLMObject = WrapperOf(obj)
             obj.PreSave()
             fio.WriteString(obj.SetPageMarkerTag())
-            fio.WriteString(obj.GetType().FullName & " " & wrp.objectname & " " & wrp.x & " " & wrp.y & " " & wrp.w & " " & wrp.h)
+            ' The host's line (name, box, visible at start, appearance delay, floating, branch count), the tooltip,
+            ' then a line for each branch.
+            fio.WriteString(obj.GetType().FullName & " " & wrp.objectname & " " & wrp.x & " " & wrp.y & " " & wrp.w & " " & wrp.h & " " & -CInt(wrp.IsInitialyVisible) & " " & wrp.DelayApp.ToString(Globalization.CultureInfo.InvariantCulture) & " " & wrp.floating & " " & wrp.Branches.Count)
+            fio.WriteString(wrp.TextToolTip)
+            For Each b As CLMBranch In wrp.Branches
+                fio.WriteString(String.Join(vbTab, Kernel.FileToRelatifPath(b.LinkTo), b.Parameter, b.GadgetID, -CInt(b.BrowserOpenInNewWindow), b.jQEffect))
+            Next
             obj.Save(fio)
             fio.WriteString("}")
         Next
+        ' The page script, after the objects have saved (a Save may change it): its line count, then its lines.
+        If Kernel.LMScript.Trim() <> "" Then
+            Dim lines() As String = Kernel.LMScript.Replace(vbCrLf, vbLf).TrimEnd(vbLf(0)).Split(vbLf(0))
+            fio.WriteString("LMSCRIPT " & lines.Length)
+            For Each l As String In lines
+                fio.WriteString(l)
+            Next
+        End If
         fio.Close()
     End Sub
 
@@ -109,14 +150,37 @@ Public Class HostPage
         Dim fio As New KernFileIO.KernFileIO()
         fio.OpenRead(file)
         Kernel.BeginLoad(file)
+        Kernel.LMScript = ""
         Dim marker As String = "", host As String = "", line As String = ""
         While fio.LoadStringW(marker)
             If marker.Trim() = "" Then Continue While
+            If marker.StartsWith("LMSCRIPT ") Then
+                Dim script As String = ""
+                For i As Integer = 1 To CInt(marker.Substring(9))
+                    fio.LoadStringW(line)
+                    script &= line & vbCrLf
+                Next
+                Kernel.LMScript = script
+                Continue While
+            End If
             fio.LoadStringW(host)
             Dim f() As String = host.Split(" "c)
             Dim obj As CLMManageObject = Create(f(0), f(1))
             Dim wrp As CLMObject = WrapperOf(obj)
             wrp.x = CInt(f(2)) : wrp.y = CInt(f(3)) : wrp.w = CInt(f(4)) : wrp.h = CInt(f(5))
+            ' A page file of the older form has no host fields.
+            If f.Length > 6 Then
+                wrp.IsInitialyVisible = f(6) = "1" : wrp.DelayApp = Val(f(7)) : wrp.floating = CInt(f(8))
+                fio.LoadStringW(wrp.TextToolTip)
+                For i As Integer = 0 To CInt(f(9)) - 1
+                    fio.LoadStringW(line)
+                    Dim p() As String = line.Split(vbTab(0))
+                    Dim b As CLMBranch = Nothing
+                    wrp.GetBranch(i, b)
+                    b.LinkTo = Kernel.FileToAbsolutePath(p(0)) : b.Parameter = p(1) : b.GadgetID = CInt(p(2))
+                    b.BrowserOpenInNewWindow = p(3) = "1" : b.jQEffect = p(4)
+                Next
+            End If
             obj.Load(fio)
             ' A plug-in may read its block's closing line itself.
             line = fio.LastLine
@@ -149,13 +213,14 @@ Public Class HostPage
         html.WriteString("<!DOCTYPE html>")
         html.WriteString("<html><head><meta charset=""utf-8""><title>" & Path.GetFileNameWithoutExtension(htmlName) & "</title>")
         html.WriteString("<link rel=""stylesheet"" type=""text/css"" href=""" & Path.GetFileName(baseName) & ".css"">")
-        html.WriteString("</head><body>")
+        html.WriteString("</head>")
+        html.WriteString("<body>")
         js.WriteString("var LMObjects = new Array(); var objindex = 0;")
         Dim z As Integer = 1
         For Each obj As CLMManageObject In Objects
             Dim wrp As CLMObject = WrapperOf(obj)
             Dim id As String = wrp.objectname
-            Dim rule As String = "#" & id & " {position:absolute;left:" & wrp.x & "px;top:" & wrp.y & "px;width:" & wrp.w & "px;height:" & wrp.h & "px;z-index:" & z & ";visibility:visible;}"
+            Dim rule As String = "#" & id & " {position:absolute;left:" & wrp.x & "px;top:" & wrp.y & "px;width:" & wrp.w & "px;height:" & wrp.h & "px;z-index:" & z & ";visibility:" & If(wrp.IsInitialyVisible, "visible", "hidden") & ";}"
             obj.ExportCSSObject(css, rule, "", id, z, wrp.IsInitialyVisible, wrp.x, wrp.y, wrp.w, wrp.h)
             Dim tabs As Integer = 1
             obj.ExportHTMLLayoutObjectPre(html, "", "", wrp.TextToolTip, id, tabs)
@@ -165,6 +230,7 @@ Public Class HostPage
             obj.ExportDHTMLOtherScriptNext(html, z, js)
             z += 1
         Next
+        If Kernel.LMScript.Trim() <> "" Then js.WriteString(Kernel.LMScript.TrimEnd())
         html.WriteString("<script type=""text/javascript"" src=""" & Path.GetFileName(baseName) & ".js""></script>")
         html.WriteString("</body></html>")
         css.Close() : html.Close() : js.Close()

@@ -10,6 +10,10 @@ Public Class MainForm
     Private m_selected As CLMManageObject
     Private m_last As Point
     Private m_dragging As Boolean
+    Private m_resizing As Boolean
+    Private m_ratio As Double
+    Private m_status As New ToolStripStatusLabel With {.ImageScaling = ToolStripItemImageScaling.None}
+    Private Const WM_MOVE As Integer = &H3, WM_SIZE As Integer = &H5
     Private m_timer As New Timer With {.Interval = 300}
     Private m_notified As Integer
 
@@ -50,12 +54,22 @@ Public Class MainForm
             mInsert.DropDownItems.Add(typeName, Nothing, Sub() SelectObject(m_page.Insert(typeName)))
         Next
         Dim mEdit As New ToolStripMenuItem("&Edit")
+        mEdit.DropDownItems.Add("&Copy object", Nothing, Sub() If m_selected IsNot Nothing Then SelectObject(m_page.Copy(m_selected)))
         mEdit.DropDownItems.Add("&Delete object", Nothing, AddressOf DeleteSelected)
         Dim mHost As New ToolStripMenuItem("&Host")
         HostMenu.Fill(mHost, m_page, Me, m_grid, m_tabs)
         menu.Items.AddRange(New ToolStripItem() {mFile, mInsert, mEdit, mHost})
         Controls.Add(menu)
         MainMenuStrip = menu
+        Dim status As New StatusStrip
+        status.Items.Add(m_status)
+        Controls.Add(status)
+        m_canvas.AllowDrop = True
+        AddHandler m_canvas.DragEnter, Sub(s, e) e.Effect = If(e.Data.GetDataPresent(DataFormats.FileDrop), DragDropEffects.Copy, DragDropEffects.None)
+        AddHandler m_canvas.DragDrop, AddressOf CanvasDragDrop
+        AddHandler Move, Sub() SendToSelected(WM_MOVE, Location)
+        AddHandler Resize, Sub() SendToSelected(WM_SIZE, New Point(ClientSize))
+        AddHandler m_page.Kernel.Notified, Sub(n, o) If n = "ForceEventObjectModified" Then GridValueChanged(Nothing, Nothing)
         AddHandler m_canvas.Paint, AddressOf CanvasPaint
         AddHandler m_canvas.MouseDown, AddressOf CanvasMouseDown
         AddHandler m_canvas.MouseMove, AddressOf CanvasMouseMove
@@ -73,6 +87,7 @@ Public Class MainForm
         If m_page.Kernel.Notifications.Count <> m_notified Then
             m_notified = m_page.Kernel.Notifications.Count
             m_canvas.Invalidate()
+            ShowStatus()
         End If
     End Sub
 
@@ -81,6 +96,7 @@ Public Class MainForm
         If m_selected IsNot Nothing Then
             Dim wrp As CLMObject = m_page.WrapperOf(m_selected)
             e.Graphics.DrawRectangle(Pens.Blue, wrp.x - 1, wrp.y - 1, wrp.w + 1, wrp.h + 1)
+            e.Graphics.FillRectangle(Brushes.Blue, Grip())
         End If
     End Sub
 
@@ -92,8 +108,16 @@ Public Class MainForm
         Return Nothing
     End Function
 
+    ' The selected object's bottom-right corner, dragged to resize it.
+    Private Function Grip() As Rectangle
+        Dim wrp As CLMObject = m_page.WrapperOf(m_selected)
+        Return New Rectangle(wrp.x + wrp.w - 4, wrp.y + wrp.h - 4, 8, 8)
+    End Function
+
     Private Sub CanvasMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
         Dim obj As CLMManageObject = HitTest(e.Location)
+        m_resizing = m_selected IsNot Nothing AndAlso Grip().Contains(e.Location)
+        If m_resizing Then obj = m_selected : m_ratio = m_page.WrapperOf(obj).w / m_page.WrapperOf(obj).h
         If obj IsNot m_selected Then SelectObject(obj)
         m_dragging = obj IsNot Nothing
         m_last = e.Location
@@ -103,10 +127,33 @@ Public Class MainForm
     Private Sub CanvasMouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
         If Not m_dragging Then Return
         Dim wrp As CLMObject = m_page.WrapperOf(m_selected)
-        wrp.x += e.X - m_last.X
-        wrp.y += e.Y - m_last.Y
+        If m_resizing Then
+            ResizeSelected(e.Location)
+        Else
+            wrp.x += e.X - m_last.X
+            wrp.y += e.Y - m_last.Y
+        End If
         m_last = e.Location
         m_canvas.Invalidate()
+    End Sub
+
+    ' The corner dragged to p, on the sides the object's anchors allow and in the ratio it forces; the object may
+    ' correct the box, then builds its bitmap at the new size.
+    Private Sub ResizeSelected(ByVal p As Point)
+        Dim wrp As CLMObject = m_page.WrapperOf(m_selected)
+        Dim bMove, bProportional, bLeft, bTop, bRight, bBottom As Boolean
+        m_selected.GetAnchorFlags(bMove, bProportional, bLeft, bTop, bRight, bBottom)
+        Dim x As Integer = wrp.x, y As Integer = wrp.y, w As Integer = wrp.w, h As Integer = wrp.h
+        If bRight Then w = Math.Max(1, p.X - x)
+        If bBottom Then h = Math.Max(1, p.Y - y)
+        If bProportional And bRight Then
+            h = Math.Max(1, CInt(w / m_ratio))
+        ElseIf bProportional Then
+            w = Math.Max(1, CInt(h * m_ratio))
+        End If
+        m_selected.SizeChange(x, y, w, h)
+        wrp.x = x : wrp.y = y : wrp.w = w : wrp.h = h
+        m_selected.ReGenerate()
     End Sub
 
     Private Sub CanvasDoubleClick(ByVal sender As Object, ByVal e As MouseEventArgs)
@@ -129,7 +176,7 @@ Public Class MainForm
             Dim general As Object = New RalreRel.LMTabGeneral
             general.SetKernel(m_page.Kernel)
             AddHostTab("Options", general, AddressOf obj.SetTabOptions)
-            AddHostTab("Link", New HostTab, Sub(t) If obj.GetTabLink(t) IsNot Nothing Then t.Visible = True)
+            AddHostTab("Link", New HostTab, Sub(t) If obj.GetTabLink(t) IsNot Nothing Then t.InitLink(obj))
             AddHostTab("Actions", New HostTab, AddressOf obj.SetTabActions)
             AddHostTab("Roll-over", New HostTab, AddressOf obj.SetTabRollOver)
             AddHostTab("Position", New RalreRel.LMTabPosition, AddressOf obj.SetTabPosition)
@@ -137,7 +184,34 @@ Public Class MainForm
             m_grid.SelectedObject = obj.GetPropertyClass()
             obj.OnActivated()
         End If
+        ShowStatus()
         m_canvas.Invalidate()
+    End Sub
+
+    ' The status line: the selected object's thumbnail and info.
+    Private Sub ShowStatus()
+        m_status.Image = Nothing
+        m_status.Text = ""
+        If m_selected Is Nothing Then Return
+        Dim bmp As New Bitmap(32, 32)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            m_selected.DrawThumbnail(g, bmp.Width, bmp.Height)
+        End Using
+        m_status.Image = bmp
+        m_status.Text = m_selected.GetInfo()
+    End Sub
+
+    ' The selected object hears of the window's moves and sizes.
+    Private Sub SendToSelected(ByVal msg As Integer, ByVal p As Point)
+        Dim ret As Integer
+        If m_selected IsNot Nothing Then m_selected.WindowsMessage(msg, 0, (p.X And &HFFFF) Or (p.Y << 16), ret)
+    End Sub
+
+    ' A dropped file: an object of the first class that takes it, at the drop point.
+    Private Sub CanvasDragDrop(ByVal sender As Object, ByVal e As DragEventArgs)
+        Dim p As Point = m_canvas.PointToClient(New Point(e.X, e.Y))
+        Dim obj As CLMManageObject = m_page.Drop(CType(e.Data.GetData(DataFormats.FileDrop), String())(0), p.X, p.Y)
+        If obj IsNot Nothing Then SelectObject(obj)
     End Sub
 
     ' The object's own tab is shown again so that it holds what the grid changed.

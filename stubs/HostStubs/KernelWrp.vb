@@ -79,7 +79,7 @@ Namespace LMHypKernelWrp9
 
         Public Sub New(ByVal projectDir As String)
             Me.ProjectDir = Path.GetFullPath(projectDir).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
-            m_WebPath = Me.ProjectDir & "web" & Path.DirectorySeparatorChar
+            m_WebPath = Me.ProjectDir & "Web" & Path.DirectorySeparatorChar
             PageVersion = VersionStringToDouble(CurrentVersion)
             Page = New LMHypPageWRP9.CLMPage(Me)
             Page.objectname = "index"
@@ -309,7 +309,8 @@ Namespace LMHypKernelWrp9
             opacity = 0 : r = 0 : g = 0 : b = 0 : index = -1
             If color Is Nothing OrElse color = "" Then Return
             If color.StartsWith("ARGB:", StringComparison.OrdinalIgnoreCase) Then
-                Dim v As Long = Convert.ToInt64(color.Substring(5), 16)
+                Dim v As Long
+                If Not Long.TryParse(color.Substring(5), Globalization.NumberStyles.AllowHexSpecifier, Nothing, v) Then Return
                 opacity = ((v >> 24) And 255) / 255.0
                 r = CInt((v >> 16) And 255) : g = CInt((v >> 8) And 255) : b = CInt(v And 255)
                 Return
@@ -367,7 +368,16 @@ Namespace LMHypKernelWrp9
 
         Public Sub GetApplicationData(ByVal key As String, ByRef value As String)
             value = Nothing
-            ApplicationData.TryGetValue(key, value)
+            If ApplicationData.TryGetValue(key, value) OrElse key <> "CSS_Swatchs" Then Return
+            ' The site theme's swatches a to e, from the palette's first colours: bar and button rules as CManagejQuery reads them
+            value = ""
+            For i As Integer = 0 To Math.Min(5, MaskColors.Count) - 1
+                With MaskColors(i)
+                    Dim bg As String = .r.ToString("x2") & .g.ToString("x2") & .b.ToString("x2")
+                    Dim fg As String = If(CInt(.r) * 299 + CInt(.g) * 587 + CInt(.b) * 114 > 128000, "333333", "ffffff")
+                    value &= ".ui-bar-" & Chr(97 + i) & ",.ui-btn-up-" & Chr(97 + i) & "{border:1px solid #" & bg & ";background:#" & bg & ";color:#" & fg & ";background-image:linear-gradient( #" & bg & ",#" & bg & ")}" & vbLf
+                End With
+            Next
         End Sub
 
         Public ReadOnly Property GetEditFont() As String
@@ -394,7 +404,7 @@ Namespace LMHypKernelWrp9
             Return jQueryMobile
         End Function
 
-        ' ---- undo and refresh notifications (recorded only)
+        ' ---- undo and refresh notifications (recorded)
         Private Sub Record(ByVal name As String, ByVal ParamArray args() As Object)
             Dim s As String = name
             For Each a As Object In args
@@ -449,16 +459,21 @@ Namespace LMHypKernelWrp9
         End Sub
         Public Overrides Sub ReflectSizeChange(ByVal objName As String)
             Record("ReflectSizeChange", objName)
+            RaiseEvent Notified("ReflectSizeChange", objName)
         End Sub
         Public Sub PlaceFloatingBoxs()
             Record("PlaceFloatingBoxs")
         End Sub
         Public Sub RegenerateObjects()
             Record("RegenerateObjects")
+            RaiseEvent Notified("RegenerateObjects", "")
         End Sub
         Public Sub ForceEventObjectModified()
             Record("ForceEventObjectModified")
+            RaiseEvent Notified("ForceEventObjectModified", "")
         End Sub
+        ' The host program acts on these three
+        Public Event Notified(ByVal name As String, ByVal objName As String)
         Public Sub HideVisibleStateToObjects(ByVal names() As String)
             Record("HideVisibleStateToObjects", If(names Is Nothing, "", String.Join(",", names)))
         End Sub
