@@ -166,4 +166,27 @@ Public Class GalletoTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub RefusedTrialCodeLeavesTheWizardOpen()
+        For Each wiz As Form In {New FormDemoWiz(NewProject()), New FormSubDomain(NewProject())}
+            Dim seen As New List(Of String)
+            Dim answer As Timer = DialogsTests.Answer("", DialogResult.OK, seen)
+            Dim clicks As Integer = 0
+            Dim drive As New Timer With {.Interval = 300}
+            AddHandler drive.Tick, Sub()
+                                       If Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType().Name = "MessageBoxForm") Then Return
+                                       If clicks = 2 Then wiz.DialogResult = DialogResult.Cancel : Return
+                                       wiz.Controls.Find("txtCode", True)(0).Text = If(clicks = 0, "", "wrongcode")
+                                       clicks += 1
+                                       CType(wiz.Controls.Find("ButOK", True)(0), Button).PerformClick()
+                                   End Sub
+            drive.Start()
+            Dim result As DialogResult = wiz.ShowDialog()
+            drive.Dispose()
+            answer.Dispose()
+            Assert.Equal({2, DialogResult.Cancel}, {clicks, result})
+            Assert.Equal(2, seen.Count)
+        Next
+    End Sub
+
 End Class

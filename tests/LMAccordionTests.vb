@@ -79,4 +79,19 @@ Public Class LMAccordionTests
         Assert.StartsWith("3" & vbCrLf & "One" & vbCrLf & "Two" & vbCrLf & "Three" & vbCrLf, acc.m_code)
     End Sub
 
+    <Fact>
+    Public Sub MovedThenRenamedSectionKeepsItsPage()
+        Dim page As HostApp.HostPage = Nothing
+        Dim acc As OBJAccordion = NewAccordion(page, Path.Combine(Path.GetTempPath(), "acc_" & Guid.NewGuid().ToString("N")))
+        Dim tp As New TabPage
+        acc.ShowTabElement(tp)
+        CType(tp.Controls(0).Controls("sectionLBox"), ListBox).SelectedIndex = 0
+        CType(tp.Controls(0).Controls("orderdownBut"), Button).PerformClick()
+        Dim tm As Timer = Answer("Uno", New List(Of String))
+        CType(tp.Controls(0).Controls("renameBtn"), Button).PerformClick()
+        tm.Dispose()
+        Dim lines() As String = Split(acc.m_code, vbCrLf)
+        Assert.Equal({"Two", "Uno", "Three", "b.pag", "a.pag", "c.pag"}, {lines(1), lines(2), lines(3), Path.GetFileName(lines(4)), Path.GetFileName(lines(5)), Path.GetFileName(lines(6))})
+    End Sub
+
 End Class

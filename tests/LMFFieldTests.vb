@@ -134,4 +134,25 @@ Public Class LMFFieldTests
         Assert.Equal({"email", "20"}, {f.m_Variable, CStr(f.m_size)})
     End Sub
 
+    <Fact>
+    Public Sub SingleLineValueSurvivesMovingThroughTheTab()
+        Dim page As New HostApp.HostPage(Path.Combine(Path.GetTempPath(), "ffield_" & Guid.NewGuid().ToString("N")))
+        Dim f As OBJFField = page.Insert("LMFField.OBJFField")
+        Dim host As New Form
+        Dim tp As New TabPage
+        host.Controls.Add(tp)
+        f.ShowTabElement(tp)
+        host.Show()
+        Dim tab As ContainerControl = tp.Controls(0)
+        Dim box As Control = tab.Controls("PanelTextField").Controls("TextBoxInputText")
+        box.Focus()
+        box.Text = "hello"
+        For i As Integer = 1 To 20
+            tab.SelectNextControl(tab.ActiveControl, True, True, True, True)
+            Application.DoEvents()
+        Next
+        host.Close()
+        Assert.Equal("hello", f.m_Value)
+    End Sub
+
 End Class

@@ -59,4 +59,16 @@ Public Class LMSocialTests
         Assert.False(Directory.Exists(Path.Combine(dir, "web", "images")))
     End Sub
 
+    <Fact>
+    Public Sub NewBarsBackgroundBoxesShowItsPaletteColour()
+        Dim page As New HostApp.HostPage(Path.Combine(Path.GetTempPath(), "soc_" & Guid.NewGuid().ToString("N")))
+        Dim soc As OBJSocial = page.Insert("LMSocial.OBJSocial")
+        Dim tp As New TabPage
+        soc.ShowTabElement(tp)
+        For Each n As String In {"Bodystartuclibcol", "BodyEnduclibcol"}
+            Assert.Equal("GlobalColor1", Ctl(Of ComboBox)(Ctl(Of Control)(tp, n), "cboColor").Text)
+        Next
+        Assert.Equal("GlobalColor1:80", soc.m_displayBox(1))
+    End Sub
+
 End Class

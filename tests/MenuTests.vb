@@ -211,4 +211,43 @@ Public Class MenuTests
         Assert.DoesNotContain("Pic2", kernel.LMScript)
     End Sub
 
+    ' Editor service of the item grid: the tooltip editor is answered with a new text and OK.
+    Private Class TypeTip
+        Implements ITypeDescriptorContext, IWindowsFormsEditorService
+        Public Property Instance As Object Implements ITypeDescriptorContext.Instance
+        Public ReadOnly Property Container As IContainer Implements ITypeDescriptorContext.Container
+        Public ReadOnly Property PropertyDescriptor As PropertyDescriptor Implements ITypeDescriptorContext.PropertyDescriptor
+        Public Sub OnComponentChanged() Implements ITypeDescriptorContext.OnComponentChanged
+        End Sub
+        Public Function OnComponentChanging() As Boolean Implements ITypeDescriptorContext.OnComponentChanging
+            Return True
+        End Function
+        Public Function GetService(t As Type) As Object Implements IServiceProvider.GetService
+            Return Me
+        End Function
+        Public Sub CloseDropDown() Implements IWindowsFormsEditorService.CloseDropDown
+        End Sub
+        Public Sub DropDownControl(c As Control) Implements IWindowsFormsEditorService.DropDownControl
+        End Sub
+        Public Function ShowDialog(f As Form) As DialogResult Implements IWindowsFormsEditorService.ShowDialog
+            CType(f, RalreRel.UCStringEditor).EditText = "Back to the home page"
+            f.DialogResult = DialogResult.OK
+            Return f.DialogResult
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub ItemToolTipChosenInTheGridIsKept()
+        Dim kernel As CLMKernel = Nothing
+        Dim menu As CLMMenu = NewMenu(kernel)
+        Dim item As CLMMenuItem = Nothing
+        menu.GetMenuItem(0, item)
+        Dim netitem As New NETComClassMenuItem
+        netitem.Init(kernel, New PropertyGrid, menu, item, New ListBox)
+        Dim pd As PropertyDescriptor = TypeDescriptor.GetProperties(netitem)("ToolTip")
+        Dim ctx As New TypeTip With {.Instance = netitem}
+        pd.SetValue(netitem, CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(ctx, ctx, pd.GetValue(netitem)))
+        Assert.Equal("Back to the home page", netitem.ToolTip)
+    End Sub
+
 End Class

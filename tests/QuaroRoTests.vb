@@ -45,4 +45,38 @@ Public Class QuaroRoTests
         Assert.True(ln.m_bmpline.Height > before.Height)
     End Sub
 
+    <Fact>
+    Public Sub GridOffersOnlyTheTabsDashStyles()
+        Dim page As New HostApp.HostPage(Path.Combine(Path.GetTempPath(), "line_" & Guid.NewGuid().ToString("N")))
+        Dim ln As OBJLine = page.Insert("QuaroRo.OBJLine")
+        Dim props As LinePropertyClass = ln.GetPropertyClass()
+        Dim pd As PropertyDescriptor = TypeDescriptor.GetProperties(props)("DashStyle")
+        Dim tp As New TabPage
+        ln.ShowTabElement(tp)
+        Dim combo As ComboBox = tp.Controls(0).Controls("ComboDashStyle")
+        Dim ctx As New HostContext With {.Instance = props}
+        Assert.True(pd.Converter.GetStandardValuesExclusive(ctx))
+        Assert.Equal(combo.Items.Cast(Of String)(), pd.Converter.GetStandardValues(ctx).Cast(Of String)())
+        pd.SetValue(props, pd.Converter.ConvertFrom("7"))
+        pd.SetValue(props, combo.Items(2))
+        Dim tp2 As New TabPage
+        ln.ShowTabElement(tp2)
+        Assert.Equal(2, CType(tp2.Controls(0).Controls("ComboDashStyle"), ComboBox).SelectedIndex)
+    End Sub
+
+    Private Class HostContext
+        Implements ITypeDescriptorContext
+        Public Property Instance As Object Implements ITypeDescriptorContext.Instance
+        Public ReadOnly Property Container As IContainer Implements ITypeDescriptorContext.Container
+        Public ReadOnly Property PropertyDescriptor As PropertyDescriptor Implements ITypeDescriptorContext.PropertyDescriptor
+        Public Sub OnComponentChanged() Implements ITypeDescriptorContext.OnComponentChanged
+        End Sub
+        Public Function OnComponentChanging() As Boolean Implements ITypeDescriptorContext.OnComponentChanging
+            Return True
+        End Function
+        Public Function GetService(t As Type) As Object Implements IServiceProvider.GetService
+            Return Nothing
+        End Function
+    End Class
+
 End Class

@@ -101,4 +101,62 @@ Public Class RalreRelTests
         Assert.Contains("PushUndoPropertyDouble Img1 DelayDisp 0", kernel.Notifications)
     End Sub
 
+    <Fact>
+    Public Sub PositionTabKeepsEachValueEnteredWithEnter()
+        Dim page As New HostApp.HostPage(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()))
+        Dim fld As KernelManageObject.CLMManageObject = page.Insert("LMFField.OBJFField")
+        Dim tab As New LMTabPosition
+        fld.SetTabPosition(tab)
+        Dim typed As New Dictionary(Of String, String) From {{"txtX", "40"}, {"txtY", "50"}, {"txtW", "210"}, {"txtH", "35"}}
+        For Each box In typed
+            tab.Controls(box.Key).Text = box.Value
+            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tab.Controls(box.Key), {New KeyEventArgs(Keys.Enter)})
+        Next
+        Dim w As CLMObject = page.WrapperOf(fld)
+        Assert.Equal({40, 50, 210, 35}, {w.x, w.y, w.w, w.h})
+        Assert.Equal(typed.Values.ToArray(), typed.Keys.Select(Function(k) tab.Controls(k).Text).ToArray())
+    End Sub
+
+    ' The editor service of the grid: shows the colour dialog, picks 10,20,30 and presses OK.
+    Private Class PickColor
+        Implements IServiceProvider, ITypeDescriptorContext
+        Public Property Instance As Object Implements ITypeDescriptorContext.Instance
+        Public ReadOnly Property Container As IContainer Implements ITypeDescriptorContext.Container
+        Public ReadOnly Property PropertyDescriptor As PropertyDescriptor Implements ITypeDescriptorContext.PropertyDescriptor
+        Public Sub OnComponentChanged() Implements ITypeDescriptorContext.OnComponentChanged
+        End Sub
+        Public Function OnComponentChanging() As Boolean Implements ITypeDescriptorContext.OnComponentChanging
+            Return True
+        End Function
+        Public Function GetService(t As Type) As Object Implements IServiceProvider.GetService
+            Return Nothing
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub LookColourChosenInTheGridIsKept()
+        Dim kernel As New CLMKernel(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()))
+        Dim menu As New LMHypMenuWRP9.CLMMenu(kernel) With {.objectname = "Menu1"}
+        kernel.Page.Objects.Add(menu)
+        menu.AddMenuItem("Item1", "Home")
+        Dim item As LMHypMenuWRP9.CLMMenuItem = Nothing
+        menu.GetMenuItem(0, item)
+        Dim netitem As New LMWebCreatorMenuRes9.NETComClassMenuItem
+        netitem.Init(kernel, New PropertyGrid, menu, item, New ListBox)
+        Dim look As Object = netitem.m_PropsNormal
+        Dim pd As PropertyDescriptor = TypeDescriptor.GetProperties(look)("BGColor")
+        Dim tm As New Timer With {.Interval = 200}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                                    Dim dlg As ColorDialog = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                                    dlg.Color = Color.FromArgb(10, 20, 30)
+                                    CType(GetType(ColorDialog).GetField("okButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), Button).PerformClick()
+                                Next
+                            End Sub
+        tm.Start()
+        pd.SetValue(look, CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(New PickColor With {.Instance = look}, New PickColor, pd.GetValue(look)))
+        tm.Dispose()
+        Assert.Equal("10,20,30", item.PropsNormal.BgColorStr)
+    End Sub
+
 End Class

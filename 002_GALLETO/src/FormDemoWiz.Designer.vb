@@ -75,7 +75,6 @@ Partial Class FormDemoWiz
         '
         'ButOK
         '
-        Me.ButOK.DialogResult = System.Windows.Forms.DialogResult.OK
         resources.ApplyResources(Me.ButOK, "ButOK")
         Me.ButOK.Name = "ButOK"
         Me.ButOK.UseVisualStyleBackColor = True

@@ -141,8 +141,6 @@ SkipError:
         ' Activates code, if any.
         If (Me.txtCode.Text = "") Then
             MsgBox(m_resman.GetString("RES_MUSTENTERCODE"), MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, m_resman.GetString("RES_ERROR"))
-            ' ButOK carries DialogResult.OK, so clearing it here keeps the dialog open until a
-            ' code is entered.
             MyBase.DialogResult = Windows.Forms.DialogResult.None
             Exit Sub
         End If

@@ -86,7 +86,6 @@ Partial Class FormSubDomain
         Me.ButOK.AccessibleName = Nothing
         resources.ApplyResources(Me.ButOK, "ButOK")
         Me.ButOK.BackgroundImage = Nothing
-        Me.ButOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.ButOK.Font = Nothing
         Me.ButOK.Name = "ButOK"
         Me.ButOK.UseVisualStyleBackColor = True

@@ -137,8 +137,6 @@ Public Class FormSubDomain
     Private Sub ButOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOK.Click
         If txtCode.Text = "" Then
             MsgBox(m_resman.GetString("RES_MUSTENTERCODE"), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, m_resman.GetString("RES_ERROR"))
-            ' ButOK has DialogResult.OK set in the designer, so the dialog would close on this
-            ' click. Resetting to None keeps it open until a code is entered.
             Me.DialogResult = Windows.Forms.DialogResult.None
         Else
             Dim hosting As DALSATIXHosting

@@ -585,8 +585,8 @@ Public Class TabAccordion
     End Sub
 
     ''' <summary>
-    ''' Only list positions change. The map is keyed by name and needs no update, and changing
-    ''' SelectedIndex refreshes txtFilename.
+    ''' Only list positions change. The map is keyed by name and needs no update, and txtFilename
+    ''' is refreshed for the moved selection.
     ''' </summary>
     Public Sub Reorder(ByVal direction As String)
         Dim selected As String
@@ -612,6 +612,7 @@ Public Class TabAccordion
                     sectionLBox.Items.Insert(move, selected)
                     sectionLBox.Items.RemoveAt(move + 2)
                     sectionLBox.SelectedIndex = currentPosition + 1
+                    sectionLBox_SelectedIndexChanged(sectionLBox, EventArgs.Empty)
                 End If
             Else
                 If sectionLBox.SelectedIndex - 1 > -1 Then

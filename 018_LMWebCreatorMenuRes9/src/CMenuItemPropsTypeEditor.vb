@@ -412,6 +412,7 @@ Public Class CMenuItemToolTipEditor
         Dim i As Object
         ' The result is read from the form after the editor service closes it.
         If form.DialogResult = Windows.Forms.DialogResult.OK Then
+            value = form.EditText
             If TypeOf context.Instance Is System.Array Then 'multi selection
                 Dim arr As System.Array = context.Instance
                 Dim Men As NETComClassMenuItem

@@ -5,11 +5,20 @@ Public Class LinePropertyClass
     Inherits ClassBasePropertiesObject
 
     Public m_line As OBJLine = Nothing
+    Public m_ResDashStyle() As String = TabList("ComboDashStyle", 5)
+    Public m_ResDashCap() As String = TabList("ComboDashCap", 3)
+    Public m_ResCap() As String = TabList("ComboStartCap", 9)
 
     Public Sub New(ByVal objet As CLMObject, ByVal manobjet As CLMManageObject)
         SetObjectBase(objet)
         m_line = manobjet
     End Sub
+
+    ' The choices of the tab's combo box, in its order.
+    Private Shared Function TabList(ByVal combo As String, ByVal count As Integer) As String()
+        Dim res As New ComponentResourceManager(GetType(TabLine))
+        Return Enumerable.Range(0, count).Select(Function(i) res.GetString(combo & ".Items" & If(i = 0, "", CStr(i)))).ToArray()
+    End Function
 
     Private Sub UpdateLine()
         m_line.ReGenerate()
@@ -50,48 +59,52 @@ Public Class LinePropertyClass
     End Property
 
     ' 0 Solid, 1 Dash, 2 Dot, 3 DashDot, 4 DashDotDot
-    <Category("Line")> Public Property DashStyle() As Integer
+    <Category("Line"), TypeConverter(GetType(LineDashStyleChoice))> Public Property DashStyle() As String
         Get
-            Return m_line.m_DashStyle
+            Return m_ResDashStyle(m_line.m_DashStyle)
         End Get
-        Set(ByVal Value As Integer)
+        Set(ByVal Value As String)
+            If Array.IndexOf(m_ResDashStyle, Value) < 0 Then Return
             m_kernel.PushUndoModifyObject(m_object, False)
-            m_line.m_DashStyle = Value
+            m_line.m_DashStyle = Array.IndexOf(m_ResDashStyle, Value)
             UpdateLine()
         End Set
     End Property
 
     ' 0 Flat, 1 Round, 2 Triangle
-    <Category("Line")> Public Property DashCap() As Integer
+    <Category("Line"), TypeConverter(GetType(LineDashCapChoice))> Public Property DashCap() As String
         Get
-            Return m_line.m_DashCap
+            Return m_ResDashCap(m_line.m_DashCap)
         End Get
-        Set(ByVal Value As Integer)
+        Set(ByVal Value As String)
+            If Array.IndexOf(m_ResDashCap, Value) < 0 Then Return
             m_kernel.PushUndoModifyObject(m_object, False)
-            m_line.m_DashCap = Value
+            m_line.m_DashCap = Array.IndexOf(m_ResDashCap, Value)
             UpdateLine()
         End Set
     End Property
 
     ' 0 Flat, 1 Square, 2 Round, 3 Triangle, 4 NoAnchor, 5 SquareAnchor, 6 RoundAnchor, 7 DiamondAnchor, 8 ArrowAnchor
-    <Category("Line")> Public Property StartCap() As Integer
+    <Category("Line"), TypeConverter(GetType(LineCapChoice))> Public Property StartCap() As String
         Get
-            Return m_line.m_StartCap
+            Return m_ResCap(m_line.m_StartCap)
         End Get
-        Set(ByVal Value As Integer)
+        Set(ByVal Value As String)
+            If Array.IndexOf(m_ResCap, Value) < 0 Then Return
             m_kernel.PushUndoModifyObject(m_object, False)
-            m_line.m_StartCap = Value
+            m_line.m_StartCap = Array.IndexOf(m_ResCap, Value)
             UpdateLine()
         End Set
     End Property
 
-    <Category("Line")> Public Property EndCap() As Integer
+    <Category("Line"), TypeConverter(GetType(LineCapChoice))> Public Property EndCap() As String
         Get
-            Return m_line.m_EndCap
+            Return m_ResCap(m_line.m_EndCap)
         End Get
-        Set(ByVal Value As Integer)
+        Set(ByVal Value As String)
+            If Array.IndexOf(m_ResCap, Value) < 0 Then Return
             m_kernel.PushUndoModifyObject(m_object, False)
-            m_line.m_EndCap = Value
+            m_line.m_EndCap = Array.IndexOf(m_ResCap, Value)
             UpdateLine()
         End Set
     End Property
@@ -139,4 +152,25 @@ Public Class LinePropertyClass
             UpdateLine()
         End Set
     End Property
+End Class
+
+Public Class LineDashStyleChoice
+    Inherits CBaseChoice
+    Protected Overrides Function GetChoices(ByVal props As ClassBasePropertiesObject) As String()
+        Return CType(props, LinePropertyClass).m_ResDashStyle
+    End Function
+End Class
+
+Public Class LineDashCapChoice
+    Inherits CBaseChoice
+    Protected Overrides Function GetChoices(ByVal props As ClassBasePropertiesObject) As String()
+        Return CType(props, LinePropertyClass).m_ResDashCap
+    End Function
+End Class
+
+Public Class LineCapChoice
+    Inherits CBaseChoice
+    Protected Overrides Function GetChoices(ByVal props As ClassBasePropertiesObject) As String()
+        Return CType(props, LinePropertyClass).m_ResCap
+    End Function
 End Class

@@ -22,8 +22,9 @@ Public MustInherit Class CColorEditor
             inColor = Color.FromArgb(CInt(rgb(0)), CInt(rgb(1)), CInt(rgb(2)))
         End If
         If New Util().ChooseColor(GetKernel(objs(0)), GetFormOwner(objs(0)), inColor, outColor) Then
+            value = outColor.R & "," & outColor.G & "," & outColor.B
             For Each o As Object In objs
-                SetValue(o, outColor.R & "," & outColor.G & "," & outColor.B)
+                SetValue(o, value)
             Next
         End If
         Return value

@@ -56,7 +56,7 @@ Public Class LMTabPosition
     End Sub
 
     Private Sub txt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtX.KeyDown, txtY.KeyDown, txtW.KeyDown, txtH.KeyDown
-        If e.KeyCode = Keys.Enter Then Me.ValidateChildren()
+        If e.KeyCode = Keys.Enter Then txt_Validated(sender, e)
     End Sub
 
     Private Sub chkProportional_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkProportional.CheckedChanged

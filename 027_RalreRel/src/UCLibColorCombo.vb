@@ -165,7 +165,7 @@ Public Class UCLibColorCombo
     Private Sub SelectCurrent()
         If cboColor Is Nothing Then Return
         For Each it As ColorItem In cboColor.Items
-            If it.value.ToUpper = m_couleur.ToUpper Or (it.index < 0 And IsTransparent(it.value) And IsTransparent(m_couleur)) Then
+            If it.value.ToUpper = m_couleur.ToUpper Or (it.index >= 0 And m_couleur.ToUpper.StartsWith(it.value.ToUpper & ":")) Or (it.index < 0 And IsTransparent(it.value) And IsTransparent(m_couleur)) Then
                 cboColor.SelectedItem = it
                 Return
             End If
