@@ -135,24 +135,27 @@ Public Class LMFFieldTests
     End Sub
 
     <Fact>
-    Public Sub SingleLineValueSurvivesMovingThroughTheTab()
+    Public Sub SingleAndMultiLineValuesSurviveMovingThroughTheTab()
         Dim page As New HostApp.HostPage(Path.Combine(Path.GetTempPath(), "ffield_" & Guid.NewGuid().ToString("N")))
         Dim f As OBJFField = page.Insert("LMFField.OBJFField")
-        Dim host As New Form
-        Dim tp As New TabPage
-        host.Controls.Add(tp)
-        f.ShowTabElement(tp)
-        host.Show()
-        Dim tab As ContainerControl = tp.Controls(0)
-        Dim box As Control = tab.Controls("PanelTextField").Controls("TextBoxInputText")
-        box.Focus()
-        box.Text = "hello"
-        For i As Integer = 1 To 20
-            tab.SelectNextControl(tab.ActiveControl, True, True, True, True)
-            Application.DoEvents()
+        For Each multi As Boolean In {False, True}
+            Dim value As String = If(multi, "a" & vbCrLf & "b", "hello")
+            f.m_multilines = multi
+            f.m_Value = value
+            Dim host As New Form
+            Dim tp As New TabPage
+            host.Controls.Add(tp)
+            f.ShowTabElement(tp)
+            host.Show()
+            Dim tab As ContainerControl = tp.Controls(0)
+            tab.Controls("PanelTextField").Controls(If(multi, "TextBoxInputMultiLinesText", "TextBoxInputText")).Focus()
+            For i As Integer = 1 To 20
+                tab.SelectNextControl(tab.ActiveControl, True, True, True, True)
+                Application.DoEvents()
+            Next
+            host.Close()
+            Assert.Equal(value, f.m_Value)
         Next
-        host.Close()
-        Assert.Equal("hello", f.m_Value)
     End Sub
 
 End Class

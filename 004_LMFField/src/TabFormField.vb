@@ -435,7 +435,6 @@ Public Class TabFormField
         End If
     End Sub
     Private Sub RadioTextNLines_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioTextMultiLines.CheckedChanged
-        If m_blnInitDone = False Then Exit Sub
         If Me.RadioTextMultiLines.Checked Then
             Me.TextBoxCols.Visible = True
             Me.TextBoxRows.Visible = True
@@ -449,6 +448,7 @@ Public Class TabFormField
             Me.LabelCols.Visible = True
             Me.LabelRows.Visible = True
             Me.LabelWrap.Visible = True
+            If m_blnInitDone = False Then Exit Sub
             m_kernel.PushUndoModifyObject(m_objwrp, False)
             m_formfield.m_password = False
             m_formfield.m_multilines = True
