@@ -133,7 +133,7 @@ Public Class HostDataTests
         kernel.SetMaskColorAt(1, 10, 20, 30, 0, "GlobalColor2")
         Dim text, shadow, bg, bg1, bg2, border As Color, x, y, blur As Integer
         Call New RalreRel.CManagejQuery(kernel).GetjQueryInfoCSS("b", ".ui-bar", text, x, y, blur, shadow, bg, bg1, bg2, border)
-        Assert.Equal({Color.FromArgb(10, 20, 30).ToArgb(), Color.FromArgb(10, 20, 30).ToArgb(), Color.White.ToArgb()}, {bg1.ToArgb(), border.ToArgb(), text.ToArgb()})
+        Assert.Equal({Color.FromArgb(10, 20, 30).ToArgb(), Color.FromArgb(8, 16, 24).ToArgb(), Color.White.ToArgb()}, {bg1.ToArgb(), bg2.ToArgb(), text.ToArgb()})
     End Sub
 
     <Fact>

@@ -369,13 +369,15 @@ Namespace LMHypKernelWrp9
         Public Sub GetApplicationData(ByVal key As String, ByRef value As String)
             value = Nothing
             If ApplicationData.TryGetValue(key, value) OrElse key <> "CSS_Swatchs" Then Return
-            ' The site theme's swatches a to e, from the palette's first colours: bar and button rules as CManagejQuery reads them
+            ' The site theme's swatches a to e, from the palette's first colours (edge and gradient end a fifth darker):
+            ' bar and button rules as CManagejQuery reads them
             value = ""
             For i As Integer = 0 To Math.Min(5, MaskColors.Count) - 1
                 With MaskColors(i)
-                    Dim bg As String = .r.ToString("x2") & .g.ToString("x2") & .b.ToString("x2")
+                    Dim bg As String = String.Format("{0:x2}{1:x2}{2:x2}", .r, .g, .b)
+                    Dim dk As String = String.Format("{0:x2}{1:x2}{2:x2}", .r * 4 \ 5, .g * 4 \ 5, .b * 4 \ 5)
                     Dim fg As String = If(CInt(.r) * 299 + CInt(.g) * 587 + CInt(.b) * 114 > 128000, "333333", "ffffff")
-                    value &= ".ui-bar-" & Chr(97 + i) & ",.ui-btn-up-" & Chr(97 + i) & "{border:1px solid #" & bg & ";background:#" & bg & ";color:#" & fg & ";background-image:linear-gradient( #" & bg & ",#" & bg & ")}" & vbLf
+                    value &= ".ui-bar-" & Chr(97 + i) & ",.ui-btn-up-" & Chr(97 + i) & "{border:1px solid #" & dk & ";background:#" & bg & ";color:#" & fg & ";background-image:linear-gradient( #" & bg & ",#" & dk & ")}" & vbLf
                 End With
             Next
         End Sub
