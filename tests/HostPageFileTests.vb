@@ -74,7 +74,11 @@ Public Class HostPageFileTests
         Dim img As KernelManageObject.CLMManageObject = page.Insert("LMImg.OBJImg")
         Dim tp As New TabPage
         img.ShowTabElement(tp)
+        Dim acts As HostApp.HostTab = ActionsTab(page, img, "OnClick")
+        acts.Visible = False
         CType(Field(tp, "chkExpandOnClick"), CheckBox).Checked = True
+        acts.Visible = True
+        Assert.Equal("Img1.PopUp();", Field(acts, "txtActions").Text)
         Dim call1 As String = "function Img1_OnClick() {" & vbCrLf & "Img1.PopUp();" & vbCrLf & "}"
         Assert.Contains(call1, File.ReadAllText(Path.ChangeExtension(page.Export(), ".js")))
         Dim pag As String = Path.Combine(dir, "index.pag")

@@ -34,6 +34,8 @@ Public Class HostTab
         Controls.Add(m_list)
         AddHandler m_list.SelectedIndexChanged, AddressOf ShowActions
         AddHandler m_body.TextChanged, AddressOf SetActions
+        ' An object may change its script while the tab is hidden (enlarge on click).
+        AddHandler VisibleChanged, AddressOf ShowActions
         If names.Length > 0 Then m_list.SelectedIndex = 0
     End Sub
 
@@ -42,6 +44,7 @@ Public Class HostTab
     End Function
 
     Private Sub ShowActions(ByVal sender As Object, ByVal e As EventArgs)
+        If m_list.SelectedIndex < 0 Then Return
         Dim acts() As String = Nothing
         m_parser.GetEventActionInFunction(m_wrp.Kernel.LMScript, FunctionName(), acts)
         m_body.Tag = True
