@@ -204,4 +204,17 @@ Public Class HostAppTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ObjectTabIsNotShownAgainOverMenuProperties()
+        Dim page As HostApp.HostPage = NewPage()
+        Dim cal As OBJBCal = page.Insert("LMBCal.OBJBCal")
+        Using form As New HostApp.MainForm(page, "")
+            form.SelectObject(cal)
+            CType(form.MainMenuStrip.Items(3), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = "&Menu properties").PerformClick()
+            page.Kernel.ForceEventObjectModified()
+            Dim tabs As TabControl = CType(form.Controls.OfType(Of SplitContainer)().First().Panel2.Controls(0), SplitContainer).Panel1.Controls(0)
+            Assert.IsType(Of LMWebCreatorMenuRes9.TabMenu)(tabs.TabPages(0).Controls(0))
+        End Using
+    End Sub
+
 End Class

@@ -15,7 +15,7 @@ Public Class HostPage
     ' A size or palette change: the objects concerned build their bitmaps again (the window redraws).
     Private Sub KernelNotified(ByVal name As String, ByVal objName As String)
         For Each obj As CLMManageObject In Objects
-            If name = "RegenerateObjects" Or (name = "ReflectSizeChange" And WrapperOf(obj).objectname = objName) Then obj.ReGenerate()
+            If name = "RegenerateObjects" OrElse (name = "ReflectSizeChange" AndAlso WrapperOf(obj).objectname = objName) Then obj.ReGenerate()
         Next
     End Sub
 

@@ -214,9 +214,9 @@ Public Class MainForm
         If obj IsNot Nothing Then SelectObject(obj)
     End Sub
 
-    ' The object's own tab is shown again so that it holds what the grid changed.
+    ' The object's own tab is shown again so that it holds what the grid changed (while the grid holds the object).
     Private Sub GridValueChanged(ByVal sender As Object, ByVal e As PropertyValueChangedEventArgs)
-        If m_selected Is Nothing OrElse m_tabs.TabPages.Count = 0 Then Return
+        If m_selected Is Nothing OrElse m_grid.SelectedObject IsNot m_selected.GetPropertyClass() Then Return
         m_tabs.TabPages(0).Controls.Clear()
         m_selected.ShowTabElement(m_tabs.TabPages(0))
         m_canvas.Invalidate()
