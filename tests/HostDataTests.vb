@@ -73,6 +73,9 @@ Public Class HostDataTests
         f.Dispose()
         Assert.Equal({"Forest.lml", "Ocean.lml"}, listed.OrderBy(Function(s) s).ToArray())
         Assert.Equal("Ocean.lml", Path.GetFileName(kernel.PaletteFilename))
+        Dim r, g, b As Integer, op As Double
+        kernel.FindColorInPalette("GlobalColor1", op, r, g, b, 0)
+        Assert.Equal({0, 70, 110}, {r, g, b})
     End Sub
 
     <Fact>

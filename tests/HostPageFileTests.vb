@@ -145,6 +145,7 @@ Public Class HostPageFileTests
         Next
         Assert.True(File.Exists(Path.Combine(admin, "functions.php")))
         Assert.Contains("id=""Field1Field""", File.ReadAllText(Path.Combine(admin, "index.php")))
+        Assert.Contains("<value><![CDATA[contact]]></value>", File.ReadAllText(Path.Combine(admin, "contact.xml")))
         Dim manage As String = File.ReadAllText(Path.Combine(admin, "manage.php"))
         Assert.Contains("<a href='index.php'", manage)
         Assert.Contains("<a href='contact.php'", manage)

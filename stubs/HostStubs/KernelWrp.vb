@@ -67,7 +67,23 @@ Namespace LMHypKernelWrp9
         Public Language As String = "en-US"
         Public LMScript As String = ""
         Public MaskColors As New List(Of CMaskColor)
-        Public PaletteFilename As String = ""
+        Private m_PaletteFilename As String = ""
+        ' A palette file chosen for the site: its first style's ten colours (name, 100 - t, r, g, b) take the preset slots
+        Public Property PaletteFilename() As String
+            Get
+                Return m_PaletteFilename
+            End Get
+            Set(ByVal value As String)
+                m_PaletteFilename = value
+                If Not File.Exists(value) Then Return
+                Dim lines() As String = File.ReadAllLines(value)
+                Dim first As Integer = Array.FindIndex(lines, Function(l) l.Trim() = "MASKCOLOR {") + 1
+                For i As Integer = 0 To 9
+                    Dim f() As String = lines(first + i).Trim().Split(" "c)
+                    SetMaskColorAt(i, CByte(f(2)), CByte(f(3)), CByte(f(4)), 100 - CInt(f(1)), f(0))
+                Next
+            End Set
+        End Property
         Public CustomColors As Array = New Integer(15) {}
         Public ApplicationData As New Dictionary(Of String, String)
         Public PageW As Integer = 800, PageH As Integer = 600
