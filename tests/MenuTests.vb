@@ -237,9 +237,12 @@ Public Class MenuTests
     End Class
 
     <Fact>
-    Public Sub ItemToolTipChosenInTheGridIsKept()
-        Dim kernel As CLMKernel = Nothing
-        Dim menu As CLMMenu = NewMenu(kernel)
+    Public Sub ItemToolTipChosenInTheGridIsKeptAndSaved()
+        Dim page As New HostApp.HostPage(Path.Combine(Path.GetTempPath(), "menu_" & Guid.NewGuid().ToString("N")))
+        Dim kernel As CLMKernel = page.Kernel
+        Dim menu As New CLMMenu(kernel) With {.objectname = "Menu1"}
+        kernel.Page.Objects.Add(menu)
+        menu.AddMenuItem("Item1", "Home")
         Dim item As CLMMenuItem = Nothing
         menu.GetMenuItem(0, item)
         Dim netitem As New NETComClassMenuItem
@@ -248,6 +251,14 @@ Public Class MenuTests
         Dim ctx As New TypeTip With {.Instance = netitem}
         pd.SetValue(netitem, CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(ctx, ctx, pd.GetValue(netitem)))
         Assert.Equal("Back to the home page", netitem.ToolTip)
+        Dim pageFile As String = Path.Combine(kernel.ProjectDir, "index.pag")
+        page.Save(pageFile)
+        page.Open(pageFile)
+        kernel.Page.Objects.OfType(Of CLMMenu)().Single().GetMenuItem(0, item)
+        Dim tip As CLMToolTip = Nothing
+        item.GetToolTip(tip)
+        Assert.Equal({"Item1", "Back to the home page"}, {item.LogicalName, tip.Message})
+        Directory.Delete(kernel.ProjectDir, True)
     End Sub
 
 End Class

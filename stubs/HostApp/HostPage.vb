@@ -133,6 +133,14 @@ Public Class HostPage
             obj.Save(fio)
             fio.WriteString("}")
         Next
+        ' The page's menus (host objects): name, place and line count, then their lines.
+        For Each m As LMHypMenuWRP9.CLMMenu In Kernel.Page.Objects.OfType(Of LMHypMenuWRP9.CLMMenu)()
+            Dim lines() As String = m.PageLines()
+            fio.WriteString("LMMENU " & m.objectname & " " & m.x & " " & m.y & " " & lines.Length)
+            For Each l As String In lines
+                fio.WriteString(l)
+            Next
+        Next
         ' The page script, after the objects have saved (a Save may change it): its line count, then its lines.
         If Kernel.LMScript.Trim() <> "" Then
             Dim lines() As String = Kernel.LMScript.Replace(vbCrLf, vbLf).TrimEnd(vbLf(0)).Split(vbLf(0))
@@ -161,6 +169,18 @@ Public Class HostPage
                     script &= line & vbCrLf
                 Next
                 Kernel.LMScript = script
+                Continue While
+            End If
+            If marker.StartsWith("LMMENU ") Then
+                Dim mf() As String = marker.Split(" "c)
+                Dim menu As New LMHypMenuWRP9.CLMMenu(Kernel) With {.objectname = mf(1), .x = CInt(mf(2)), .y = CInt(mf(3))}
+                Dim lines(CInt(mf(4)) - 1) As String
+                For i As Integer = 0 To lines.Length - 1
+                    fio.LoadStringW(lines(i))
+                Next
+                menu.LoadPageLines(lines)
+                menu.RecalcWH()
+                Kernel.Page.Objects.Add(menu)
                 Continue While
             End If
             fio.LoadStringW(host)

@@ -191,6 +191,11 @@ Namespace LMHypMenuWRP9
             descs = New String() {"Click", "Mouse enter", "Mouse leave"}
         End Sub
 
+        ' The item's parts as the page file names them
+        Friend Function Parts() As Dictionary(Of String, Object)
+            Return New Dictionary(Of String, Object) From {{"", Me}, {"Normal", PropsNormal}, {"Over", PropsOver}, {"Tip", m_tip}, {"Link", m_branch}}
+        End Function
+
         Public Function Clone() As CLMMenuItem
             Dim c As CLMMenuItem = CType(MemberwiseClone(), CLMMenuItem)
             c.PropsNormal = PropsNormal.Clone()
@@ -329,13 +334,46 @@ Namespace LMHypMenuWRP9
         End Sub
 
         Public Sub LoadEx()
-            For Each line As String In IO.File.ReadAllLines(MenuFilename)
+            ReadFields(IO.File.ReadAllLines(MenuFilename))
+        End Sub
+
+        ' The menu as the page file keeps it: the template's lines, then each item's settings, looks, tooltip and link.
+        Public Function PageLines() As String()
+            Using sw As New IO.StringWriter
+                WriteFields(sw, "", Me, GetType(LMHypKernelWrp9.CLMObject))
+                WriteFields(sw, "Normal.", m_propsNormal, GetType(Object))
+                WriteFields(sw, "Over.", m_propsOver, GetType(Object))
+                For i As Integer = 0 To m_items.Count - 1
+                    For Each part As KeyValuePair(Of String, Object) In m_items(i).Parts()
+                        WriteFields(sw, "Item" & i & part.Key & ".", part.Value, GetType(Object))
+                    Next
+                Next
+                Return sw.ToString().Split(New String() {sw.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+            End Using
+        End Function
+
+        Public Sub LoadPageLines(ByVal lines() As String)
+            m_items.Clear()
+            ReadFields(lines)
+        End Sub
+
+        ' Lines name=value as WriteFields writes them; ItemN<part>. names a part of item N, made as needed.
+        Private Sub ReadFields(ByVal lines() As String)
+            For Each line As String In lines
                 Dim p As Integer = line.IndexOf("="c)
                 If p < 0 Then Continue For
                 Dim name As String = line.Substring(0, p)
                 Dim o As Object = Me, stopAt As Type = GetType(LMHypKernelWrp9.CLMObject)
                 If name.StartsWith("Normal.") Then o = m_propsNormal : stopAt = GetType(Object)
                 If name.StartsWith("Over.") Then o = m_propsOver : stopAt = GetType(Object)
+                Dim item As Match = Regex.Match(name, "^Item(\d+)(\w*)\.")
+                If item.Success Then
+                    Dim i As Integer = CInt(item.Groups(1).Value)
+                    While m_items.Count <= i
+                        m_items.Add(New CLMMenuItem)
+                    End While
+                    o = m_items(i).Parts()(item.Groups(2).Value) : stopAt = GetType(Object)
+                End If
                 name = name.Substring(name.IndexOf("."c) + 1)
                 For Each f As Reflection.FieldInfo In FieldsOf(o.GetType(), stopAt)
                     If f.Name = name AndAlso IsSimple(f.FieldType) Then
