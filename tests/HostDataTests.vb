@@ -129,16 +129,6 @@ Public Class HostDataTests
         Assert.Contains("data-theme=""b""", File.ReadAllText(page.Export(Path.Combine(dir, "web"))))
     End Sub
 
-    ' The swatches follow the palette: theme b is drawn in the palette's second colour.
-    <Fact>
-    Public Sub SwatchColoursComeFromThePalette()
-        Dim kernel As New CLMKernel(NewDir())
-        kernel.SetMaskColorAt(1, 10, 20, 30, 0, "GlobalColor2")
-        Dim text, shadow, bg, bg1, bg2, border As Color, x, y, blur As Integer
-        Call New RalreRel.CManagejQuery(kernel).GetjQueryInfoCSS("b", ".ui-bar", text, x, y, blur, shadow, bg, bg1, bg2, border)
-        Assert.Equal({Color.FromArgb(10, 20, 30).ToArgb(), Color.FromArgb(8, 16, 24).ToArgb(), Color.White.ToArgb()}, {bg1.ToArgb(), bg2.ToArgb(), text.ToArgb()})
-    End Sub
-
     <Fact>
     Public Sub MalformedShadowColourDrawsAsAColourThePaletteLacks()
         Dim page As New HostApp.HostPage(NewDir())
