@@ -1,36 +1,5 @@
 Public Class LMBCalTests
 
-    ' The grid's editor service: the dialog is answered with a colour and OK.
-    Private Class PickColour
-        Implements IWindowsFormsEditorService, IServiceProvider, ITypeDescriptorContext
-        Public Colour As String
-        Public Instance As Object
-        Public Function ShowDialog(ByVal dialog As Form) As DialogResult Implements IWindowsFormsEditorService.ShowDialog
-            CType(dialog, UCClolorChooser).UcLibColorCombo1.Couleur = Colour
-            dialog.DialogResult = DialogResult.OK
-            Return DialogResult.OK
-        End Function
-        Public Sub CloseDropDown() Implements IWindowsFormsEditorService.CloseDropDown
-        End Sub
-        Public Sub DropDownControl(ByVal control As Control) Implements IWindowsFormsEditorService.DropDownControl
-        End Sub
-        Public Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
-            Return Me
-        End Function
-        Public ReadOnly Property Container As IContainer Implements ITypeDescriptorContext.Container
-        Public ReadOnly Property Instance1 As Object Implements ITypeDescriptorContext.Instance
-            Get
-                Return Instance
-            End Get
-        End Property
-        Public ReadOnly Property PropertyDescriptor As PropertyDescriptor Implements ITypeDescriptorContext.PropertyDescriptor
-        Public Sub OnComponentChanged() Implements ITypeDescriptorContext.OnComponentChanged
-        End Sub
-        Public Function OnComponentChanging() As Boolean Implements ITypeDescriptorContext.OnComponentChanging
-            Return True
-        End Function
-    End Class
-
     <Fact>
     Public Sub TabAndGridColoursRoundTripAndExport()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "bcal_" & Guid.NewGuid().ToString("N"))
@@ -43,7 +12,7 @@ Public Class LMBCalTests
         name.GetType().GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(name, {EventArgs.Empty})
         Dim props As BlogCalendarPropertyClass = cal.GetPropertyClass()
         Dim pd As PropertyDescriptor = TypeDescriptor.GetProperties(props)("CalendarTextColor")
-        Dim svc As New PickColour With {.Colour = "ARGB:FF102030", .Instance = props}
+        Dim svc As New GridEditing With {.Instance = props, .Answer = Sub(d) CType(d, UCClolorChooser).UcLibColorCombo1.Couleur = "ARGB:FF102030"}
         CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(svc, svc, pd.GetValue(props))
         Assert.Equal("ARGB:FF102030", props.CalendarTextColor)
         Using b As New Bitmap(200, 200)

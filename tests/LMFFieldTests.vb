@@ -1,36 +1,11 @@
 Public Class LMFFieldTests
 
-    ' The grid's editor service: UCItems is answered with two entries, the second checked, and OK.
-    Private Class FillItems
-        Implements IWindowsFormsEditorService, IServiceProvider, ITypeDescriptorContext
-        Public Props As Object
-        Public Function ShowDialog(ByVal dialog As Form) As DialogResult Implements IWindowsFormsEditorService.ShowDialog
-            Dim lst As CheckedListBox = dialog.Controls("PanelComboField").Controls("CheckedListBoxCombo")
-            lst.Items.Add("Red  [r]")
-            lst.SetItemChecked(lst.Items.Add("Blue"), True)
-            dialog.DialogResult = DialogResult.OK
-            Return DialogResult.OK
-        End Function
-        Public Sub CloseDropDown() Implements IWindowsFormsEditorService.CloseDropDown
-        End Sub
-        Public Sub DropDownControl(ByVal control As Control) Implements IWindowsFormsEditorService.DropDownControl
-        End Sub
-        Public Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
-            Return Me
-        End Function
-        Public ReadOnly Property Container As IContainer Implements ITypeDescriptorContext.Container
-        Public ReadOnly Property Instance As Object Implements ITypeDescriptorContext.Instance
-            Get
-                Return Props
-            End Get
-        End Property
-        Public ReadOnly Property PropertyDescriptor As PropertyDescriptor Implements ITypeDescriptorContext.PropertyDescriptor
-        Public Sub OnComponentChanged() Implements ITypeDescriptorContext.OnComponentChanged
-        End Sub
-        Public Function OnComponentChanging() As Boolean Implements ITypeDescriptorContext.OnComponentChanging
-            Return True
-        End Function
-    End Class
+    ' UCItems is answered with two entries, the second checked.
+    Private Shared Sub FillItems(ByVal dialog As Form)
+        Dim lst As CheckedListBox = dialog.Controls("PanelComboField").Controls("CheckedListBoxCombo")
+        lst.Items.Add("Red  [r]")
+        lst.SetItemChecked(lst.Items.Add("Blue"), True)
+    End Sub
 
     Private Function Sig(ByVal f As OBJFField) As String
         Dim s As String = String.Join("|", f.m_Variable, f.m_OwnerForm, f.m_type, f.m_enabled, f.m_required, f.m_mustdigit, f.m_mustalpha, f.m_mustmail, _
@@ -68,7 +43,7 @@ Public Class LMFFieldTests
                     CType(t.Controls("PanelListField").Controls("CheckBoxListMultipleSelection"), CheckBox).Checked = True
                     Dim props As FormFieldPropertyClass = f.GetPropertyClass()
                     Dim pd As PropertyDescriptor = TypeDescriptor.GetProperties(props)("Values")
-                    Dim svc As New FillItems With {.Props = props}
+                    Dim svc As New GridEditing With {.Instance = props, .Answer = AddressOf FillItems}
                     pd.SetValue(props, CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(svc, svc, pd.GetValue(props)))
                     Assert.Equal("Red|r|False|Blue||True", String.Join("|", f.m_ListValue.Select(Function(v) v.m_value & "|" & v.m_associatevalue & "|" & v.m_selected)))
                 Case 3

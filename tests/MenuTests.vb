@@ -134,7 +134,7 @@ Public Class MenuTests
         Dim nc As New NETComClass
         nc.SetObject(menu)
         nc.Init(kernel, New PropertyGrid)
-        Dim ctx As New Editing With {.Instance = nc}
+        Dim ctx As New GridEditing With {.Instance = nc}
         Dim edit As Action = Sub() Call New CItemsEditor().EditValue(ctx, ctx, "")
         Assert.Equal(1, AddItemIn(Of FormItems)(menu, "ButCancel", edit))
         Assert.Equal(2, AddItemIn(Of FormItems)(menu, "ButOK", edit))
@@ -167,32 +167,12 @@ Public Class MenuTests
         host.Close()
     End Sub
 
-    ' Editor service and context of the item grid: the rollover list gets Pic1 ticked instead of Pic2.
-    Private Class Editing
-        Implements ITypeDescriptorContext, IWindowsFormsEditorService
-        Public Property Instance As Object Implements ITypeDescriptorContext.Instance
-        Public ReadOnly Property Container As IContainer Implements ITypeDescriptorContext.Container
-        Public ReadOnly Property PropertyDescriptor As PropertyDescriptor Implements ITypeDescriptorContext.PropertyDescriptor
-        Public Sub OnComponentChanged() Implements ITypeDescriptorContext.OnComponentChanged
-        End Sub
-        Public Function OnComponentChanging() As Boolean Implements ITypeDescriptorContext.OnComponentChanging
-            Return True
-        End Function
-        Public Function GetService(t As Type) As Object Implements IServiceProvider.GetService
-            Return Me
-        End Function
-        Public Sub CloseDropDown() Implements IWindowsFormsEditorService.CloseDropDown
-        End Sub
-        Public Sub DropDownControl(c As Control) Implements IWindowsFormsEditorService.DropDownControl
-        End Sub
-        Public Function ShowDialog(f As Form) As DialogResult Implements IWindowsFormsEditorService.ShowDialog
-            Dim lb As RalreRel.LMCheckedList = CType(f, RalreRel.UCRollOver).lbRollOver
-            lb.SetItemChecked(lb.Items.IndexOf("Pic2"), False)
-            lb.SetItemChecked(lb.Items.IndexOf("Pic1"), True)
-            f.DialogResult = DialogResult.OK
-            Return f.DialogResult
-        End Function
-    End Class
+    ' The rollover list gets Pic1 ticked instead of Pic2.
+    Private Shared Sub RollOverPic1(ByVal f As Form)
+        Dim lb As RalreRel.LMCheckedList = CType(f, RalreRel.UCRollOver).lbRollOver
+        lb.SetItemChecked(lb.Items.IndexOf("Pic2"), False)
+        lb.SetItemChecked(lb.Items.IndexOf("Pic1"), True)
+    End Sub
 
     <Fact>
     Public Sub ItemRollOverRewritesEnterAndLeaveFunctions()
@@ -204,37 +184,12 @@ Public Class MenuTests
         Dim netitem As New NETComClassMenuItem
         netitem.Init(kernel, New PropertyGrid, menu, item, New ListBox)
         Assert.Equal("Pic2", netitem.RollOver)
-        Dim ctx As New Editing With {.Instance = netitem}
+        Dim ctx As New GridEditing With {.Instance = netitem, .Answer = AddressOf RollOverPic1}
         Call New CMenuItemRollOverEditor().EditValue(ctx, ctx, netitem.RollOver)
         Assert.Equal("Pic1", netitem.RollOver)
         Assert.Contains("function Menu1_Item1_OnMouseLeave() {" & vbCrLf & "Pic1.RollOver(false);" & vbCrLf & "}", kernel.LMScript)
         Assert.DoesNotContain("Pic2", kernel.LMScript)
     End Sub
-
-    ' Editor service of the item grid: the tooltip editor is answered with a new text and OK.
-    Private Class TypeTip
-        Implements ITypeDescriptorContext, IWindowsFormsEditorService
-        Public Property Instance As Object Implements ITypeDescriptorContext.Instance
-        Public ReadOnly Property Container As IContainer Implements ITypeDescriptorContext.Container
-        Public ReadOnly Property PropertyDescriptor As PropertyDescriptor Implements ITypeDescriptorContext.PropertyDescriptor
-        Public Sub OnComponentChanged() Implements ITypeDescriptorContext.OnComponentChanged
-        End Sub
-        Public Function OnComponentChanging() As Boolean Implements ITypeDescriptorContext.OnComponentChanging
-            Return True
-        End Function
-        Public Function GetService(t As Type) As Object Implements IServiceProvider.GetService
-            Return Me
-        End Function
-        Public Sub CloseDropDown() Implements IWindowsFormsEditorService.CloseDropDown
-        End Sub
-        Public Sub DropDownControl(c As Control) Implements IWindowsFormsEditorService.DropDownControl
-        End Sub
-        Public Function ShowDialog(f As Form) As DialogResult Implements IWindowsFormsEditorService.ShowDialog
-            CType(f, RalreRel.UCStringEditor).EditText = "Back to the home page"
-            f.DialogResult = DialogResult.OK
-            Return f.DialogResult
-        End Function
-    End Class
 
     <Fact>
     Public Sub ItemToolTipChosenInTheGridIsKeptAndSaved()
@@ -248,7 +203,7 @@ Public Class MenuTests
         Dim netitem As New NETComClassMenuItem
         netitem.Init(kernel, New PropertyGrid, menu, item, New ListBox)
         Dim pd As PropertyDescriptor = TypeDescriptor.GetProperties(netitem)("ToolTip")
-        Dim ctx As New TypeTip With {.Instance = netitem}
+        Dim ctx As New GridEditing With {.Instance = netitem, .Answer = Sub(f) CType(f, RalreRel.UCStringEditor).EditText = "Back to the home page"}
         pd.SetValue(netitem, CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(ctx, ctx, pd.GetValue(netitem)))
         Assert.Equal("Back to the home page", netitem.ToolTip)
         Dim pageFile As String = Path.Combine(kernel.ProjectDir, "index.pag")

@@ -54,7 +54,7 @@ Public Class QuaroRoTests
         Dim tp As New TabPage
         ln.ShowTabElement(tp)
         Dim combo As ComboBox = tp.Controls(0).Controls("ComboDashStyle")
-        Dim ctx As New HostContext With {.Instance = props}
+        Dim ctx As New GridEditing With {.Instance = props}
         Assert.True(pd.Converter.GetStandardValuesExclusive(ctx))
         Assert.Equal(combo.Items.Cast(Of String)(), pd.Converter.GetStandardValues(ctx).Cast(Of String)())
         pd.SetValue(props, pd.Converter.ConvertFrom("7"))
@@ -64,19 +64,5 @@ Public Class QuaroRoTests
         Assert.Equal(2, CType(tp2.Controls(0).Controls("ComboDashStyle"), ComboBox).SelectedIndex)
     End Sub
 
-    Private Class HostContext
-        Implements ITypeDescriptorContext
-        Public Property Instance As Object Implements ITypeDescriptorContext.Instance
-        Public ReadOnly Property Container As IContainer Implements ITypeDescriptorContext.Container
-        Public ReadOnly Property PropertyDescriptor As PropertyDescriptor Implements ITypeDescriptorContext.PropertyDescriptor
-        Public Sub OnComponentChanged() Implements ITypeDescriptorContext.OnComponentChanged
-        End Sub
-        Public Function OnComponentChanging() As Boolean Implements ITypeDescriptorContext.OnComponentChanging
-            Return True
-        End Function
-        Public Function GetService(t As Type) As Object Implements IServiceProvider.GetService
-            Return Nothing
-        End Function
-    End Class
 
 End Class

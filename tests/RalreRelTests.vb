@@ -117,22 +117,6 @@ Public Class RalreRelTests
         Assert.Equal(typed.Values.ToArray(), typed.Keys.Select(Function(k) tab.Controls(k).Text).ToArray())
     End Sub
 
-    ' The editor service of the grid: shows the colour dialog, picks 10,20,30 and presses OK.
-    Private Class PickColor
-        Implements IServiceProvider, ITypeDescriptorContext
-        Public Property Instance As Object Implements ITypeDescriptorContext.Instance
-        Public ReadOnly Property Container As IContainer Implements ITypeDescriptorContext.Container
-        Public ReadOnly Property PropertyDescriptor As PropertyDescriptor Implements ITypeDescriptorContext.PropertyDescriptor
-        Public Sub OnComponentChanged() Implements ITypeDescriptorContext.OnComponentChanged
-        End Sub
-        Public Function OnComponentChanging() As Boolean Implements ITypeDescriptorContext.OnComponentChanging
-            Return True
-        End Function
-        Public Function GetService(t As Type) As Object Implements IServiceProvider.GetService
-            Return Nothing
-        End Function
-    End Class
-
     <Fact>
     Public Sub LookColourChosenInTheGridIsKept()
         Dim kernel As New CLMKernel(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()))
@@ -154,7 +138,7 @@ Public Class RalreRelTests
                                 Next
                             End Sub
         tm.Start()
-        pd.SetValue(look, CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(New PickColor With {.Instance = look}, New PickColor, pd.GetValue(look)))
+        pd.SetValue(look, CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(New GridEditing With {.Instance = look}, New GridEditing, pd.GetValue(look)))
         tm.Dispose()
         Assert.Equal("10,20,30", item.PropsNormal.BgColorStr)
     End Sub
