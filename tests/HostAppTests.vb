@@ -150,9 +150,10 @@ Public Class HostAppTests
         Dim cal As OBJBCal = page.Insert("LMBCal.OBJBCal")
         Using form As New HostApp.MainForm(page, "")
             form.SelectObject(cal)
-            ' What the grid's colour editors do: write the object, then tell the kernel.
-            cal.m_color_c_tc = "ARGB:FF102030"
-            page.Kernel.ForceEventObjectModified()
+            Dim props As Object = cal.GetPropertyClass()
+            Dim pd As PropertyDescriptor = TypeDescriptor.GetProperties(props)("CalendarTextColor")
+            Dim svc As New GridEditing With {.Instance = props, .Answer = Sub(d) CType(d, UCClolorChooser).UcLibColorCombo1.Couleur = "ARGB:FF102030"}
+            CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(svc, svc, pd.GetValue(props))
             Dim text As RalreRel.UCLibColorCombo = form.Controls.Find("UcLibColorCText", True)(0)
             Assert.Equal("ARGB:FF102030", text.Couleur)
             CType(form.Controls.Find("UcLibColorHFBack", True)(0).Controls.Find("cboColor", True)(0), ComboBox).SelectedIndex = 2
