@@ -207,9 +207,12 @@ Public Class MenuTests
         pd.SetValue(netitem, CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(ctx, ctx, pd.GetValue(netitem)))
         Assert.Equal("Back to the home page", netitem.ToolTip)
         Dim pageFile As String = Path.Combine(kernel.ProjectDir, "index.pag")
+        menu.MenuFilename = "site.mnu"
         page.Save(pageFile)
         page.Open(pageFile)
-        kernel.Page.Objects.OfType(Of CLMMenu)().Single().GetMenuItem(0, item)
+        menu = kernel.Page.Objects.OfType(Of CLMMenu)().Single()
+        Assert.Equal("site.mnu", menu.MenuFilename)
+        menu.GetMenuItem(0, item)
         Dim tip As CLMToolTip = Nothing
         item.GetToolTip(tip)
         Assert.Equal({"Item1", "Back to the home page"}, {item.LogicalName, tip.Message})

@@ -337,9 +337,11 @@ Namespace LMHypMenuWRP9
             ReadFields(IO.File.ReadAllLines(MenuFilename))
         End Sub
 
-        ' The menu as the page file keeps it: the template's lines, then each item's settings, looks, tooltip and link.
+        ' The menu as the page file keeps it: its template's name and lines, then each item's settings, looks, tooltip
+        ' and link.
         Public Function PageLines() As String()
             Using sw As New IO.StringWriter
+                sw.WriteLine("MenuFilename=" & MenuFilename)
                 WriteFields(sw, "", Me, GetType(LMHypKernelWrp9.CLMObject))
                 WriteFields(sw, "Normal.", m_propsNormal, GetType(Object))
                 WriteFields(sw, "Over.", m_propsOver, GetType(Object))
