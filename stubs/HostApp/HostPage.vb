@@ -136,21 +136,31 @@ Public Class HostPage
         ' The page's menus (host objects): name, place and line count, then their lines.
         For Each m As LMHypMenuWRP9.CLMMenu In Kernel.Page.Objects.OfType(Of LMHypMenuWRP9.CLMMenu)()
             Dim lines() As String = m.PageLines()
-            fio.WriteString("LMMENU " & m.objectname & " " & m.x & " " & m.y & " " & lines.Length)
-            For Each l As String In lines
-                fio.WriteString(l)
-            Next
+            WriteBlock(fio, "LMMENU " & m.objectname & " " & m.x & " " & m.y & " ", lines)
         Next
         ' The page script, after the objects have saved (a Save may change it): its line count, then its lines.
         If Kernel.LMScript.Trim() <> "" Then
             Dim lines() As String = Kernel.LMScript.Replace(vbCrLf, vbLf).TrimEnd(vbLf(0)).Split(vbLf(0))
-            fio.WriteString("LMSCRIPT " & lines.Length)
-            For Each l As String In lines
-                fio.WriteString(l)
-            Next
+            WriteBlock(fio, "LMSCRIPT ", lines)
         End If
         fio.Close()
     End Sub
+
+    ' A block of the page file: its head and line count, then its lines.
+    Private Shared Sub WriteBlock(ByVal fio As KernFileIO.KernFileIO, ByVal head As String, ByVal lines() As String)
+        fio.WriteString(head & lines.Length)
+        For Each l As String In lines
+            fio.WriteString(l)
+        Next
+    End Sub
+
+    Private Shared Function ReadBlock(ByVal fio As KernFileIO.KernFileIO, ByVal count As Integer) As String()
+        Dim lines(count - 1) As String
+        For i As Integer = 0 To count - 1
+            fio.LoadStringW(lines(i))
+        Next
+        Return lines
+    End Function
 
     Public Sub Open(ByVal file As String)
         Objects.Clear()
@@ -163,22 +173,13 @@ Public Class HostPage
         While fio.LoadStringW(marker)
             If marker.Trim() = "" Then Continue While
             If marker.StartsWith("LMSCRIPT ") Then
-                Dim script As String = ""
-                For i As Integer = 1 To CInt(marker.Substring(9))
-                    fio.LoadStringW(line)
-                    script &= line & vbCrLf
-                Next
-                Kernel.LMScript = script
+                Kernel.LMScript = String.Concat(ReadBlock(fio, CInt(marker.Substring(9))).Select(Function(l) l & vbCrLf))
                 Continue While
             End If
             If marker.StartsWith("LMMENU ") Then
                 Dim mf() As String = marker.Split(" "c)
                 Dim menu As New LMHypMenuWRP9.CLMMenu(Kernel) With {.objectname = mf(1), .x = CInt(mf(2)), .y = CInt(mf(3))}
-                Dim lines(CInt(mf(4)) - 1) As String
-                For i As Integer = 0 To lines.Length - 1
-                    fio.LoadStringW(lines(i))
-                Next
-                menu.LoadPageLines(lines)
+                menu.LoadPageLines(ReadBlock(fio, CInt(mf(4))))
                 menu.RecalcWH()
                 Kernel.Page.Objects.Add(menu)
                 Continue While
