@@ -123,4 +123,26 @@ Public Class LMImgTests
         Assert.Equal(80, page.WrapperOf(img).h)
     End Sub
 
+    ' A copied mask image given another colour in its tab leaves the original's image as it was.
+    <Fact>
+    Public Sub CopyGivenAnotherMaskColourLeavesTheOriginal()
+        Dim dir As String = ""
+        Dim page As HostApp.HostPage = NewPage(dir)
+        Dim img As OBJImg = page.Insert("LMImg.OBJImg")
+        Dim m As New LMUtilRes9.CMask
+        m.filename = Png(Path.Combine(dir, "m.png"), Color.White)
+        m.maskcolor.name = "GlobalColor2"
+        img.m_masks = {m}
+        img.m_srcfilename = Png(Path.Combine(dir, "s.png"), Color.Gray)
+        img.ReGenerate()
+        Dim before As Color = img.m_bmp.m_bmp.GetPixel(5, 5)
+        Dim c As OBJImg = page.Copy(img)
+        Dim tp As New TabPage
+        c.ShowTabElement(tp)
+        CType(tp.Controls.Find("UcLibColorCombo1", True)(0).Controls.Find("cboColor", True)(0), ComboBox).SelectedIndex = 9
+        Assert.Equal({"GlobalColor2", "Color9"}, {img.m_masks(0).maskcolor.name, c.m_masks(0).maskcolor.name})
+        Assert.NotEqual(before, c.m_bmp.m_bmp.GetPixel(5, 5))
+        Assert.Equal(before, img.m_bmp.m_bmp.GetPixel(5, 5))
+    End Sub
+
 End Class

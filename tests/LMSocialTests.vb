@@ -71,4 +71,24 @@ Public Class LMSocialTests
         Assert.Equal("GlobalColor1:80", soc.m_displayBox(1))
     End Sub
 
+    ' A copied bar with a horizontal gradient is drawn at its own size and keeps its own networks.
+    <Fact>
+    Public Sub CopyIsDrawnAndKeepsItsOwnNetworks()
+        Dim page As New HostApp.HostPage(Path.Combine(Path.GetTempPath(), "soc_" & Guid.NewGuid().ToString("N")))
+        Dim soc As OBJSocial = page.Insert("LMSocial.OBJSocial")
+        Dim tp As New TabPage, tp2 As New TabPage
+        soc.ShowTabElement(tp)
+        Ctl(Of CheckBox)(tp, "faceActiveChk").Checked = True
+        Ctl(Of ComboBox)(tp, "gradientStylecbo").SelectedIndex = 1
+        Dim c As OBJSocial = page.Copy(soc)
+        Using b As New Bitmap(300, 200)
+            page.Draw(Graphics.FromImage(b))
+        End Using
+        Assert.Equal({soc.m_width, soc.m_height, soc.m_padding}, {c.m_width, c.m_height, c.m_padding})
+        c.ShowTabElement(tp2)
+        Ctl(Of CheckBox)(tp2, "diggActiveChk").Checked = True
+        Assert.Equal({"fb"}, soc.m_socorder.ToArray())
+        Assert.Equal({"fb", "di"}, c.m_socorder.ToArray())
+    End Sub
+
 End Class

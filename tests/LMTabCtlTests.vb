@@ -112,4 +112,29 @@ Public Class LMTabCtlTests
         frm.Close()
     End Sub
 
+    ' Exported into the project's Web folder beside two images: every image goes to Web/images and each file named exists.
+    <Fact>
+    Public Sub ExportKeepsTheWebFolderAsTheKernelNamesIt()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "tabctl_" & Guid.NewGuid().ToString("N"))
+        Dim face As String = ""
+        Dim page As HostApp.HostPage = Reopened(dir, face)
+        For Each col As Color In {Color.Red, Color.Blue}
+            Dim img As OBJImg = page.Insert("LMImg.OBJImg")
+            Dim m As New LMUtilRes9.CMask With {.filename = Path.Combine(dir, col.Name & ".png")}
+            Using b As New Bitmap(40, 20)
+                Graphics.FromImage(b).Clear(col)
+                b.Save(m.filename, Imaging.ImageFormat.Png)
+            End Using
+            img.m_masks = {m}
+            img.m_srcfilename = m.filename
+        Next
+        Dim htm As String = page.Export()
+        Dim named As String = File.ReadAllText(htm) & File.ReadAllText(Path.ChangeExtension(htm, ".css"))
+        Dim web As String = Path.Combine(dir, "Web")
+        For Each f As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(named, "[^'(]*images/[^')]+")
+            Assert.True(File.Exists(Path.Combine(web, f.Value)), f.Value)
+        Next
+        Assert.Equal(4, Directory.GetFiles(Path.Combine(web, "images")).Length)
+    End Sub
+
 End Class

@@ -421,10 +421,8 @@ Public Class OBJTabCtl
 		Dim bmp4basesheet As Bitmap = Calcul(0, 0, m_objectwrp.w, m_objectwrp.h, m_ShapeRoundness, m_BorderThickness, m_BorderColor, m_ShadowColor, m_BodyGradientColor1, m_BodyGradientColor2, m_BodyGradientStyle, m_LightAngle, m_Elevation, m_ShadowBlur, m_HeaderHeight, m_HeaderGradientStyle, m_HeaderGradientColor1, m_HeaderGradientColor2, True)
 		Dim hreffile As String
 		m_kernel.GetCurrentHTMLName(hreffile)
-		hreffile = hreffile.ToLower
 		Dim fi As New FileInfo(hreffile)
 		Dim dirimgs As String = fi.DirectoryName & Path.DirectorySeparatorChar & "images"
-		dirimgs = dirimgs.ToLower
 		If (Directory.Exists(dirimgs) = False) Then
 			Directory.CreateDirectory(dirimgs)
 		End If
@@ -438,7 +436,7 @@ Public Class OBJTabCtl
 		' The sheet is rendered at the object's size and drawn scaled to w×h.
 		gf.DrawImage(bmp4basesheet, 0, 0, w, h)
 		Try
-			bf.Save(tmpfile.ToLower)
+			bf.Save(tmpfile)
 		Catch ex As System.Exception
 		End Try
         ' The CSS references the name returned here, not hreffile.
@@ -456,10 +454,8 @@ Public Class OBJTabCtl
         Dim headerh As Integer = m_HeaderHeight + m_BorderThickness * 2 + 20
 		Dim bmp4hover As Bitmap = Calcul(0, 0, m_objectwrp.w, headerh, m_ShapeRoundness, m_BorderThickness, m_BorderColor, m_ShadowColor, m_BodyGradientColor1, m_BodyGradientColor2, m_BodyGradientStyle, m_LightAngle, m_Elevation, m_ShadowBlur, m_HeaderHeight, m_HoverGradientStyle, m_HoverGradientColor1, m_HoverGradientColor2, True)
 		m_kernel.GetCurrentHTMLName(hreffile)
-		hreffile = hreffile.ToLower
 		fi = New FileInfo(hreffile)
 		dirimgs = fi.DirectoryName & Path.DirectorySeparatorChar & "images"
-		dirimgs = dirimgs.ToLower
 		If (Directory.Exists(dirimgs) = False) Then
 			Directory.CreateDirectory(dirimgs)
 		End If
@@ -474,7 +470,7 @@ Public Class OBJTabCtl
 		gf.DrawImage(bmp4hover, 0, 0, w, headerh)
 
 		Try
-			bf.Save(tmpfile.ToLower)
+			bf.Save(tmpfile)
 		Catch ex As System.Exception
 		End Try
         Dim filenamehover As String = m_vbh.OptimiseFileCompare(m_kernel, hreffile, tmpfile)

@@ -687,18 +687,20 @@ Public Class OBJSocial
     End Sub
 
     ''' <summary>
-    ''' Copies references, not contents. Afterwards both objects share the same m_displayBox array
-    ''' and m_socorder list, so changing one changes the other. Sizes are not copied until Calcul or
-    ''' Draw runs.
+    ''' The copy gets its own m_displayBox array and m_socorder list, and the original's sizes.
     ''' </summary>
     Public Overrides Sub CopyFrom(ByVal obj As CLMManageObject)
         Dim src As OBJSocial
         src = obj
 
         m_socialobj = src.m_socialobj
-        m_displayBox = src.m_displayBox
-        m_socorder = src.m_socorder
+        m_displayBox = src.m_displayBox.Clone()
+        m_socorder = src.m_socorder.Clone()
         m_orientation = src.m_orientation
+        m_width = src.m_width
+        m_height = src.m_height
+        m_border = src.m_border
+        m_padding = src.m_padding
     End Sub
 
     ''' <summary>

@@ -1163,8 +1163,12 @@ Public Class OBJImg
         m_PopupW = itmp.m_PopupW
         m_PopupH = itmp.m_PopupH
 
-        ' The mask array is shared, not copied, so changes to its elements show in both objects.
-        m_masks = itmp.m_masks
+        m_masks = New CMask(itmp.m_masks.Count - 1) {}
+        For i As Integer = 0 To m_masks.Count - 1
+            m_masks(i) = New CMask
+            m_masks(i).filename = itmp.m_masks(i).filename
+            m_masks(i).maskcolor.name = itmp.m_masks(i).maskcolor.name
+        Next
         m_border_style = itmp.m_border_style
         m_border_thickness = itmp.m_border_thickness
         m_border_color = itmp.m_border_color
@@ -1176,7 +1180,7 @@ Public Class OBJImg
         m_shadow_blur = itmp.m_shadow_blur
         m_shadowcolor = itmp.m_shadowcolor
 
-        m_bmp = itmp.m_bmp
+        ReGenerate()
     End Sub
 
     ''' <summary>
