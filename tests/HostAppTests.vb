@@ -218,4 +218,34 @@ Public Class HostAppTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CopyKeepsTheHostFieldsAndLinks()
+        Dim page As HostApp.HostPage = NewPage()
+        Dim bt As OBJBut = page.Insert("EldaVo.OBJBut")
+        Dim w As LMHypKernelWrp9.CLMObject = page.WrapperOf(bt)
+        w.IsInitialyVisible = False : w.DelayApp = 1.5 : w.floating = 2 : w.TextToolTip = "Go"
+        For i As Integer = 0 To 1
+            Dim b As LMHypKernelWrp9.CLMBranch = Nothing
+            w.GetBranch(i, b)
+            b.LinkTo = "p" & i & ".html"
+        Next
+        Dim c As LMHypKernelWrp9.CLMObject = page.WrapperOf(page.Copy(bt))
+        Assert.Equal({"False", "1.5", "2", "Go", "p0.html", "p1.html"}, {c.IsInitialyVisible.ToString(), c.DelayApp.ToString(Globalization.CultureInfo.InvariantCulture), c.floating.ToString(), c.TextToolTip, c.Branches(0).LinkTo, c.Branches(1).LinkTo})
+    End Sub
+
+    <Fact>
+    Public Sub CornerResizeShowsTheNewWidthInThePositionTab()
+        Dim page As HostApp.HostPage = NewPage()
+        Dim ln As QuaroRo.OBJLine = page.Insert("QuaroRo.OBJLine")
+        Dim wl As LMHypKernelWrp9.CLMObject = page.WrapperOf(ln)
+        Using form As New HostApp.MainForm(page, "")
+            form.SelectObject(ln)
+            Drag(form, New Point(wl.x + wl.w, wl.y + wl.h), New Point(wl.x + 420, wl.y + 100))
+            Dim txt As TextBox = form.Controls.Find("txtW", True)(0)
+            Assert.Equal("420", txt.Text)
+            txt.GetType().GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(txt, {EventArgs.Empty})
+        End Using
+        Assert.Equal(420, wl.w)
+    End Sub
+
 End Class

@@ -215,4 +215,73 @@ Public Class HostDataTests
         Assert.Equal({"ftp.example.test" & vbCrLf & "ftp.example.test" & vbCrLf & "pat"}, seen)
     End Sub
 
+    <Fact>
+    Public Sub PageAndMenuSystemSettingsAreThereAfterOpen()
+        Dim dir As String = NewDir()
+        Dim page As New HostApp.HostPage(dir)
+        Dim grid As New PropertyGrid
+        Dim host As ToolStripMenuItem = HostMenu(page, grid)
+        Click(host, "Pa&ge properties")
+        grid.SelectedObject.Width = "950"
+        grid.SelectedObject.Padding = 12
+        Click(host, "Menu-s&ystem properties")
+        grid.SelectedObject.Delai_App = "2.5"
+        grid.SelectedObject.Height = "30"
+        Dim pag As String = Path.Combine(dir, "index.pag")
+        page.Save(pag)
+
+        Dim page2 As New HostApp.HostPage(dir)
+        page2.Open(pag)
+        host = HostMenu(page2, grid)
+        Click(host, "Pa&ge properties")
+        Assert.Equal({"950", "12"}, {grid.SelectedObject.Width, grid.SelectedObject.Padding.ToString()})
+        Click(host, "Menu-s&ystem properties")
+        Assert.Equal({"2.5", "30"}, {grid.SelectedObject.Delai_App, grid.SelectedObject.Height})
+    End Sub
+
+    <Fact>
+    Public Sub PaletteAndMobileSwitchAreThereInANewStart()
+        Dim dir As String = NewDir()
+        Dim page As New HostApp.HostPage(dir)
+        page.Kernel.SetMaskColorAt(0, 10, 200, 30, 0, "GlobalColor1")
+        page.Kernel.AddMaskColor(1, 2, 3, 40, "Custom color 1")
+        page.Kernel.SetCustomColors(New Integer() {5, 6})
+        page.Kernel.jQueryMobile = True
+        Dim pag As String = Path.Combine(dir, "index.pag")
+        page.Save(pag)
+
+        Dim page2 As New HostApp.HostPage(dir)
+        page2.Open(pag)
+        Dim k As CLMKernel = page2.Kernel
+        Assert.Equal({"10 200 30", "1 2 3"}, {ColourAt(k, 0), ColourAt(k, k.GetNMaskColor - 1)})
+        Assert.Equal({5, 6}, k.CustomColors)
+        Assert.True(k.jQueryMobile)
+    End Sub
+
+    ' A page file alone, in a project's XML/0.scn: its image's files are found in the project, as the window finds them.
+    <Fact>
+    Public Sub PageFileInTheDataFolderOpensInItsProject()
+        Dim dir As String = NewDir()
+        Dim page As New HostApp.HostPage(dir)
+        Dim img As OBJImg = page.Insert("LMImg.OBJImg")
+        Dim m As New LMUtilRes9.CMask With {.filename = Path.Combine(dir, "m.png")}
+        m.maskcolor.name = "GlobalColor1"
+        img.m_masks = {m}
+        img.m_srcfilename = Path.Combine(dir, "s.png")
+        For Each f As String In {m.filename, img.m_srcfilename}
+            Using b As New Bitmap(40, 20)
+                Graphics.FromImage(b).Clear(Color.Gray)
+                b.Save(f, Imaging.ImageFormat.Png)
+            End Using
+        Next
+        img.ReGenerate()
+        Directory.CreateDirectory(page.Kernel.ScnPath)
+        Dim pag As String = Path.Combine(page.Kernel.ScnPath, "p.pag")
+        page.Save(pag)
+        Dim png As String = Path.Combine("images", "p_Img1.png")
+        Dim window() As Byte = File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(page.Export(Path.Combine(dir, "a"))), png))
+        Assert.Equal(0, HostApp.Program.Main({pag, "--export", Path.Combine(dir, "b")}))
+        Assert.Equal(window, File.ReadAllBytes(Path.Combine(dir, "b", png)))
+    End Sub
+
 End Class

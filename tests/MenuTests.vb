@@ -219,4 +219,31 @@ Public Class MenuTests
         Directory.Delete(kernel.ProjectDir, True)
     End Sub
 
+    <Fact>
+    Public Sub RenameInFormMenuKeepsTheMenuFunctions()
+        Dim kernel As CLMKernel = Nothing
+        Dim menu As CLMMenu = NewMenu(kernel)
+        kernel.LMScript = "function Menu1_Item1_OnMouseEnter() {" & vbCrLf & "Pic2.RollOver(true);" & vbCrLf & "}" & vbCrLf
+        Dim frm As New FormMenu(menu, "en-US")
+        frm.Show()
+        Ctl(frm, "txtName").Text = "Site"
+        frm.ValidateChildren()
+        frm.Close()
+        Assert.Contains("function Site_Item1_OnMouseEnter() {", kernel.LMScript)
+    End Sub
+
+    ' A page beside a template in the data folder: only the template is offered, and a new name becomes a template's.
+    <Fact>
+    Public Sub TemplateChooserOffersOnlyTemplates()
+        Dim kernel As CLMKernel = Nothing
+        NewMenu(kernel)
+        Directory.CreateDirectory(kernel.ScnPath)
+        File.WriteAllText(Path.Combine(kernel.ScnPath, "index.pag"), "")
+        File.WriteAllText(Path.Combine(kernel.ScnPath, "site.mnu"), "")
+        Dim f As New RalreRel.FormSelectMenu(kernel, kernel.ScnPath, "")
+        Assert.Equal({"site.mnu"}, CType(Ctl(f, "lstMenus"), ListBox).Items.Cast(Of String).ToArray())
+        Ctl(f, "txtFilename").Text = "index"
+        Assert.Equal(Path.Combine(kernel.ScnPath, "index.mnu"), f.Filename)
+    End Sub
+
 End Class

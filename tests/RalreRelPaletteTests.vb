@@ -25,4 +25,24 @@ Public Class RalreRelPaletteTests
         Assert.Equal("Custom style", cbo.Text)
     End Sub
 
+    ' The last added colour selected, then Delete twice: the second Delete has no colour left to remove.
+    <Fact>
+    Public Sub SecondDeleteRemovesNothingPastTheEnd()
+        Dim kernel As New LMHypKernelWrp9.CLMKernel(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()))
+        Dim pal As New RalreRel.UCPalette
+        Using f As New Form
+            f.Controls.Add(pal)
+            f.Show()
+            pal.Init(kernel)
+            Dim add As Button = pal.Controls.Find("butAddColor", True)(0), del As Button = pal.Controls.Find("butDelColor", True)(0)
+            add.PerformClick()
+            add.PerformClick()
+            Dim grid As PropertyGrid = pal.m_progridpalette
+            grid.SelectedGridItem = grid.SelectedGridItem.Parent.GridItems.Cast(Of GridItem).First(Function(g) g.Label = "Custom color 2")
+            del.PerformClick()
+            del.PerformClick()
+        End Using
+        Assert.Equal(12, kernel.GetNMaskColor)
+    End Sub
+
 End Class

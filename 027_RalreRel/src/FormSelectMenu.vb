@@ -2,6 +2,8 @@
 ''' Chooses a menu template file in the project data folder, or names a new one there.
 ''' </summary>
 Public Class FormSelectMenu
+    ' Menu templates are files of their own kind.
+    Public Const TemplateExtension As String = ".mnu"
     Private m_kernel As LMHypKernelWrp9.CLMKernel
     Private m_scnpath As String
 
@@ -10,10 +12,8 @@ Public Class FormSelectMenu
         InitializeComponent()
         m_kernel = kernel
         m_scnpath = scnPath
-        ' the templates share the extension of the current one
-        Dim ext As String = System.IO.Path.GetExtension(currentFile)
         If System.IO.Directory.Exists(scnPath) Then
-            For Each f As String In System.IO.Directory.GetFiles(scnPath, "*" & If(ext = "", ".*", ext))
+            For Each f As String In System.IO.Directory.GetFiles(scnPath, "*" & TemplateExtension)
                 lstMenus.Items.Add(System.IO.Path.GetFileName(f))
             Next
         End If
@@ -25,9 +25,15 @@ Public Class FormSelectMenu
     Public ReadOnly Property Filename() As String
         Get
             If txtFilename.Text = "" Then Return ""
-            Return System.IO.Path.Combine(m_scnpath, txtFilename.Text)
+            Return TemplatePath(m_scnpath, txtFilename.Text)
         End Get
     End Property
+
+    ' A template's file in the data folder: a name of another kind gets the templates' extension.
+    Public Shared Function TemplatePath(ByVal scnPath As String, ByVal name As String) As String
+        If Not name.EndsWith(TemplateExtension, StringComparison.OrdinalIgnoreCase) Then name &= TemplateExtension
+        Return System.IO.Path.Combine(scnPath, name)
+    End Function
 
     Private Sub lstMenus_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstMenus.SelectedIndexChanged
         If lstMenus.SelectedIndex >= 0 Then txtFilename.Text = lstMenus.SelectedItem

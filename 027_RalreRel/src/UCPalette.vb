@@ -140,6 +140,8 @@ Public Class UCPalette
         If m_kernel.GetNMaskColor = 0 Then Return
         txtPaletteName.Text = m_kernel.PaletteFilename
         InitPropGridPalette()
+        ' The new grid selects its colour itself; until it reports one, none is selected.
+        m_selectedColor = -1
         m_netcomclass = New CPalette(m_kernel, m_progridpalette)
         m_progridpalette.SelectedObject = m_netcomclass
         m_progridpalette.Refresh()

@@ -39,7 +39,7 @@ Public Module HostMenu
                     m.RecalcWH()
                     kernel.ReflectSizeChange(m.objectname)
                     ' The named template, in the project's data folder where FormSelectMenu lists them
-                    m.MenuFilename = Path.Combine(kernel.ScnPath, m.MenuFilename)
+                    m.MenuFilename = RalreRel.FormSelectMenu.TemplatePath(kernel.ScnPath, m.MenuFilename)
                     Directory.CreateDirectory(Path.GetDirectoryName(m.MenuFilename))
                     m.SaveEx()
                 Else
@@ -65,6 +65,7 @@ Public Module HostMenu
         menu.DropDownItems.Add("&Admin area...", Nothing, Sub() GenerateAdmin(kernel, owner))
         Dim mobile As New ToolStripMenuItem("jQuery Mobile site") With {.CheckOnClick = True, .Checked = kernel.jQueryMobile}
         AddHandler mobile.CheckedChanged, Sub() kernel.jQueryMobile = mobile.Checked
+        AddHandler menu.DropDownOpening, Sub() mobile.Checked = kernel.jQueryMobile
         menu.DropDownItems.Add(mobile)
         menu.DropDownItems.Add("Link (RSS editor)...", Nothing, Sub() ShowText(New RSSEditor.FormLink(NewOwner(kernel)), "tbLink", owner))
         menu.DropDownItems.Add("Link (blog view)...", Nothing, Sub() ShowText(New LMBView.FormLink(NewOwner(kernel)), "tbLink", owner))

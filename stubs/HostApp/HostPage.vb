@@ -83,11 +83,18 @@ Public Class HostPage
         Return obj
     End Function
 
-    ' A new object of obj's class, inserted as Insert does, with obj's size and settings.
+    ' A new object of obj's class, inserted as Insert does, with obj's size, host fields and settings.
     Public Function Copy(ByVal obj As CLMManageObject) As CLMManageObject
         Dim dup As CLMManageObject = Insert(obj.GetType().FullName)
-        WrapperOf(dup).w = WrapperOf(obj).w
-        WrapperOf(dup).h = WrapperOf(obj).h
+        Dim src As CLMObject = WrapperOf(obj), dst As CLMObject = WrapperOf(dup)
+        dst.w = src.w : dst.h = src.h
+        ' The host's fields and branches, as the page file keeps them.
+        dst.IsInitialyVisible = src.IsInitialyVisible : dst.DelayApp = src.DelayApp : dst.floating = src.floating : dst.TextToolTip = src.TextToolTip
+        For i As Integer = 0 To src.Branches.Count - 1
+            Dim b As CLMBranch = Nothing
+            dst.GetBranch(i, b)
+            src.Branches(i).CopyTo(b)
+        Next
         dup.CopyFrom(obj)
         Return dup
     End Function
@@ -119,6 +126,13 @@ Public Class HostPage
         Dim fio As New KernFileIO.KernFileIO()
         fio.OpenWrite(file)
         Kernel.BeginSave(file)
+        ' The site's settings (jQuery Mobile switch, palette), the page's and the menu systems', before the objects,
+        ' which load in them.
+        WriteBlock(fio, "LMSITE " & -CInt(Kernel.jQueryMobile) & " ", Kernel.PaletteLines())
+        WriteBlock(fio, "LMPAGE ", Kernel.Page.SettingLines())
+        For Each ms As LMHypMenuSystemWRP9.CLMMenuSystem In Kernel.Page.Objects.OfType(Of LMHypMenuSystemWRP9.CLMMenuSystem)()
+            WriteBlock(fio, "LMMENUSYSTEM " & ms.objectname & " ", ms.SettingLines())
+        Next
         For Each obj As CLMManageObject In Objects
             Dim wrp As CLMObject = WrapperOf(obj)
             obj.PreSave()
@@ -174,6 +188,21 @@ Public Class HostPage
             If marker.Trim() = "" Then Continue While
             If marker.StartsWith("LMSCRIPT ") Then
                 Kernel.LMScript = String.Concat(ReadBlock(fio, CInt(marker.Substring(9))).Select(Function(l) l & vbCrLf))
+                Continue While
+            End If
+            If marker.StartsWith("LMSITE ") Then
+                Kernel.jQueryMobile = marker.Split(" "c)(1) = "1"
+                Kernel.LoadPaletteLines(ReadBlock(fio, CInt(marker.Split(" "c)(2))))
+                Continue While
+            End If
+            If marker.StartsWith("LMPAGE ") Then
+                Kernel.Page.LoadSettingLines(ReadBlock(fio, CInt(marker.Substring(7))))
+                Continue While
+            End If
+            If marker.StartsWith("LMMENUSYSTEM ") Then
+                Dim ms As New LMHypMenuSystemWRP9.CLMMenuSystem(Kernel) With {.objectname = marker.Split(" "c)(1)}
+                ms.LoadSettingLines(ReadBlock(fio, CInt(marker.Split(" "c)(2))))
+                Kernel.Page.Objects.Add(ms)
                 Continue While
             End If
             If marker.StartsWith("LMMENU ") Then

@@ -9,6 +9,7 @@ Public Class MainForm
     Private m_grid As New PropertyGrid With {.Dock = DockStyle.Fill}
     Private m_selected As CLMManageObject
     Private m_last As Point
+    Private m_box As Rectangle
     Private m_dragging As Boolean
     Private m_resizing As Boolean
     Private m_ratio As Double
@@ -74,6 +75,12 @@ Public Class MainForm
         AddHandler m_canvas.MouseDown, AddressOf CanvasMouseDown
         AddHandler m_canvas.MouseMove, AddressOf CanvasMouseMove
         AddHandler m_canvas.MouseUp, Sub()
+                                         ' A move or resize shows the object's tabs again, on the same tab, as a grid change does.
+                                         If m_dragging AndAlso BoxOf(m_selected) <> m_box Then
+                                             Dim tab As Integer = m_tabs.SelectedIndex
+                                             SelectObject(m_selected)
+                                             m_tabs.SelectedIndex = tab
+                                         End If
                                          m_dragging = False
                                          m_grid.Refresh()
                                      End Sub
@@ -102,10 +109,14 @@ Public Class MainForm
 
     Private Function HitTest(ByVal p As Point) As CLMManageObject
         For i As Integer = m_page.Objects.Count - 1 To 0 Step -1
-            Dim wrp As CLMObject = m_page.WrapperOf(m_page.Objects(i))
-            If New Rectangle(wrp.x, wrp.y, wrp.w, wrp.h).Contains(p) Then Return m_page.Objects(i)
+            If BoxOf(m_page.Objects(i)).Contains(p) Then Return m_page.Objects(i)
         Next
         Return Nothing
+    End Function
+
+    Private Function BoxOf(ByVal obj As CLMManageObject) As Rectangle
+        Dim wrp As CLMObject = m_page.WrapperOf(obj)
+        Return New Rectangle(wrp.x, wrp.y, wrp.w, wrp.h)
     End Function
 
     ' The selected object's bottom-right corner, dragged to resize it.
@@ -120,6 +131,7 @@ Public Class MainForm
         If m_resizing Then obj = m_selected : m_ratio = m_page.WrapperOf(obj).w / m_page.WrapperOf(obj).h
         If obj IsNot m_selected Then SelectObject(obj)
         m_dragging = obj IsNot Nothing
+        If m_dragging Then m_box = BoxOf(obj)
         m_last = e.Location
         m_canvas.Focus()
     End Sub

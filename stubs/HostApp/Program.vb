@@ -14,7 +14,11 @@ Public Module Program
             End Select
             i += 1
         End While
-        If project = "" And pageFile <> "" Then project = Path.GetDirectoryName(Path.GetFullPath(pageFile))
+        If project = "" And pageFile <> "" Then
+            project = Path.GetDirectoryName(Path.GetFullPath(pageFile))
+            ' A page in a project's data folder XML/0.scn belongs to the folder that holds XML.
+            If project.EndsWith(Path.DirectorySeparatorChar & Path.Combine("XML", "0.scn")) Then project = Path.GetDirectoryName(Path.GetDirectoryName(project))
+        End If
         If project = "" Then project = Path.Combine(Path.GetTempPath(), "HostApp_" & DateTime.Now.ToString("yyyyMMdd_HHmmss"))
         Dim page As New HostPage(project)
         If pageFile <> "" Then page.Open(pageFile)

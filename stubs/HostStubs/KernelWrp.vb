@@ -374,6 +374,22 @@ Namespace LMHypKernelWrp9
             MaskColors.RemoveAt(i)
         End Sub
 
+        ' The palette as the page file keeps it: a line per colour (t r g b name), then the custom colours.
+        Public Function PaletteLines() As String()
+            Dim l As List(Of String) = MaskColors.ConvertAll(Function(c) c.t & " " & c.r & " " & c.g & " " & c.b & " " & c.name)
+            l.Add(String.Join(" ", CustomColors.Cast(Of Object)()))
+            Return l.ToArray()
+        End Function
+
+        Public Sub LoadPaletteLines(ByVal lines() As String)
+            MaskColors.Clear()
+            For i As Integer = 0 To lines.Length - 2
+                Dim f() As String = lines(i).Split(New Char() {" "c}, 5)
+                MaskColors.Add(New CMaskColor(CByte(f(1)), CByte(f(2)), CByte(f(3)), CInt(f(0)), f(4)))
+            Next
+            CustomColors = Array.ConvertAll(lines(lines.Length - 1).Split(" "c), Function(v) CInt(v))
+        End Sub
+
         Public Sub GetCustomColors(ByRef colors As Array)
             colors = CType(CustomColors.Clone(), Array)
         End Sub
@@ -667,6 +683,52 @@ Namespace LMHypKernelWrp9
             If Kernel Is Nothing OrElse oldName = "" OrElse oldName = newName Then Return
             Kernel.LMScript = System.Text.RegularExpressions.Regex.Replace(Kernel.LMScript, "\b" & System.Text.RegularExpressions.Regex.Escape(oldName) & "(?=[_.])", newName)
         End Sub
+
+        ' Settings that no file keeps: a template's own name, the object's name (a page takes its file's) and its window.
+        Private Shared ReadOnly Unsaved() As String = {"MenuFilename", "m_name", "hwnd"}
+
+        ' The wrapper's settings as the page file keeps them: a "name=value" line per field.
+        Public Function SettingLines() As String()
+            Using sw As New IO.StringWriter
+                WriteFields(sw, "", Me, GetType(Object))
+                Return sw.ToString().Split(New String() {sw.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+            End Using
+        End Function
+
+        Public Sub LoadSettingLines(ByVal lines() As String)
+            For Each line As String In lines
+                SetField(Me, GetType(Object), line.Substring(0, line.IndexOf("="c)), line.Substring(line.IndexOf("="c) + 1))
+            Next
+        End Sub
+
+        Protected Shared Sub SetField(ByVal o As Object, ByVal stopAt As Type, ByVal name As String, ByVal v As String)
+            For Each f As Reflection.FieldInfo In FieldsOf(o.GetType(), stopAt)
+                If f.Name = name AndAlso IsSimple(f.FieldType) Then
+                    f.SetValue(o, If(f.FieldType.IsEnum, [Enum].Parse(f.FieldType, v), Convert.ChangeType(v, f.FieldType, Globalization.CultureInfo.InvariantCulture)))
+                End If
+            Next
+        End Sub
+
+        Protected Shared Sub WriteFields(ByVal sw As IO.TextWriter, ByVal prefix As String, ByVal o As Object, ByVal stopAt As Type)
+            For Each f As Reflection.FieldInfo In FieldsOf(o.GetType(), stopAt)
+                If IsSimple(f.FieldType) AndAlso Array.IndexOf(Unsaved, f.Name) < 0 Then
+                    sw.WriteLine(prefix & f.Name & "=" & Convert.ToString(If(f.FieldType.IsEnum, CInt(f.GetValue(o)), f.GetValue(o)), Globalization.CultureInfo.InvariantCulture))
+                End If
+            Next
+        End Sub
+
+        Protected Shared Function IsSimple(ByVal t As Type) As Boolean
+            Return t Is GetType(String) OrElse t.IsPrimitive OrElse t.IsEnum
+        End Function
+
+        Protected Shared Function FieldsOf(ByVal t As Type, ByVal stopAt As Type) As List(Of Reflection.FieldInfo)
+            Dim l As New List(Of Reflection.FieldInfo)
+            While t IsNot Nothing AndAlso t IsNot stopAt
+                l.AddRange(t.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.DeclaredOnly))
+                t = t.BaseType
+            End While
+            Return l
+        End Function
 
         Public Overridable Function GetTypeOf() As String
             Return Me.GetType().FullName

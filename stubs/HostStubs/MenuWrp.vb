@@ -240,12 +240,14 @@ Namespace LMHypMenuWRP9
             MyBase.New(kernel)
         End Sub
 
-        Private Property ILMMenu_ObjectName() As String Implements ILMMenu.ObjectName
+        ' A rename renames the menu's functions in the page script, as the host's rename does.
+        Public Overrides Property objectname() As String Implements ILMMenu.ObjectName
             Get
-                Return objectname
+                Return MyBase.objectname
             End Get
             Set(ByVal value As String)
-                objectname = value
+                ObjectNameChanged(MyBase.objectname, value)
+                MyBase.objectname = value
             End Set
         End Property
 
@@ -376,36 +378,9 @@ Namespace LMHypMenuWRP9
                     End While
                     o = m_items(i).Parts()(item.Groups(2).Value) : stopAt = GetType(Object)
                 End If
-                name = name.Substring(name.IndexOf("."c) + 1)
-                For Each f As Reflection.FieldInfo In FieldsOf(o.GetType(), stopAt)
-                    If f.Name = name AndAlso IsSimple(f.FieldType) Then
-                        Dim v As String = line.Substring(p + 1)
-                        f.SetValue(o, If(f.FieldType.IsEnum, [Enum].Parse(f.FieldType, v), Convert.ChangeType(v, f.FieldType, Globalization.CultureInfo.InvariantCulture)))
-                    End If
-                Next
+                SetField(o, stopAt, name.Substring(name.IndexOf("."c) + 1), line.Substring(p + 1))
             Next
         End Sub
-
-        Private Shared Sub WriteFields(ByVal sw As IO.TextWriter, ByVal prefix As String, ByVal o As Object, ByVal stopAt As Type)
-            For Each f As Reflection.FieldInfo In FieldsOf(o.GetType(), stopAt)
-                If IsSimple(f.FieldType) AndAlso f.Name <> "MenuFilename" Then
-                    sw.WriteLine(prefix & f.Name & "=" & Convert.ToString(If(f.FieldType.IsEnum, CInt(f.GetValue(o)), f.GetValue(o)), Globalization.CultureInfo.InvariantCulture))
-                End If
-            Next
-        End Sub
-
-        Private Shared Function IsSimple(ByVal t As Type) As Boolean
-            Return t Is GetType(String) OrElse t.IsPrimitive OrElse t.IsEnum
-        End Function
-
-        Private Shared Function FieldsOf(ByVal t As Type, ByVal stopAt As Type) As List(Of Reflection.FieldInfo)
-            Dim l As New List(Of Reflection.FieldInfo)
-            While t IsNot Nothing AndAlso t IsNot stopAt
-                l.AddRange(t.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.DeclaredOnly))
-                t = t.BaseType
-            End While
-            Return l
-        End Function
 
         Private Shared Sub CopyFields(ByVal src As Object, ByVal dst As Object, ByVal stopAt As Type)
             For Each f As Reflection.FieldInfo In FieldsOf(src.GetType(), stopAt)
