@@ -133,4 +133,27 @@ Public Class LMFFieldTests
         Next
     End Sub
 
+    ' Fields the page no longer holds, dropped by File > Open or deleted, don't count for it.
+    <Fact>
+    Public Sub DroppedFieldsNoLongerCountForThePage()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "ffield_" & Guid.NewGuid().ToString("N"))
+        Dim page As New HostApp.HostPage(dir)
+        Tab(page.Insert("LMFField.OBJFField"))
+        Dim f As OBJFField = page.Insert("LMFField.OBJFField")
+        Tab(f)
+        f.m_Value = "x"
+        Dim pag As String = Path.Combine(dir, "p.pag")
+        page.Save(pag)
+        page.Open(pag)
+        Dim html As String = File.ReadAllText(page.Export(Path.Combine(dir, "web")))
+        Assert.Equal(1, Split(html, "<form id=""form1""").Length - 1)
+
+        CType(page.Objects(0), OBJFField).m_Variable = "email"
+        page.Remove(page.Objects(0))
+        f = page.Insert("LMFField.OBJFField")
+        Assert.DoesNotContain("email", CType(Tab(f).Controls("ComboBoxVariable"), ComboBox).Items.Cast(Of Object).Select(Function(i) i.ToString()))
+        html = File.ReadAllText(page.Export(Path.Combine(dir, "web")))
+        Assert.Equal(1, Split(html, "<form id=""form1""").Length - 1)
+    End Sub
+
 End Class

@@ -246,4 +246,30 @@ Public Class MenuTests
         Assert.Equal(Path.Combine(kernel.ScnPath, "index.mnu"), f.Filename)
     End Sub
 
+    ' A cleared file name in the template chooser gives no OK: the menu keeps its template.
+    <Fact>
+    Public Sub TemplateChooserRefusesAnEmptyFileName()
+        Dim kernel As CLMKernel = Nothing
+        Dim menu As CLMMenu = NewMenu(kernel)
+        menu.MenuFilename = Path.Combine(kernel.ScnPath, "site.mnu")
+        Dim frm As New FormMenu(menu, "en-US")
+        frm.Show()
+        Dim tm As New Timer With {.Interval = 150}
+        AddHandler tm.Tick, Sub()
+                                For Each f As RalreRel.FormSelectMenu In Application.OpenForms.OfType(Of RalreRel.FormSelectMenu)().ToList()
+                                    Ctl(f, "txtFilename").Text = ""
+                                    Press(f, "butOK")
+                                    If f.DialogResult = DialogResult.None Then Press(f, "butCancel")
+                                Next
+                            End Sub
+        tm.Start()
+        Try
+            Press(frm, "butMenuManager")
+        Finally
+            tm.Dispose()
+            frm.Close()
+        End Try
+        Assert.Equal(Path.Combine(kernel.ScnPath, "site.mnu"), menu.MenuFilename)
+    End Sub
+
 End Class

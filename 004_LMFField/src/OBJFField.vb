@@ -36,7 +36,7 @@ Public Class OBJFField
 
     Public Const DefaultFormName As String = "form1"
 
-    ' Every field created, so that a field can list the variables and forms of its page.
+    ' Every field created and not yet destroyed, so that a field can list the variables and forms of its page.
     Private Shared s_fields As New List(Of OBJFField)
 
     Private m_kernel As CLMKernel
@@ -76,6 +76,10 @@ Public Class OBJFField
         m_bmpThumbnail.MakeTransparent(Color.Magenta)
         SupportsApparition = True
         s_fields.Add(Me)
+    End Sub
+
+    Public Overrides Sub Destroy()
+        s_fields.Remove(Me)
     End Sub
 
     Public Overrides ReadOnly Property ObjectName() As String

@@ -56,6 +56,7 @@ Partial Class FormSelectMenu
         '
         resources.ApplyResources(Me.butOK, "butOK")
         Me.butOK.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.butOK.Enabled = False
         Me.butOK.Name = "butOK"
         '
         'butCancel

@@ -35,6 +35,11 @@ Public Class FormSelectMenu
         Return System.IO.Path.Combine(scnPath, name)
     End Function
 
+    ' No template without a file name.
+    Private Sub txtFilename_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFilename.TextChanged
+        butOK.Enabled = txtFilename.Text <> ""
+    End Sub
+
     Private Sub lstMenus_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstMenus.SelectedIndexChanged
         If lstMenus.SelectedIndex >= 0 Then txtFilename.Text = lstMenus.SelectedItem
     End Sub

@@ -177,6 +177,10 @@ Public Class HostPage
     End Function
 
     Public Sub Open(ByVal file As String)
+        ' The open page's objects are dropped as Remove drops one.
+        For Each obj As CLMManageObject In Objects
+            obj.Destroy()
+        Next
         Objects.Clear()
         Kernel.Page.Objects.Clear()
         Dim fio As New KernFileIO.KernFileIO()
