@@ -381,6 +381,7 @@ Public Class adminGenerator
         jsTag = ""
 
         sr = New StreamReader(processPath & fileName, System.Text.Encoding.UTF8)
+        Try
 
         '    Read the file until the body
         tempStr = ""
@@ -441,6 +442,7 @@ Public Class adminGenerator
                 ' Strip the html id from the tag when it's a textArea
                 divId = getIdFromDivTag(tempStr)
                 tempStr = sr.ReadLine()
+                If tempStr Is Nothing Then tempStr = ""
                 countDiv(divCount, tempStr)
 
                 xmlOutput &= vbTab & "<element>" & vbCrLf & vbTab & vbTab & "<id>" & divId & "</id>" & vbCrLf & vbTab & vbTab & "<type>text</type>" & vbCrLf & vbTab & vbTab & "<value><![CDATA[" & tempStr & "]]></value>" & vbCrLf & vbTab & "</element>" & vbCrLf
@@ -451,6 +453,7 @@ Public Class adminGenerator
                 htmlOutput &= sa & "<?php $manager->writeXMLValue(""" & divId & """); ?>" & vbCrLf
                 htmlOutput &= sa & "</textarea></div>" & vbCrLf
                 tempStr = sr.ReadLine()
+                If tempStr Is Nothing Then tempStr = ""
                 countDiv(divCount, tempStr)
 
             ElseIf (tempStr.StartsWith("<form")) Then
@@ -500,9 +503,10 @@ Public Class adminGenerator
             End If
 
             tempStr = sr.ReadLine()
+            If tempStr Is Nothing Then tempStr = "</body>"
             countDiv(divCount, tempStr)
 
-        Loop While (Not tempStr.StartsWith("</body"))
+        Loop While (Not tempStr.TrimStart().StartsWith("</body"))
 
         xmlOutput = xmlOutput & "</page>"
 
@@ -686,6 +690,9 @@ Public Class adminGenerator
         End If
 
         Return True
+        Finally
+            sr.Close()
+        End Try
     End Function
 
     Private Function checkIfFramedPage(ByVal fileName As String) As Boolean
