@@ -10,7 +10,9 @@ Partial Public Class DALSATIXHosting
                 m_servers.Add(New DALSATIXHostingServer(kk.GetValue("displayName"), kk.GetValue("domain"), kk.GetValue("host"), kk.GetValue("port"), _
                     kk.GetValue("username"), g_crypto.Decrypt(kk.GetValue("password"), "Password"), kk.GetValue("folder"), kk.GetValue("defaultFolder"), _
                     CType(kk.GetValue("type"), ConnectionType), Date.ParseExact(kk.GetValue("creationDate"), "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture)))
+                kk.Close()
             Next
+            k.Close()
         End If
 
         'project connection from XML\0.scn\galleto.ini

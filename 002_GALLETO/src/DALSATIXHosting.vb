@@ -94,8 +94,10 @@ Partial Public Class DALSATIXHosting
             kk.SetValue("creationDate", s.creationDate.ToString("yyyy-MM-dd"))
 
 
+            kk.Close()
             iloc = iloc + 1
         Next
+        k.Close()
 
         'save project connection to ini file in XML\0.scn\galleto.ini
         Dim kernel As LMHypKernelWrp9.CLMKernel
@@ -145,6 +147,7 @@ Partial Public Class DALSATIXHosting
             server.displayName = "DALSATIX FTPCopyDir"
             server.port = 21
             Me.m_servers.Add(server)
+            key.Close()
         End If
     End Sub
 
@@ -176,12 +179,16 @@ Partial Public Class DALSATIXHosting
             getReq.Timeout = 10000
             Try
                 Dim getResp As WebResponse = getReq.GetResponse()
-                Dim getReader As StreamReader = New StreamReader(getResp.GetResponseStream())
-                Dim getResult As String = getReader.ReadToEnd()
+                Dim getResult As String
+                Try
+                    Dim getReader As StreamReader = New StreamReader(getResp.GetResponseStream())
+                    getResult = getReader.ReadToEnd()
 
-                'close connections
-                getResp.Close()
-                getReader.Close()
+                    'close connections
+                    getReader.Close()
+                Finally
+                    getResp.Close()
+                End Try
 
                 'parse result
                 Dim myreg As Regex = New Regex("\\[uU]([0-9A-Fa-f]{4})")
@@ -226,6 +233,7 @@ Partial Public Class DALSATIXHosting
             End Try
         Finally
             wait_form.Hide()
+            wait_form.Dispose()
         End Try
     End Sub
 
@@ -308,6 +316,7 @@ Partial Public Class DALSATIXHosting
 
         Finally
             wait_form.Hide()
+            wait_form.Dispose()
         End Try
 
     End Sub
