@@ -84,13 +84,20 @@ Public Class FormDemoWiz
         ' bytes.
         myRequest.ContentLength = byteContentData.Length
 
-        ' send it
-        myPostStream = myRequest.GetRequestStream()
-        myPostStream.Write(byteContentData, 0, byteContentData.Length)
-        myPostStream.Close()
+        Dim myResponse As WebResponse = Nothing
+        Try
+            ' send it
+            myPostStream = myRequest.GetRequestStream()
+            myPostStream.Write(byteContentData, 0, byteContentData.Length)
+            myPostStream.Close()
 
-        ' wait for response
-        Dim myResponse As WebResponse = myRequest.GetResponse()
+            ' wait for response
+            myResponse = myRequest.GetResponse()
+        Catch ex As WebException
+            If (ex.Response IsNot Nothing) Then ex.Response.Close()
+            MsgBox(m_resman.GetString("RES_DOMAIN_ERROR_UNSPECIFIED"), MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, Nothing)
+            Exit Sub
+        End Try
         myPostStream = myResponse.GetResponseStream()
         Dim myReader As StreamReader = New StreamReader(myPostStream)
         Dim szResult As String = myReader.ReadToEnd()
@@ -119,6 +126,10 @@ Public Class FormDemoWiz
 
         ' An error occured
         dwPos = arrDom.LocateTag("message")
+        If (dwPos = -1) Then
+            MsgBox(m_resman.GetString("RES_DOMAIN_ERROR_UNSPECIFIED"), MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, Nothing)
+            GoTo SkipError
+        End If
         Dim szReason As String = arrDom.Item(dwPos)
         ' Strips the key and surrounding quotes, so "message": "Taken" becomes Taken.
         szReason = szReason.Replace("""message"": ", "")
