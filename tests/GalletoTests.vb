@@ -134,12 +134,14 @@ Public Class GalletoTests
         File.WriteAllText(root & "sub/new.htm", "xyz")
         File.SetLastWriteTime(root & "old.htm", New Date(2020, 1, 1, 10, 0, 0))
         File.SetLastWriteTime(root & "sub/new.htm", New Date(2024, 1, 1, 10, 0, 0))
+        Directory.CreateDirectory(root & "sub/sub2")
+        File.WriteAllText(root & "sub/sub2/deep.htm", "abcd")
         Dim args As Object() = {Nothing, root}
         GetType(FormMain).GetMethod("GetLocalBranch", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(New FormMain, args)
         Dim coll As Collection = args(0)
         Dim newer = coll.Cast(Of FormMain.DirEntry).Where(Function(de) de.sDate >= "2023-06-01 00:00:00").Select(Function(de) de.filename & ":" & de.lSize)
-        Assert.Equal({"sub:0", "sub\new.htm:3"}, newer.OrderBy(Function(x) x).ToArray())
-        Assert.Equal(3, coll.Count)
+        Assert.Equal({"sub:0", "sub\new.htm:3", "sub\sub2:0", "sub\sub2\deep.htm:4"}, newer.OrderBy(Function(x) x).ToArray())
+        Assert.Equal(5, coll.Count)
         Directory.Delete(root, True)
     End Sub
 

@@ -16,6 +16,7 @@ Public Class FormMain
     Private m_UCProgress As UCProgress
 
     Private m_totalTransfered As Long = 0 'Total number of bytes transferred in batch
+    Private m_totalBytes As Long = 0 'Estimated total number of bytes in batch
     Public g_ftpOperationInProgress As Long = 0 'if !=0, at least one FTP command is in progress
     Private relativeRemotePath, relativeLocalPath As String
     Private m_currentFileSize As Long = 0
@@ -234,10 +235,11 @@ Public Class FormMain
                 GetLocalFiles(localFiles, txtLocalDir.Text, False)
                 RemoteUploadFiles(localFiles)
 
-            Catch
+            Catch ex As Exception
+                MsgBox(ResMan.GetString("ExceptionMsg") & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Finally
                 ' The connection is always closed after an upload attempt, including after an
-                ' exception, which is swallowed here.
+                ' exception, which is reported here.
                 Disconnect()
             End Try
         End If
@@ -277,7 +279,6 @@ Public Class FormMain
 
             AxXceedFtp1.UserName = Me.txtUsername.Text
             AxXceedFtp1.Password = Me.txtPassword.Text
-            If Me.txtUsername.Text = "test_account" Then MsgBox(Me.txtPassword.Text, MsgBoxStyle.Information, "DEBUG TESTEUR - Echo du mot de passe")
             AxXceedFtp1.ServerAddress = Me.txtHost.Text
             AxXceedFtp1.ServerPort = 21
 
@@ -405,20 +406,22 @@ Public Class FormMain
     End Sub
 
     ''' <summary>
-    ''' The loop bound is read once, so entries appended by the inner calls are not visited by this
-    ''' loop. relativeLocalPath must hold the branch's prefix on entry and is cleared on exit.
+    ''' The loop bound is read on every pass, so entries appended by the inner calls are visited by
+    ''' this loop too. relativeLocalPath must hold the branch's prefix on entry and is cleared on exit.
     ''' </summary>
     Private Sub GetLocalBranch(ByRef colFiles As Collection, ByVal directory As String)
         Dim index As Integer, de As DirEntry
 
         GetLocalFiles(colFiles, directory, False)
-        For index = 1 To colFiles.Count
+        index = 1
+        While index <= colFiles.Count
             de = CType(colFiles.Item(index), FormMain.DirEntry)
             If de.dType = DirEntryType.DET_DIRECTORY Then
                 relativeLocalPath = de.filename
                 GetLocalFiles(colFiles, de.fullpath, True)
             End If
-        Next
+            index += 1
+        End While
         relativeLocalPath = ""
     End Sub
 #End Region
@@ -511,9 +514,10 @@ Restart:    sdi = New FormTransferLog(Me)
 
             'Configure progress bars' max value and init values
             m_UCProgress.pbAll.Minimum = 0
-            ' Only the starting estimate; FileTransferStatus raises Maximum if the bytes sent go
+            ' Only the starting estimate; FileTransferStatus raises the total if the bytes sent go
             ' past it.
-            m_UCProgress.pbAll.Maximum = CInt(totalBytes)
+            m_totalBytes = totalBytes
+            m_UCProgress.pbAll.Maximum = ScaleForBar(totalBytes)
             m_UCProgress.pbAll.Value = 0
             m_totalTransfered = 0
 
@@ -756,6 +760,11 @@ AfterUpload:
         Return str
     End Function
 
+    ' Maps a byte count onto pbAll, whose range is Integer, using a step that keeps the batch total in range.
+    Private Function ScaleForBar(ByVal bytes As Long) As Integer
+        Return CInt(bytes \ (m_totalBytes \ Integer.MaxValue + 1))
+    End Function
+
     'Pass the number of total seconds, hours, minutes and seconds are automatically calculated
     Private Sub DistributeSeconds(ByVal nbSeconds As Integer, ByRef hours As Integer, ByRef minutes As Integer, ByRef seconds As Integer)
         ' CInt rounds to nearest, so subtracting 0.5 truncates. For 3700 s: hours = CInt(0.53) =
@@ -788,9 +797,10 @@ AfterUpload:
         End If
         ' A ProgressBar throws if Value goes past Maximum, so Maximum is raised before Value is
         ' set below.
-        If m_totalTransfered + e.lBytesTransferred > m_UCProgress.pbAll.Maximum Then m_UCProgress.pbAll.Maximum = CInt(m_totalTransfered + e.lBytesTransferred)
+        If m_totalTransfered + e.lBytesTransferred > m_totalBytes Then m_totalBytes = m_totalTransfered + e.lBytesTransferred
+        m_UCProgress.pbAll.Maximum = ScaleForBar(m_totalBytes)
         m_UCProgress.lblCurrentBytes.Text = FormatBigNum(e.lBytesTransferred) + " / " + FormatBigNum(m_currentFileSize) + "  (" + FormatBigNum(CInt(e.lBytesTransferred / m_currentFileSize * 100)) + "%)"
-        m_UCProgress.lblAllBytes.Text = FormatBigNum(m_totalTransfered + e.lBytesTransferred) + " / " + FormatBigNum(m_UCProgress.pbAll.Maximum) + "  (" + FormatBigNum(CInt((m_totalTransfered + e.lBytesTransferred) / m_UCProgress.pbAll.Maximum * 100)) + "%)"
+        m_UCProgress.lblAllBytes.Text = FormatBigNum(m_totalTransfered + e.lBytesTransferred) + " / " + FormatBigNum(m_totalBytes) + "  (" + FormatBigNum(CInt((m_totalTransfered + e.lBytesTransferred) / m_totalBytes * 100)) + "%)"
 
         ' Speed and time left are refreshed at most every 2000 ms, plus once at the very start of
         ' a batch.
@@ -806,7 +816,7 @@ AfterUpload:
             m_UCProgress.lblCurrentSpeed.Text = CStr(CInt(e.lBytesPerSecond / 1024)) & " " & ResMan.GetString("KBS")
             m_UCProgress.lblAvgSpeed.Text = CStr(CInt(pbStat / 1024)) & " " & ResMan.GetString("KBS")
 
-            pbEstimate = m_UCProgress.pbAll.Maximum
+            pbEstimate = m_totalBytes
             pbLeft = pbEstimate - (m_totalTransfered + e.lBytesTransferred)
             Me.DistributeSeconds(CInt(pbLeft / pbStat), chours, cminutes, cseconds)
             If chours = -1 Then
@@ -830,7 +840,7 @@ AfterUpload:
         ' Maximum is set before Value for the same range reason.
         m_UCProgress.pbCurrent.Maximum = CInt(m_currentFileSize)
         m_UCProgress.pbCurrent.Value = e.lBytesTransferred
-        m_UCProgress.pbAll.Value = CInt(m_totalTransfered + e.lBytesTransferred)
+        m_UCProgress.pbAll.Value = ScaleForBar(m_totalTransfered + e.lBytesTransferred)
     End Sub
 
 #End Region
