@@ -82,54 +82,64 @@ Public Class FormSubDomain
         ' Set the ContentLength property of the WebRequest.
         request.ContentLength = bPostData.Length
 
-        ' Get the request stream.
-        Dim dataStream As Stream = request.GetRequestStream()
-        ' Write the data to the request stream.
-        dataStream.Write(bPostData, 0, bPostData.Length)
-        ' Close the Stream object.
-        dataStream.Close()
+        Dim dataStream As Stream = Nothing
+        Dim responseCode As WebResponse = Nothing
+        Dim reader As StreamReader = Nothing
+        Try
+            ' Get the request stream.
+            dataStream = request.GetRequestStream()
+            ' Write the data to the request stream.
+            dataStream.Write(bPostData, 0, bPostData.Length)
+            ' Close the Stream object.
+            dataStream.Close()
 
-        ' Get the response.
-        Dim responseCode As WebResponse = request.GetResponse()
+            ' Get the response.
+            responseCode = request.GetResponse()
 
-        ' Get the stream containing content returned by the server.
-        dataStream = responseCode.GetResponseStream
+            ' Get the stream containing content returned by the server.
+            dataStream = responseCode.GetResponseStream
 
-        ' Open the stream using a StreamReader for easy access.
-        Dim reader As New StreamReader(dataStream)
-        ' Read the content.
-        Dim strResponse As String
-        strResponse = reader.ReadToEnd()
+            ' Open the stream using a StreamReader for easy access.
+            reader = New StreamReader(dataStream)
+            ' Read the content.
+            Dim strResponse As String
+            strResponse = reader.ReadToEnd()
 
-        Dim regex As New Regex("\\[uU]([0-9A-Fa-f]{4})")
+            Dim regex As New Regex("\\[uU]([0-9A-Fa-f]{4})")
 
-        strResponse = regex.Replace(strResponse, Function(match As Match) ChrW(Integer.Parse(match.Value.Substring(2), Globalization.NumberStyles.HexNumber)).ToString())
+            strResponse = regex.Replace(strResponse, Function(match As Match) ChrW(Integer.Parse(match.Value.Substring(2), Globalization.NumberStyles.HexNumber)).ToString())
 
-        Dim sa As New StringArray(strResponse)
-        Dim loc As Integer
-        loc = sa.LocateTag("success")
-        If loc = -1 Then
-            MsgBox(m_resman.GetString("RES_DOMAIN_ERROR_UNSPECIFIED"), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
-        Else
-            ' Any "success" entry whose text contains "true" counts as success.
-            If sa.Item(loc).ToString.Contains("true") Then
-                MsgBox(m_resman.GetString("RES_DOMAIN_SUCCESS"), MsgBoxStyle.OkOnly + MsgBoxStyle.Information)
+            Dim sa As New StringArray(strResponse)
+            Dim loc As Integer
+            loc = sa.LocateTag("success")
+            If loc = -1 Then
+                MsgBox(m_resman.GetString("RES_DOMAIN_ERROR_UNSPECIFIED"), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
             Else
-                loc = sa.LocateTag("message")
-                Dim strError As String
-                strError = CStr(sa.Item(loc))
-                ' Strips the key and the surrounding quotes so only the server's message text is
-                ' shown.
-                strError = strError.Replace("""message"": ", "")
-                strError = strError.Trim(""""c)
-                MsgBox(m_resman.GetString("RES_DOMAIN_ERROR") & vbCrLf & vbCrLf & strError, MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
+                ' Any "success" entry whose text contains "true" counts as success.
+                If sa.Item(loc).ToString.Contains("true") Then
+                    MsgBox(m_resman.GetString("RES_DOMAIN_SUCCESS"), MsgBoxStyle.OkOnly + MsgBoxStyle.Information)
+                Else
+                    loc = sa.LocateTag("message")
+                    If loc = -1 Then
+                        MsgBox(m_resman.GetString("RES_DOMAIN_ERROR_UNSPECIFIED"), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
+                    Else
+                        Dim strError As String
+                        strError = CStr(sa.Item(loc))
+                        ' Strips the key and the surrounding quotes so only the server's message text is
+                        ' shown.
+                        strError = strError.Replace("""message"": ", "")
+                        strError = strError.Trim(""""c)
+                        MsgBox(m_resman.GetString("RES_DOMAIN_ERROR") & vbCrLf & vbCrLf & strError, MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
+                    End If
+                End If
             End If
-        End If
-
-        ' Clean up.
-        reader.Close()
-        dataStream.Close()
-        responseCode.Close()
+        Catch ex As WebException
+            MsgBox(m_resman.GetString("RES_DOMAIN_ERROR") & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
+        Finally
+            ' Clean up.
+            If reader IsNot Nothing Then reader.Close()
+            If responseCode IsNot Nothing Then responseCode.Close()
+        End Try
 
     End Sub
 
