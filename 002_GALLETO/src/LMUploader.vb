@@ -87,6 +87,7 @@ Public Class LMUploader
 
         'save servers to disk
         frm.m_hosting.Save()
+        frm.Dispose()
 
     End Sub
 
