@@ -5,6 +5,7 @@ Public Class LMFFieldTests
         Dim lst As CheckedListBox = dialog.Controls("PanelComboField").Controls("CheckedListBoxCombo")
         lst.Items.Add("Red  [r]")
         lst.SetItemChecked(lst.Items.Add("Blue"), True)
+        lst.Items.Add("a[b")
     End Sub
 
     Private Function Sig(ByVal f As OBJFField) As String
@@ -45,7 +46,7 @@ Public Class LMFFieldTests
                     Dim pd As PropertyDescriptor = TypeDescriptor.GetProperties(props)("Values")
                     Dim svc As New GridEditing With {.Instance = props, .Answer = AddressOf FillItems}
                     pd.SetValue(props, CType(pd.GetEditor(GetType(UITypeEditor)), UITypeEditor).EditValue(svc, svc, pd.GetValue(props)))
-                    Assert.Equal("Red|r|False|Blue||True", String.Join("|", f.m_ListValue.Select(Function(v) v.m_value & "|" & v.m_associatevalue & "|" & v.m_selected)))
+                    Assert.Equal("Red|r|False|Blue||True|a[b||False", String.Join("|", f.m_ListValue.Select(Function(v) v.m_value & "|" & v.m_associatevalue & "|" & v.m_selected)))
                 Case 3
                     CType(t.Controls("PanelButtonField").Controls("RadioBoxReset"), RadioButton).Checked = True
                 Case 4

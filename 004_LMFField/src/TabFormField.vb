@@ -49,17 +49,17 @@ Public Class TabFormField
 
     ''' <summary>
     ''' Splits a list entry built as value &amp; "  [" &amp; associate &amp; "]" back into its two
-    ''' parts. The first "[" ends the value and the last "]" ends the associate, so a value that
-    ''' itself contains "[" is cut at that point. With no "[" at all, the whole string is the value
-    ''' and the associate is empty.
+    ''' parts. The first "  [" ends the value and the last "]" ends the associate, so a value may
+    ''' itself contain "[". Without "  [" and a closing "]", the whole string is the value and the
+    ''' associate is empty.
     ''' </summary>
     Private Sub GetValueAndAssValueFormString(ByVal str As String, ByRef value As String, ByRef associate As String)
         Dim idxfind As Integer
 
         value = str
         associate = ""
-        idxfind = InStr(value, "[")
-        If idxfind <= 0 Then
+        idxfind = InStr(value, "  [") + 2
+        If idxfind <= 2 OrElse Not value.EndsWith("]") Then
             Return
         End If
         Dim idxfindchar3 As Integer

@@ -25,8 +25,8 @@ Partial Public Class UCItems
     ''' <summary>
     ''' Splits an entry built as value, two spaces, then the associated value in brackets, the same
     ''' form that Init, Add and Modify write. For "Red  [1]" the "[" is at 6 and the last "]" at 8,
-    ''' so value = Mid(1, 3) = "Red" and associate = Mid(7, 1) = "1". Without a "[" the whole string
-    ''' is the value and associate is empty.
+    ''' so value = Mid(1, 3) = "Red" and associate = Mid(7, 1) = "1". Without "  [" and a closing "]"
+    ''' the whole string is the value and associate is empty.
     ''' </summary>
     Public Sub GetValueAndAssValueFormString(ByVal str As String, ByRef value As String, ByRef associate As String)
         Dim nPos As Integer
@@ -34,8 +34,8 @@ Partial Public Class UCItems
 
         value = str
         associate = ""
-        nPos = InStr(value, "[")
-        If nPos > 0 Then
+        nPos = InStr(value, "  [") + 2
+        If nPos > 2 AndAlso value.EndsWith("]") Then
             nPosFin = InStrRev(value, "]")
             value = Mid(str, 1, nPos - 3)
             associate = Mid(str, nPos + 1, nPosFin - nPos - 1)
@@ -95,6 +95,7 @@ Partial Public Class UCItems
             CheckedListBoxCombo.Items.Add(op)
 
         End If
+        ff.Dispose()
         ff = Nothing
 
     End Sub
@@ -141,6 +142,7 @@ Partial Public Class UCItems
             CheckedListBoxCombo.Items(CheckedListBoxCombo.SelectedIndex) = newop
 
         End If
+        ff.Dispose()
         ff = Nothing
     End Sub
 
