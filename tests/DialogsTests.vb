@@ -33,6 +33,8 @@ Public Class DialogsTests
         Directory.CreateDirectory(Path.Combine(root, "site", "sub"))
         File.WriteAllText(Path.Combine(root, "site", "sub", "p.htm"), "")
         File.WriteAllText(Path.Combine(root, "out.htm"), "")
+        Directory.CreateDirectory(Path.Combine(root, "site2"))
+        File.WriteAllText(Path.Combine(root, "site2", "x.htm"), "")
         app = New RSSEditor.FormApp With {.m_filename = Path.Combine(root, "site", "feed.xml"), .m_path_link = root}
         Return root
     End Function
@@ -48,6 +50,8 @@ Public Class DialogsTests
         Assert.Equal(Path.Combine(root, "site", "sub"), app.m_path_link)
         Assert.Equal("./sub/p.htm", Pick(frm, Path.Combine(root, "out.htm"), seen))
         Assert.Equal(1, seen.Count)
+        Assert.Equal("./sub/p.htm", Pick(frm, Path.Combine(root, "site2", "x.htm"), seen))
+        Assert.Equal(2, seen.Count)
         frm.Close()
         Directory.Delete(root, True)
     End Sub

@@ -35,8 +35,8 @@ Partial Public Class FormLink
         m_formapp.m_path_link = fi.DirectoryName
 
         Dim fi2 As System.IO.FileInfo = New IO.FileInfo(m_formapp.m_filename)
-        ' InStr gives 1 only when the file's folder starts with the project folder.
-        Dim a As Object = InStr(fi.DirectoryName, fi2.DirectoryName)
+        ' InStr gives 1 only when the file's folder is the project folder or lies under it.
+        Dim a As Object = InStr(fi.DirectoryName & IO.Path.DirectorySeparatorChar, fi2.DirectoryName.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar)
         If a <> 1 Then
             MsgBox("lnik file must be under the project folder")
             Exit Sub
