@@ -24,6 +24,7 @@ Public Class FormAddTab
             'get Page path
             txtSrc.Text = frm.PageName
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub butUrl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butUrl.Click
@@ -39,6 +40,7 @@ Public Class FormAddTab
             'get Page path
             txtSrc.Text = frm.txtURL.Text
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub ButOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOk.Click
