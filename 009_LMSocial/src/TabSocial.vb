@@ -99,10 +99,10 @@ Public Class TabSocial
         m_social.m_orientation = verticalRad.Checked
 
 
-        m_social.m_displayBox = displayBox
-        ' ArrayList is a reference type, so m_social and this panel share one list. Later Add and
-        ' Remove calls on socorder change m_social's list directly.
-        m_social.m_socorder = socorder
+        m_social.m_displayBox = CType(displayBox.Clone(), String())
+        ' m_social is given copies, so later Add and Remove calls on socorder do not change
+        ' m_social's list until the next call here.
+        m_social.m_socorder = New ArrayList(socorder)
 
         m_social.Calcul()
 
@@ -115,7 +115,7 @@ Public Class TabSocial
     ''' </summary>
     Public Sub getSocialObjects()
 
-        displayBox = m_social.m_displayBox
+        displayBox = CType(m_social.m_displayBox.Clone(), String())
 
 
         ' fillSocialBox must run before this line, because SelectedItem only selects a value
@@ -131,8 +131,8 @@ Public Class TabSocial
         BodyEnduclibcol.Couleur = displayBox(4)
         ' gradientStylecbo has three items, so only -1 to 2 is accepted here.
         gradientStylecbo.SelectedIndex = displayBox(5)
-        ' This shares m_social's list rather than copying it.
-        socorder = m_social.m_socorder
+        ' This copies m_social's list rather than sharing it.
+        socorder = New ArrayList(m_social.m_socorder)
 
 
         verticalRad.Checked = m_social.m_orientation
