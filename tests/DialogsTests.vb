@@ -67,6 +67,8 @@ Public Class DialogsTests
         Assert.Equal({app.m_ResMan.GetString("RES_BADLINKPATH")}, seen)
         Assert.Equal(root, app.m_path_link)
         Assert.Equal("./sub/p.htm", Pick(frm, Path.Combine(root, "site", "sub", "p.htm"), seen))
+        Assert.Equal("./sub/p.htm", Pick(frm, Path.Combine(root, "site2", "x.htm"), seen))
+        Assert.Equal(2, seen.Count)
         frm.Close()
         Directory.Delete(root, True)
     End Sub

@@ -36,8 +36,8 @@ Public Class FormLink
 
         Dim fisource As IO.FileInfo = New IO.FileInfo(m_formparent.m_filename)
 
-        ' Only 1 means the picked folder starts with the document's folder.
-        Dim res As Integer = InStr(fidest.DirectoryName, fisource.DirectoryName)
+        ' Only 1 means the picked folder is the document's folder or lies under it.
+        Dim res As Integer = InStr(fidest.DirectoryName & IO.Path.DirectorySeparatorChar, fisource.DirectoryName & IO.Path.DirectorySeparatorChar)
         If res <> 1 Then
             MsgBox(m_formparent.m_ResMan.GetString("RES_BADLINKPATH"), 53, m_formparent.m_ResMan.GetString("RES_ERROR"))
             Exit Sub
