@@ -130,7 +130,7 @@ Public Class TabImage
 
     Private Sub btnSelFromLib_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelFromLib.Click
 
-        Dim aForm As New FormSelectImage(m_kernel)
+        Using aForm As New FormSelectImage(m_kernel)
 
         ' The first open form is used as the dialog owner, so at least one form must be open.
         If aForm.ShowDialog(Application.OpenForms(0)) <> System.Windows.Forms.DialogResult.OK Then
@@ -187,6 +187,7 @@ Public Class TabImage
         FillImageTab()
         UpdateMaskColors()
         UpdatePreview()
+        End Using
     End Sub
 
     Private Sub UpdateSizeTabGeneral()
@@ -517,19 +518,22 @@ Public Class TabImage
     Private Sub UcLibColorCombo1_EndPaletteChanged() Handles UcLibColorCombo1.EndPaletteChanged
         CanRegenerate = True
         m_img.ReGenerate()
+        UpdatePreview()
     End Sub
     Private Sub UcLibColorCombo2_EndPaletteChanged() Handles UcLibColorCombo2.EndPaletteChanged
         CanRegenerate = True
         m_img.ReGenerate()
+        UpdatePreview()
     End Sub
 
     Private Sub UcLibColorBorder_EndPaletteChanged() Handles UcLibColorBorder.EndPaletteChanged
         CanRegenerate = True
         m_img.ReGenerate()
+        UpdatePreview()
     End Sub
 
     Private Sub butUrl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butUrl.Click
-        Dim Form As New FormURL(m_kernel)
+        Using Form As New FormURL(m_kernel)
         ' Text without a backslash is treated as a web address and prefilled. Local paths always
         ' contain "\".
         If Me.txtFilename.Text.IndexOf("\") = -1 Then
@@ -539,7 +543,6 @@ Public Class TabImage
         Form.ShowDialog(Application.OpenForms(0))
         If Form.DialogResult = Windows.Forms.DialogResult.OK Then
 
-            m_kernel.PushUndoModifyObject(m_objwrp, False)
             Dim FileName As String = Form.txtURL.Text
             ' An empty or unchanged address leaves Filename as it was.
             If FileName = "" Then
@@ -548,11 +551,13 @@ Public Class TabImage
             If FileName = Me.txtFilename.Text Then
                 Exit Sub
             End If
+            m_kernel.PushUndoModifyObject(m_objwrp, False)
 
             m_img.Filename = FileName
             FillImageTab()
             UpdatePreview()
         End If
+        End Using
 
     End Sub
 
