@@ -28,6 +28,9 @@ Partial Public Class TabAccordions
     ''' the first time.
     ''' </summary>
     Private m_blnInitDone As Boolean = False
+    ' Code as it was when the dialog opened, put back when the dialog closes without OK.
+    Private m_originalCode As String
+    Private m_blnSaved As Boolean = False
 
     Private s_fonts As Collection = New Collection       ' set of all installed font names
 
@@ -40,12 +43,13 @@ Partial Public Class TabAccordions
     ''' </summary>
     Const LOGPIXELSY As Integer = 90
     Declare Function GetDC Lib "User32.dll" (ByVal hwnd As IntPtr) As Integer
-    Declare Function ReleaseDC Lib "User32.dll" Alias "ReleaseDC" (ByVal hDC As IntPtr) As Integer
+    Declare Function ReleaseDC Lib "User32.dll" Alias "ReleaseDC" (ByVal hwnd As IntPtr, ByVal hDC As IntPtr) As Integer
     Const FW_BOLD As Integer = 700
 
     Public Sub New(ByVal objmanage As OBJAccordion, ByVal obj As CLMObject)
         MyBase.New()
         m_objAccordion = objmanage
+        m_originalCode = m_objAccordion.m_code
         m_objwrp = obj
 
         Dim appLang() As String
@@ -127,7 +131,15 @@ Partial Public Class TabAccordions
             m_objAccordion.m_code += adaptibility & ","
             m_objAccordion.m_code += gradientlibcol.Couleur
         End If
+        m_blnSaved = True
         Me.Close()
+    End Sub
+
+    Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
+        If Not m_blnSaved Then
+            m_objAccordion.m_code = m_originalCode
+        End If
+        MyBase.OnFormClosed(e)
     End Sub
     ' the following sub should go into a utility class and refers to the text properties of the font
 
@@ -349,7 +361,7 @@ Partial Public Class TabAccordions
         ' Screen DC from handle 0, released as soon as the dpi is read.
         dc = CType(GetDC(CType(0, IntPtr)), IntPtr)
         t = GetDeviceCaps(dc, LOGPIXELSY)
-        ReleaseDC(dc)
+        ReleaseDC(CType(0, IntPtr), dc)
         ' Converts points to pixels, negated: 8 pt at 96 dpi gives -(8 × 96 / 72) = -10.67.
         Clf.lfHeight = -(tSize * t / 72)
     End Sub
@@ -368,7 +380,7 @@ Partial Public Class TabAccordions
         dc = CType(GetDC(CType(0, IntPtr)), IntPtr)
         t = GetDeviceCaps(dc, LOGPIXELSY)
 
-        ReleaseDC(dc)
+        ReleaseDC(CType(0, IntPtr), dc)
         tSize = CStr(-(Clf.lfHeight * 72) / t)
         ' The stored flag is "1" or "0", which converts to True or False.
         gradRadOn.Checked = settings(4)
@@ -456,7 +468,7 @@ Partial Public Class TabAccordions
         dc = CType(GetDC(CType(0, IntPtr)), IntPtr)
         t = GetDeviceCaps(dc, LOGPIXELSY)
 
-        ReleaseDC(dc)
+        ReleaseDC(CType(0, IntPtr), dc)
 
         ' Converts pixels back to points: -(-11 × 72) / 96 = 8.25, which is stored in the Long
         ' tSize as 8.
