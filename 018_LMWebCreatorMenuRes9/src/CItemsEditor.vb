@@ -76,6 +76,7 @@ Public Class CItemsEditor
             ' Cancel discards any script changes made while the dialog was open.
             objet.m_kernel.LMScript = oldscript
         End If
+        Form.Dispose()
         tmpmenu.Dispose()
         ' The edit is applied to the menu object itself, so the incoming value is returned
         ' unchanged.
