@@ -525,6 +525,8 @@ Public Class CMenuItemRollOverEditor
                 parser.SetRollOverObjectsInFunction(kernel.LMScript, func, objs, 0, kernel.LMScript)
             End If
         End If
+        form.Dispose()
+        form = Nothing
         Return value
     End Function
 End Class
