@@ -115,7 +115,8 @@ Partial Public Class NETComClass
         Next
     End Sub
     Public Shadows Function SetObject(ByRef obj As Object) As Boolean
-        Call MyBase.SetObjectBase(obj)
+        MyBase.SetObjectBase(obj)
+        Return True
     End Function
     Public Overrides Sub Init(ByVal _kernel As Object, ByVal _propertygrid As PropertyGrid)
         MyBase.Init(_kernel, _propertygrid)
