@@ -33,6 +33,7 @@ Public Class TabMenu
             CType(m_menu, LMHypMenuWRP9.ILMMenu).RecalcWH()
             CType(kernel, LMHypKernelWrp9.ILMKernel).ReflectSizeChange(CType(m_menu, LMHypMenuWRP9.ILMMenu).ObjectName)
         End If
+        FormMenu.Dispose()
     End Sub
 
     Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.Click
