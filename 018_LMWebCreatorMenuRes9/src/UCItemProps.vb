@@ -30,6 +30,7 @@ Public Class UCItemProps
         LmShadowLine6.Width = TabControl2.Width - 24
         LmShadowLine9.Width = TabControl2.Width - 24
         LmShadowLine10.Width = TabControl2.Width - 24
+        MyBase.OnSizeChanged(e)
     End Sub
 
     Public Sub Init(ByRef menu As LMHypMenuWRP9.CLMMenu, _
