@@ -24,6 +24,7 @@ Public Class NETComClass
 
     Public Overloads Function SetObject(ByRef obj As Object) As Boolean
         MyBase.SetObjectBase(obj)
+        Return True
     End Function
 
     Public Overrides Sub Init(ByVal _kernel As Object, ByVal _propertygrid As System.Windows.Forms.PropertyGrid)
@@ -362,7 +363,7 @@ Public Class NETComClass
     <Browsable(False)> _
     Public Shadows ReadOnly Property PublishOnInternet() As Boolean
         Get
-            PublishOnInternet = MyBase.Visible
+            PublishOnInternet = MyBase.PublishOnInternet
         End Get
     End Property
 
