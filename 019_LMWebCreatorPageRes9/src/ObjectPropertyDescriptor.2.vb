@@ -26,7 +26,7 @@ Public Class ObjectPropertyDescriptor
             Dim cPage As LMHypPageWRP9.CLMPage = CType(m_object, LMHypPageWRP9.CLMPage)
             Select Case Me.basePropertyDescriptor.Name
                 ' On a password-protected page these cases exit the Select without Return, so
-                ' the getter yields False and skips the base rule.
+                ' the getter falls through to the base rule.
                 Case "PageLogin"
                     If Not cPage.IsPassword Then Return True
                 Case "PagePassword"
@@ -40,6 +40,7 @@ Public Class ObjectPropertyDescriptor
                 Case Else
                     Return MyBase.IsReadOnly
             End Select
+            Return MyBase.IsReadOnly
         End Get
     End Property
 
