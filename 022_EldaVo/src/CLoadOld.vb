@@ -78,7 +78,7 @@ Public Class CLoadOld
 
         If label.text = "NULL" Then
             label.text = ""
-        ElseIf label.text.IndexOf("TT:") >= 0 Then
+        ElseIf label.text.IndexOf("TT:") = 0 Then
             label.text = label.text.Substring(3)
         End If
 
