@@ -524,6 +524,7 @@ Public Class OBJBut
         br = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(colorbackframeA, colorbackframeR, colorbackframeG, colorbackframeB))
 
         Call graf.FillRectangle(br, xi, yi, wi, hi) 'Draw the bakground color
+        br.Dispose()
 
         'Border draw
         Call m_kernel.FindColorInPalette(contour, Trans2, colorbackframeR, colorbackframeG, colorbackframeB, colorbackframeA)
@@ -537,6 +538,7 @@ Public Class OBJBut
             bordsmoove = Int((epaisseur + 0.5) / 2) 'The smoove between 2 border width and the lines shift between 2 border width (it does'nt shift linearly)
             bf = New System.Drawing.Pen(System.Drawing.Color.FromArgb(colorframe, colorbackframeR, colorbackframeG, colorbackframeB), CSng(epaisseur))
             Call graf.DrawRectangle(bf, xi + bordsmoove, yi + bordsmoove, wi - epaisseur, hi - epaisseur)
+            bf.Dispose()
         End If
 
         'Label draw
@@ -815,7 +817,9 @@ Public Class OBJBut
                 Call DrawOver(grfx, 0, 0, xi, yi, False)
         End Select
 
+        grfx.Dispose()
         bmp.Save(filename, System.Drawing.Imaging.ImageFormat.Png)
+        bmp.Dispose()
         ExportDrawToFile = filename
     End Function
     Public Function Export2DImageToFile(ByVal butidx As Integer) As String
@@ -849,7 +853,7 @@ Public Class OBJBut
         Call m_kernel.FindColorInPalette(colorbackStr, Trans1, colorbackframeR, colorbackframeG, colorbackframeB, colorbackframeA)
         colorbackframeA = Trans1 * 255
         colorbackframeOpaqueMode = False
-        If Trans1 < 255 Then colorbackframeOpaqueMode = True
+        If colorbackframeA < 255 Then colorbackframeOpaqueMode = True
 
 
         Call m_kernel.FindColorInPalette(colorframeStr, Trans1, colorbackframeR, colorbackframeG, colorbackframeB, colorframeA)
@@ -913,11 +917,18 @@ Public Class OBJBut
 
             End If
 
+            g.Dispose()
+            If (bup Is Nothing = False) Then bup.Clear()
+            If (bdn Is Nothing = False) Then bdn.Clear()
+            If (bover Is Nothing = False) Then bover.Clear()
+
             sFinalImageName = ExportCreateFilename("")
             sFinalImageNameTmp = sFinalImageName + "tmp"
 
             'Delete the temporary files
             Try
+                bmp.Save(sFinalImageNameTmp, System.Drawing.Imaging.ImageFormat.Png)
+
                 ' The per-state files are deleted once drawn into the strip. Any error here,
                 ' including one from saving the temporary file, is ignored.
                 If (HTMLFileUp Is Nothing = False) AndAlso (HTMLFileUp.Length > 0) AndAlso (File.Exists(HTMLFileUp)) Then
@@ -929,10 +940,9 @@ Public Class OBJBut
                 If (HTMLFileOver Is Nothing = False) AndAlso (HTMLFileOver.Length > 0) AndAlso (File.Exists(HTMLFileOver)) Then
                     File.Delete(HTMLFileOver)
                 End If
-
-                bmp.Save(sFinalImageNameTmp, System.Drawing.Imaging.ImageFormat.Png)
             Catch ex As Exception
             End Try
+            bmp.Dispose()
 
             ' The returned name comes from OptimiseFileCompare, given the final name and the
             ' temporary name.
@@ -1807,8 +1817,8 @@ Public Class OBJBut
         Public Sub CopyFrom(ByVal objfrom As Label)
             Me.text = objfrom.text
 
-            ' Only the colour string is carried into the new font. Face, height and weight restart
-            ' at Arial, -11, 400.
+            ' fontcolorStr carries face, height, weight, italic and underline with the colour, so
+            ' the Arial default below is replaced whole.
             Me.lf = New CLogFont("Arial", -11, 400) ' font , height  , bold
             Me.lf.fontcolorStr = objfrom.lf.fontcolorStr
 
@@ -1949,6 +1959,8 @@ Public Class OBJBut
             Dim tw, th As Integer
             tw = tailletexte.Width
             th = tailletexte.Height
+            ft.Dispose()
+            gg.Dispose()
 
             Dim ttx, tty As Integer
             cssalign = ""
