@@ -293,7 +293,7 @@ Public Class TabButton
             End If
 
             ReDim m_button.m_masksOver(-1)
-            If (libbut.Over Is Nothing) Then
+            If (libbut.Over Is Nothing OrElse libbut.Over.Filename Is Nothing) Then
                 m_button.m_srcfilenameOver = ""
             Else
                 If Not CopyFileSrcDest(srctmp, libbut.Over) Then
@@ -445,8 +445,8 @@ Public Class TabButton
     ''' </summary>
     Private Sub InitializeControlStates()
 
-        ' Setting these check boxes fires their CheckedChanged handlers, which have no
-        ' m_blnInitDone check.
+        ' Setting these check boxes fires their CheckedChanged handlers, which return at once
+        ' until m_blnInitDone is set.
         PressCheckUseRaisedColorSettings.Checked = m_button.m_DownUse2DUpColorSetting
         UC2DPressed.Enabled = ((PressCheckUseRaisedColorSettings.Checked) = False)
         OverCheckUseRaisedColorSettings.Checked = m_button.m_OverUse2DUpColorSetting
@@ -1072,7 +1072,7 @@ Public Class TabButton
         Dim x, y As Integer
         Dim preview_width As Integer = PanelBackPreview.Width - 4
         Dim preview_height As Integer = PanelBackPreview.Height - 4
-        If ((m_objwrp.w > PanelBackPreview.Width) Or (m_objwrp.h > preview_height)) Then
+        If ((m_objwrp.w > preview_width) Or (m_objwrp.h > preview_height)) Then
             m_button.m_vbh.GetBestFitRect(m_objwrp.w, m_objwrp.h, preview_width, preview_height, x, y, w, h)
         Else
             w = m_objwrp.w
@@ -1298,10 +1298,11 @@ Public Class TabButton
 #Region "Button Beveled Page"
 
     ''' <summary>
-    ''' This handler has no m_blnInitDone check, so it also runs when InitializeControlStates sets
-    ''' the box. UpdatePreview then stops after sizing the previews.
+    ''' This handler returns at once until m_blnInitDone is set, so setting the box in
+    ''' InitializeControlStates records no undo entry.
     ''' </summary>
     Private Sub PressCheckUseRaisedColorSettings_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PressCheckUseRaisedColorSettings.CheckedChanged
+        If (Not m_blnInitDone) Then Exit Sub
         m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_button.m_DownUse2DUpColorSetting = PressCheckUseRaisedColorSettings.Checked
         UC2DPressed.Enabled = PressCheckUseRaisedColorSettings.Checked = False
@@ -1309,6 +1310,7 @@ Public Class TabButton
     End Sub
 
     Private Sub OverCheckUseRaisedColorSettings_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OverCheckUseRaisedColorSettings.CheckedChanged
+        If (Not m_blnInitDone) Then Exit Sub
         m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_button.m_OverUse2DUpColorSetting = OverCheckUseRaisedColorSettings.Checked
         UC2DOver.Enabled = OverCheckUseRaisedColorSettings.Checked = False
