@@ -86,6 +86,7 @@ Public Class FormImageSize
 
         ' Stored as text; LoadWindowState matches these exact strings, for example "1600".
         Call appPath.SetValue("Size", CStr(GetImageSize()))
+        appPath.Close()
 
     End Function
 
@@ -115,6 +116,7 @@ Public Class FormImageSize
         ' A missing value defaults to 1024; any value other than 0, 1600, 1024 or 640 leaves every
         ' button unchecked.
         sizeVal = CStr(appPath.GetValue(sizeName, "1024"))
+        appPath.Close()
         Select Case sizeVal
             Case "0"
                 radOriginal.Checked = True
