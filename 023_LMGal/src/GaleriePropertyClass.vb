@@ -153,6 +153,7 @@ Public Class CImageFilenamesEditor
         If frm.DialogResult <> DialogResult.OK Then
             gale.m_kernel.UndoClick()
         End If
+        frm.Dispose()
         ' Always returns an empty string, whatever the dialog result.
         Return ""
     End Function
