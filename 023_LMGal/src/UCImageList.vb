@@ -17,6 +17,7 @@ Public Class UCImageList
     '---------------------------------------------------------------------------
     'Membres privés
     Private m_li_currentimage As ListViewItem = Nothing
+    Private m_showingSelection As Boolean = False
 
     '---------------------------------------------------------------------------
     Private Class Node
@@ -139,6 +140,7 @@ Public Class UCImageList
         fimgSize = New FormImageSize(m_kernel)
         fimgSize.ShowDialog()
         If fimgSize.DialogResult = Windows.Forms.DialogResult.Cancel Then
+            fimgSize.Dispose()
             Exit Sub
         End If
         '---------------------------------------
@@ -179,6 +181,7 @@ Public Class UCImageList
             form.ProgressBar1.Value = form.ProgressBar1.Value + 1
         Next
         form.Close() : form.Dispose()
+        fimgSize.Dispose()
 
         'On force la liste des images à réafficher
         ListView1.Items.Clear()
@@ -301,21 +304,26 @@ Public Class UCImageList
         m_li_currentimage = ListView1.SelectedItems(0)
 
         TextDescription.Text = m_li_currentimage.SubItems(1).Text
-        cboApparitionEffect.Text = m_li_currentimage.SubItems(2).Text
-        For index As Integer = 0 To cboApparitionEffect.Items.Count - 1
-            Dim effectNode As Node
-            effectNode = cboApparitionEffect.Items(index)
-            If effectNode.Value = m_li_currentimage.Tag Then
-                ' When the index differs, this fires cboApparitionEffect_SelectedIndexChanged,
-                ' which raises GalWillChange and writes the item's description and effect back to
-                ' gal just by selecting it.
-                cboApparitionEffect.SelectedIndex = index
-            End If
-        Next
+        m_showingSelection = True
+        Try
+            cboApparitionEffect.Text = m_li_currentimage.SubItems(2).Text
+            For index As Integer = 0 To cboApparitionEffect.Items.Count - 1
+                Dim effectNode As Node
+                effectNode = cboApparitionEffect.Items(index)
+                If effectNode.Value = m_li_currentimage.Tag Then
+                    ' When the index differs, this fires cboApparitionEffect_SelectedIndexChanged,
+                    ' which exits at once while the selection is only being shown.
+                    cboApparitionEffect.SelectedIndex = index
+                End If
+            Next
+        Finally
+            m_showingSelection = False
+        End Try
     End Sub
 
     Private Sub cboApparitionEffect_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboApparitionEffect.SelectedIndexChanged
         If ListView1.SelectedItems.Count = 0 Then Exit Sub
+        If m_showingSelection Then Exit Sub
         RaiseEvent GalWillChange()
 
         For i As Integer = 0 To ListView1.SelectedItems.Count - 1
@@ -349,12 +357,16 @@ Public Class UCImageList
             ' edit silently.
             If m_li_currentimage.SubItems(1).Text = TextDescription.Text Then Exit Sub
             RaiseEvent GalWillChange()
-            m_li_currentimage.SubItems(1).Text = TextDescription.Text
             Dim effectNode As Node = New Node()
             effectNode = cboApparitionEffect.SelectedItem()
-            m_li_currentimage.Tag = effectNode.Value
-            m_li_currentimage.SubItems(2).Text = effectNode.Text
-            gal.SetImageSpecAt(m_li_currentimage.Index, m_li_currentimage.SubItems(1).Text, effectNode.Value)
+            Dim effectValue As Integer = m_li_currentimage.Tag
+            If Not effectNode Is Nothing Then effectValue = effectNode.Value
+            gal.SetImageSpecAt(m_li_currentimage.Index, TextDescription.Text, effectValue)
+            m_li_currentimage.SubItems(1).Text = TextDescription.Text
+            If Not effectNode Is Nothing Then
+                m_li_currentimage.Tag = effectNode.Value
+                m_li_currentimage.SubItems(2).Text = effectNode.Text
+            End If
         Catch exc As Exception
         End Try
     End Sub
