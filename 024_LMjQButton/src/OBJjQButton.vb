@@ -140,7 +140,7 @@ Public Class OBJjQButton
         Dim sizeY As Integer = bitmapShadow.Height
         Dim sizeX As Integer = bitmapShadow.Width
         Dim rect As Rectangle = New Rectangle(0, 0, sizeX, sizeY)
-        bitmapData = bitmapShadow.LockBits(rect, ImageLockMode.WriteOnly, PixelFormat.Format32bppArgb)
+        bitmapData = bitmapShadow.LockBits(rect, ImageLockMode.ReadWrite, PixelFormat.Format32bppArgb)
         Dim scan0 As IntPtr = bitmapData.Scan0
         Dim stride As Integer = bitmapData.Stride
         bitmapReader = bitmapShape.LockBits(rect, ImageLockMode.[ReadOnly], PixelFormat.Format32bppArgb)
@@ -318,6 +318,16 @@ Public Class OBJjQButton
         ' Blur reads shadow3d and writes into bmp2d. Both were created at wi by hi in 32bpp ARGB,
         ' which Blur needs because it locks both with the same rectangle and stride.
         Blur(shadow3d, bmp2d, m_shadow_blur, m_shadowcolor.A, m_shadowcolor.R, m_shadowcolor.G, m_shadowcolor.B)
+        g.Dispose()
+        gr2d.Dispose()
+        gr3d.Dispose()
+        shadow2d.Dispose()
+        shadow3d.Dispose()
+        gp.Dispose()
+        gpNew2d.Dispose()
+        brushBackNone.Dispose()
+        brushBackShadow.Dispose()
+        matrix2d.Dispose()
         finalshadow = bmp2d
         Return finalshadow
     End Function
@@ -372,11 +382,13 @@ Public Class OBJjQButton
         Dim aclr As Color = Color.FromArgb(255, 254, 254, 254)
         Dim bclr As Color = Color.FromArgb(255, 240, 240, 240)
         Dim clr As Color = Color.FromArgb(255, 200, 200, 200)
-        ' The gradient runs from y 0 to y hi in the Graphics' own coordinates, not from yi.
-        Dim b As Drawing2D.LinearGradientBrush = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(CInt(0), CInt(hi)), aclr, bclr)
+        ' The gradient runs from the object's top yi to its bottom yi + hi.
+        Dim b As Drawing2D.LinearGradientBrush = New Drawing2D.LinearGradientBrush(New Point(0, yi), New Point(CInt(0), CInt(yi + hi)), aclr, bclr)
         b.GammaCorrection = True
         gc.FillPath(b, path)
-        gc.DrawPath(New Pen(clr), path)
+        Using pn As New Pen(clr)
+            gc.DrawPath(pn, path)
+        End Using
         Dim d As Single = 12
         ' Font sizes 12 and 9 must stay in step with CalculateSize, which measures the label with
         ' the same font to size inline buttons.
@@ -440,7 +452,9 @@ Public Class OBJjQButton
                     If m_data_iconshadow = True Then
                         ' The icon shadow is a half-transparent grey ellipse one pixel below the
                         ' icon, drawn before the icon so the icon sits on top.
-                        gc.FillEllipse(New SolidBrush(Color.FromArgb(CInt(128), CInt(200), CInt(200), CInt(200))), tx, iy + 1, CInt(m_Icon.Width), CInt(m_Icon.Height))
+                        Using eb As New SolidBrush(Color.FromArgb(CInt(128), CInt(200), CInt(200), CInt(200)))
+                            gc.FillEllipse(eb, tx, iy + 1, CInt(m_Icon.Width), CInt(m_Icon.Height))
+                        End Using
                     End If
                 End If
 
@@ -451,6 +465,9 @@ Public Class OBJjQButton
         If (m_label <> "") And (m_data_iconpos <> "notext") Then
             TextRenderer.DrawText(gc, m_label, verdana, New Point(xi + CInt(((wi - s.Width) / 2) - 2), ty), Color.Black, TextFormatFlags.PreserveGraphicsClipping)
         End If
+        b.Dispose()
+        path.Dispose()
+        verdana.Dispose()
         Return
 
     End Sub
@@ -458,7 +475,8 @@ Public Class OBJjQButton
         If m_data_shadow = True Then
             ' The shadow is drawn first so the button body paints over it.
             Dim b As Bitmap = BuildShadow(wi - 1, hi - 1)
-            graf.DrawImage(b, CInt(xi + m_shadow_hozizontal), CInt(yi + m_shadow_vertical))
+            graf.DrawImage(b, xi, yi)
+            b.Dispose()
         End If
 
         If (m_data_roundedcorners = True) Or (m_data_shadow = True) Then
@@ -473,7 +491,7 @@ Public Class OBJjQButton
 
             ' Width and height are reduced by 1 so the 1-pixel outline pen stays inside the
             ' object's bounds.
-            Draw2(graf, xi, yi, wi - 1, hi - 1)
+            Draw2(graf, xi, yi, salew - 1, saleh - 1)
         Else
             Draw2(graf, xi, yi, wi - 1, hi - 1)
         End If
@@ -683,6 +701,8 @@ Public Class OBJjQButton
             m_kernel.GetAppWindow(appwdw)
             Dim gf As Graphics = Graphics.FromHwnd(appwdw)
             Dim sf As SizeF = gf.MeasureString(m_label, verdana)
+            gf.Dispose()
+            verdana.Dispose()
             Dim txtw As Integer = 0
             If m_data_iconpos = "notext" Then
                 ' Icon-only inline buttons get a fixed 26 by 26 box with their own margins,
