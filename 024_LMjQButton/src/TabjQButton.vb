@@ -305,6 +305,7 @@ Public Class TabjQButton
         Dim item As cItem = ComboIcon.Items(e.Index)
         ' The text starts 30 px in, past the 22 px icon drawn at X+2, which leaves a 6 px gap.
         g.DrawString(item.text, ComboIcon.Font, brush, e.Bounds.X + 30, e.Bounds.Y + 7)
+        If Me.Enabled = False Then brush.Dispose()
         Try
             ' The image is picked by item index, not by key, so the item order in FillComboIcon
             ' must match the key order of ImageListPicto, from none.png at 0 to search.png at 18.
