@@ -62,7 +62,7 @@ Public Class CManagejQuery
 
     'Return R,G,B value from string color (return 0 0 0 if error)
     Public Sub GetColor(ByVal strcolor As String, ByRef R As Integer, ByRef G As Integer, ByRef B As Integer)
-        R = -((G = B) = 0)
+        R = 0 : G = 0 : B = 0
 
         Try
             Dim numchar As Integer = CountColorChar(strcolor)
@@ -214,7 +214,7 @@ Public Class CManagejQuery
 
         Dim rect As New Rectangle(0, 0, width, height)
         'On bloque en mémoire la zone de travail de l'image 1
-        bmd1 = bitmapShadow.LockBits(rect, System.Drawing.Imaging.ImageLockMode.WriteOnly, _
+        bmd1 = bitmapShadow.LockBits(rect, System.Drawing.Imaging.ImageLockMode.ReadWrite, _
             System.Drawing.Imaging.PixelFormat.Format32bppArgb)
         scan01 = bmd1.Scan0  'adresse du premier pixel de l'image 2
         Dim stride As Integer = bmd1.Stride 'longueur ctuelle d'une ligne de pixels
@@ -375,6 +375,8 @@ Public Class CManagejQuery
 
         System.GC.WaitForPendingFinalizers()
 
+        Graph1.Dispose()
+        bitmapShadow.Dispose()
         bitmapShadow = New Bitmap(wi, hi, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
         Dim Graph3 As Graphics = Graphics.FromImage(bitmapShadow)
         Graph3.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
@@ -391,6 +393,15 @@ Public Class CManagejQuery
         ' bitmapShape holds the unshifted button filled in the shadow colour. Blur uses it to keep
         ' the soft edge from spreading back under the button.
         Call Blur(bitmapShape, bitmapShadow, param.m_shadow_blur, param.m_shadowcolor.A, param.m_shadowcolor.R, param.m_shadowcolor.G, param.m_shadowcolor.B)
+
+        Graph2.Dispose()
+        Graph3.Dispose()
+        bitmapShape.Dispose()
+        brush.Dispose()
+        brush2.Dispose()
+        mtx.Dispose()
+        path.Dispose()
+        pathshadow.Dispose()
 
         Return bitmapShadow
     End Function
@@ -471,10 +482,13 @@ Public Class CManagejQuery
 
         Dim brush As System.Drawing.Drawing2D.LinearGradientBrush
 
-        brush = New System.Drawing.Drawing2D.LinearGradientBrush(New System.Drawing.Point(0, 0), New System.Drawing.Point(0, hi), bgcol1, bgcol2)
+        brush = New System.Drawing.Drawing2D.LinearGradientBrush(New System.Drawing.Point(0, yi), New System.Drawing.Point(0, yi + hi), bgcol1, bgcol2)
         brush.GammaCorrection = True
         gc.FillPath(brush, path)
-        gc.DrawPath(New Pen(colborder), path)
+        brush.Dispose()
+        Dim borderPen As New Pen(colborder)
+        gc.DrawPath(borderPen, path)
+        borderPen.Dispose()
 
         Dim hText As Single = 12
         If param.m_data_mini Then
@@ -540,7 +554,9 @@ Public Class CManagejQuery
                     left = xi + CInt((wi - param.m_Icon.Width) / 2) + 0.5
             End Select
             If param.m_data_iconpos <> "notext" AndAlso param.m_data_iconshadow Then
-                gc.FillEllipse(New SolidBrush(Color.FromArgb(128, 200, 200, 200)), left, top + 1, param.m_Icon.Width, param.m_Icon.Height)
+                Dim ellipseBrush As New SolidBrush(Color.FromArgb(128, 200, 200, 200))
+                gc.FillEllipse(ellipseBrush, left, top + 1, param.m_Icon.Width, param.m_Icon.Height)
+                ellipseBrush.Dispose()
             End If
             gc.DrawImage(param.m_Icon, left, top)
         End If
@@ -554,13 +570,15 @@ Public Class CManagejQuery
             End If
             System.Windows.Forms.TextRenderer.DrawText(gc, param.m_label, f, New Point(xi + CInt((wi - sz.Width) / 2) - 2, ty), colortext, TextFormatFlags.PreserveGraphicsClipping)
         End If
+        f.Dispose()
 
     End Sub
 
     Public Sub Draw(ByVal graf As Graphics, ByVal param As CjQueryDrawParameter, ByVal xi As Integer, ByVal yi As Integer, ByVal wi As Integer, ByVal hi As Integer)
         If param.m_data_shadow Then
             Dim bmp2 As Bitmap = BuildShadow(param, wi - 1, hi - 1)
-            graf.DrawImage(bmp2, xi + param.m_shadow_hozizontal, yi + param.m_shadow_vertical)
+            graf.DrawImage(bmp2, xi, yi)
+            bmp2.Dispose()
         End If
 
         If param.m_data_roundedcorners Or param.m_data_shadow Then
@@ -662,6 +680,8 @@ Public Class CManagejQuery
         ' below do not depend on the label.
         Dim sz As SizeF = graf.MeasureString("AAAAAAAA", f)
         Dim htextheight As Integer = sz.Height
+        graf.Dispose()
+        f.Dispose()
 
         ' And binds tighter than Or, so "notext" always takes this branch. Example: a full-size
         ' button with no text is 2 * 10 + 2 = 22 high.
@@ -775,7 +795,7 @@ Public Class CManagejQuery
         Dim alpha As Double
         Call m_kernel.FindColorInPalette(page.BGColor, alpha, R, G, b, hex)
 
-        Dim style As String = "background-color: rgba(" & R.ToString & ", " & G.ToString & ", " & b.ToString & ", " & alpha.ToString & ");"
+        Dim style As String = "background-color: rgba(" & R.ToString & ", " & G.ToString & ", " & b.ToString & ", " & alpha.ToString(System.Globalization.CultureInfo.InvariantCulture) & ");"
 
         Dim path1 As String
         Dim f As String = ""
