@@ -76,11 +76,18 @@ Public Class CManagejQueryCSS
             ' Only text up to the first closing brace is searched, so later rules are ignored.
             intPos2 = m_ccstring.IndexOf("}", intPos1)
             strTmp = m_ccstring.Substring(intPos1, intPos2 - intPos1)
-            ' The first occurrence wins, and this text also appears inside names such as
-            ' background-color.
+            ' This text also appears inside names such as background-color; those occurrences
+            ' are skipped.
             intPos1 = strTmp.IndexOf("color:#")
+            Do While intPos1 > 0 AndAlso strTmp(intPos1 - 1) = "-"c
+                intPos1 = strTmp.IndexOf("color:#", intPos1 + 1)
+            Loop
             If intPos1 >= 0 Then
-                str = strTmp.Substring(intPos1 + "color:#".Length, 6)
+                Dim intStart As Integer = intPos1 + "color:#".Length
+                str = strTmp.Substring(intStart, Math.Min(6, strTmp.Length - intStart))
+                If str.Length < 6 OrElse Not Uri.IsHexDigit(str(3)) Then
+                    str = New String(New Char() {str(0), str(0), str(1), str(1), str(2), str(2)})
+                End If
                 GetColor(str, R, G, B)
                 textcolor = Color.FromArgb(255, R, G, B)
             End If
