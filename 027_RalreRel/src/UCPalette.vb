@@ -296,12 +296,16 @@ Public Class UCPalette
                 'draw three colors
                 br = New SolidBrush(Color.FromArgb(p.r(0), p.g(0), p.b(0)))
                 g.FillRectangle(br, e.Bounds.X + 1, e.Bounds.Y + 1, 32, 48)
+                br.Dispose()
                 br = New SolidBrush(Color.FromArgb(p.r(1), p.g(1), p.b(1)))
                 g.FillRectangle(br, e.Bounds.X + 1 + 33, e.Bounds.Y + 1, 15, 32)
+                br.Dispose()
                 br = New SolidBrush(Color.FromArgb(p.r(2), p.g(2), p.b(2)))
                 g.FillRectangle(br, e.Bounds.X + 1 + 33, e.Bounds.Y + 1 + 33, 15, 7)
+                br.Dispose()
                 br = New SolidBrush(Color.FromArgb(p.r(3), p.g(3), p.b(3)))
                 g.FillRectangle(br, e.Bounds.X + 1 + 33, e.Bounds.Y + 1 + 41, 15, 7)
+                br.Dispose()
             End If
         Catch
         End Try
@@ -317,6 +321,7 @@ Public Class UCPalette
 
         ' The text starts at x + 55, to the right of the 49-pixel-wide preview.
         g.DrawString(cboStyles.Items.Item(e.Index), cboStyles.Font, br, e.Bounds.X + 55, e.Bounds.Y + 18)
+        If Me.Enabled = False Then br.Dispose()
     End Sub
     REM =========================================================
     REM 09_09 combo palette styles
@@ -338,6 +343,7 @@ Public Class UCPalette
             RefreshColors()
             m_kernel.RegenerateObjects()
         End If
+        d.Dispose()
     End Sub
     REM =========================================================
     REM 09_09 combo palette styles
@@ -385,7 +391,8 @@ Public Class UCPalette
                         System.GC.WaitForPendingFinalizers()
                         Dim tnbmp As System.Drawing.Bitmap
                         tnbmp = System.Drawing.Image.FromFile(s)
-                        Me.ImageListStyleThumbs.Images.Add(tnbmp)
+                        Me.ImageListStyleThumbs.Images.Add(New System.Drawing.Bitmap(tnbmp))
+                        tnbmp.Dispose()
                         ' The image was just appended, so its index is Count - 1.
                         p.tnIdx = Me.ImageListStyleThumbs.Images.Count - 1
                     Else
