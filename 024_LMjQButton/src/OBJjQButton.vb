@@ -32,7 +32,7 @@ Public Class OBJjQButton
     Public m_shadow_hozizontal As Integer = 0
     Public m_shadow_vertical As Integer = 2
     Public m_shadow_blur As Integer = 5
-    Public m_shadowcolor As Color = Color.FromArgb(CInt(128), 150, 150, 150)
+    Public m_shadowcolor As Color = Color.FromArgb(128, 150, 150, 150)
     Public m_bmpDraw As Bitmap
     Public m_bmpThumbnail As Bitmap
     Public m_Icon As Bitmap
@@ -290,7 +290,7 @@ Public Class OBJjQButton
         System.GC.WaitForPendingFinalizers()
         shadow2d = New Bitmap(wi, hi, PixelFormat.Format32bppArgb)
         gr2d = Graphics.FromImage(shadow2d)
-        brushBackNone = New SolidBrush(Color.FromArgb(CInt(0), 0, 0, 0))
+        brushBackNone = New SolidBrush(Color.FromArgb(0, 0, 0, 0))
         brushBackShadow = New SolidBrush(m_shadowcolor)
         Dim matrix2d As New Drawing2D.Matrix
         matrix2d.Translate(CSng(m_shadow_hozizontal + 0.5), CSng(m_shadow_vertical + 0.5))
@@ -383,7 +383,7 @@ Public Class OBJjQButton
         Dim bclr As Color = Color.FromArgb(255, 240, 240, 240)
         Dim clr As Color = Color.FromArgb(255, 200, 200, 200)
         ' The gradient runs from the object's top yi to its bottom yi + hi.
-        Dim b As Drawing2D.LinearGradientBrush = New Drawing2D.LinearGradientBrush(New Point(0, yi), New Point(CInt(0), CInt(yi + hi)), aclr, bclr)
+        Dim b As Drawing2D.LinearGradientBrush = New Drawing2D.LinearGradientBrush(New Point(0, yi), New Point(0, yi + hi), aclr, bclr)
         b.GammaCorrection = True
         gc.FillPath(b, path)
         Using pn As New Pen(clr)
@@ -452,8 +452,8 @@ Public Class OBJjQButton
                     If m_data_iconshadow = True Then
                         ' The icon shadow is a half-transparent grey ellipse one pixel below the
                         ' icon, drawn before the icon so the icon sits on top.
-                        Using eb As New SolidBrush(Color.FromArgb(CInt(128), CInt(200), CInt(200), CInt(200)))
-                            gc.FillEllipse(eb, tx, iy + 1, CInt(m_Icon.Width), CInt(m_Icon.Height))
+                        Using eb As New SolidBrush(Color.FromArgb(128, 200, 200, 200))
+                            gc.FillEllipse(eb, tx, iy + 1, m_Icon.Width, m_Icon.Height)
                         End Using
                     End If
                 End If
@@ -718,12 +718,12 @@ Public Class OBJjQButton
                     If sf.Width > m_Icon.Width Then
                         txtw = CInt(sf.Width)
                     Else
-                        txtw = CInt(m_Icon.Width)
+                        txtw = m_Icon.Width
                     End If
                 ElseIf (Not m_Icon Is Nothing) And ((m_data_iconpos = "left") Or (m_data_iconpos = "right")) Then
                     Dim space As Integer = 13
                     If m_data_mini Then space = 8
-                    txtw = CInt(sf.Width) + CInt(m_Icon.Width) + space
+                    txtw = CInt(sf.Width) + m_Icon.Width + space
                 ElseIf (m_label <> "") Then
                     txtw = CInt(sf.Width)
                 End If
