@@ -83,7 +83,7 @@ Public Class FormSubDomain
         request.ContentLength = bPostData.Length
 
         Dim dataStream As Stream = Nothing
-        Dim responseCode As WebResponse = Nothing
+        Dim response As WebResponse = Nothing
         Dim reader As StreamReader = Nothing
         Try
             ' Get the request stream.
@@ -94,10 +94,10 @@ Public Class FormSubDomain
             dataStream.Close()
 
             ' Get the response.
-            responseCode = request.GetResponse()
+            response = request.GetResponse()
 
             ' Get the stream containing content returned by the server.
-            dataStream = responseCode.GetResponseStream
+            dataStream = response.GetResponseStream
 
             ' Open the stream using a StreamReader for easy access.
             reader = New StreamReader(dataStream)
@@ -138,7 +138,7 @@ Public Class FormSubDomain
         Finally
             ' Clean up.
             If reader IsNot Nothing Then reader.Close()
-            If responseCode IsNot Nothing Then responseCode.Close()
+            If response IsNot Nothing Then response.Close()
         End Try
 
     End Sub
