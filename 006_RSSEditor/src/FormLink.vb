@@ -30,21 +30,21 @@ Partial Public Class FormLink
         ob.Dispose()
         ' Cancel leaves FileName empty, so the link stays unchanged.
         If file = "" Then Exit Sub
-        Dim fi As System.IO.FileInfo
-        fi = New IO.FileInfo(file)
-        m_formapp.m_path_link = fi.DirectoryName
+        Dim fidest As System.IO.FileInfo
+        fidest = New IO.FileInfo(file)
+        m_formapp.m_path_link = fidest.DirectoryName
 
-        Dim fi2 As System.IO.FileInfo = New IO.FileInfo(m_formapp.m_filename)
+        Dim fisource As System.IO.FileInfo = New IO.FileInfo(m_formapp.m_filename)
         ' InStr gives 1 only when the file's folder is the project folder or lies under it.
-        Dim a As Object = InStr(fi.DirectoryName & IO.Path.DirectorySeparatorChar, fi2.DirectoryName.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar)
-        If a <> 1 Then
+        Dim res As Integer = InStr(fidest.DirectoryName & IO.Path.DirectorySeparatorChar, fisource.DirectoryName.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar)
+        If res <> 1 Then
             MsgBox("lnik file must be under the project folder")
             Exit Sub
         End If
         ' Mid is 1-based, so +2 skips the project folder and its backslash. E.g. folder "C:\p" (4
         ' chars) and file "C:\p\a\b.htm" give "a\b.htm", shown as "./a/b.htm".
-        Dim b As String = Mid(file, fi2.DirectoryName.Length + 2)
-        tbLink.Text = "./" & b.Replace("\", "/")
+        Dim rellink As String = Mid(file, fisource.DirectoryName.Length + 2)
+        tbLink.Text = "./" & rellink.Replace("\", "/")
     End Sub
 
 End Class
