@@ -31,6 +31,8 @@ Public Class LMGalTests
         lv.Items(0).Selected = True
         CType(tp.Controls.Find("ButDown", True)(0), Button).PerformClick()
         Assert.Equal("b.png", lv.Items(0).Text)
+        lv.Items(0).Selected = True
+        Assert.Equal(2, lv.SelectedItems.Count)
         frm.Close()
 
         Using b As New Bitmap(600, 500)
