@@ -232,8 +232,8 @@ Public Class UCImageList
             ind = .Index
             liNew = .Index - 1
             If liNew < 0 Then Exit Sub
-            ' The same ListViewItem is moved; gal moves the image first, so the selection
-            ' events of the move write back to the right index.
+            ' The same ListViewItem is moved after gal has moved the image, so list and gallery
+            ' keep one order.
             RaiseEvent GalWillChange()
             gal.MoveUp(ind)
             .Remove()
