@@ -98,7 +98,7 @@ Public Class EldaVoTests
         Dim bt As OBJBut = page.Insert("EldaVo.OBJBut")
         Dim lbl As String() = {"-11 400 0 0 Arial", "0 0 0 0", "1 1 0 0"}
         File.WriteAllLines(Path.Combine(dir, "old.pag"), {"1", "1 1 0 0", "255 0 0 0", "0 0 255 1", "2 0 0 0", "0 255 0 0", "0 0 0 1", "1 1 0 0", "0 0 0 0", "0 0 0 1", "3 0 0 0",
-            "TT:Old", "0 2 0 0", lbl(0), lbl(1), "NULL", "1 0 1 1", lbl(0), lbl(1), lbl(2), "NULL", "1 0 0 0", lbl(0), lbl(1), "0 1 0 0", "0", "0", "0"})
+            "TT:Old", "0 2 0 0", lbl(0), lbl(1), "Buy TT:now", "1 0 1 1", lbl(0), lbl(1), lbl(2), "NULL", "1 0 0 0", lbl(0), lbl(1), "0 1 0 0", "0", "0", "0"})
         Dim fio As New KernFileIO.KernFileIO()
         fio.OpenRead(Path.Combine(dir, "old.pag"))
         page.Kernel.BeginLoad("", "6.0.0.5")
@@ -106,6 +106,7 @@ Public Class EldaVoTests
         fio.Close()
         Assert.Equal({"ARGB:FFFF0000", "ARGB:000000FF", "2", "True", "3", "Old", "0", "2"}, {bt.m_ContourUp, bt.m_BackgroundUp, CStr(bt.m_EpaisseurUp), CStr(bt.m_DownUse2DUpColorSetting), CStr(bt.m_EpaisseurOver), bt.m_labelup.text, CStr(bt.m_labelup.textstyle), CStr(bt.m_labelup.position)})
         Assert.True(bt.m_is2state And bt.m_initpress And Not bt.m_OverUseTxtUpSetting And bt.m_OverUseTxtUpText)
+        Assert.Equal("Buy TT:now", bt.m_labeldn.text)
     End Sub
 
 End Class
