@@ -39,7 +39,7 @@ Public Class FormLink
         ' Only 1 means the picked folder is the document's folder or lies under it.
         Dim res As Integer = InStr(fidest.DirectoryName & IO.Path.DirectorySeparatorChar, fisource.DirectoryName & IO.Path.DirectorySeparatorChar)
         If res <> 1 Then
-            MsgBox(m_formparent.m_ResMan.GetString("RES_BADLINKPATH"), 53, m_formparent.m_ResMan.GetString("RES_ERROR"))
+            MsgBox(m_formparent.m_ResMan.GetString("RES_BADLINKPATH"), MsgBoxStyle.Exclamation Or MsgBoxStyle.RetryCancel, m_formparent.m_ResMan.GetString("RES_ERROR"))
             Exit Sub
         End If
         ' Mid$ counts from 1, so +2 skips the folder and its backslash. Folder "C:\site" (7
