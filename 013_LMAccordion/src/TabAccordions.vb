@@ -109,9 +109,9 @@ Partial Public Class TabAccordions
             ' n page names, then height, width and the font string. A last comma line follows:
             ' "size,passive,active,hover,gradientOn,gradient". With two sections: "2", "A", "B",
             ' "p1", "p2", "50", "150", font, "8,…".
-            m_objAccordion.m_code = n.ToString() & Chr(13) & Chr(10)
+            m_objAccordion.m_code = n.ToString() & vbCrLf
             For i = 0 To bellows.Count() - 1
-                m_objAccordion.m_code += sectionCBox.Items(i) & Chr(13) & Chr(10)
+                m_objAccordion.m_code += sectionCBox.Items(i) & vbCrLf
             Next
             Dim values() As String
 
@@ -119,11 +119,11 @@ Partial Public Class TabAccordions
                 ' Page names are looked up by the combo item text, so the written order follows
                 ' sectionCBox, and bellows needs exactly one entry per item.
                 values = bellows.GetValues(sectionCBox.Items(i))
-                m_objAccordion.m_code += values(0) + Chr(13) & Chr(10)
+                m_objAccordion.m_code += values(0) + vbCrLf
             Next
-            m_objAccordion.m_code += heightNUD.Value & Chr(13) & Chr(10)
-            m_objAccordion.m_code += widthNUD.Value & Chr(13) & Chr(10)
-            m_objAccordion.m_code += Clf.fontcolorStr & Chr(13) & Chr(10)
+            m_objAccordion.m_code += heightNUD.Value & vbCrLf
+            m_objAccordion.m_code += widthNUD.Value & vbCrLf
+            m_objAccordion.m_code += Clf.fontcolorStr & vbCrLf
             m_objAccordion.m_code += tSize & ","
             m_objAccordion.m_code += passivelibcol.Couleur & ","
             m_objAccordion.m_code += activelibcol.Couleur & ","
@@ -166,7 +166,7 @@ Partial Public Class TabAccordions
         m_blnInitDone = True
 
         If m_objAccordion.m_code <> "" Then
-            settings = Split(m_objAccordion.m_code, Chr(13) & Chr(10))
+            settings = Split(m_objAccordion.m_code, vbCrLf)
             i = 1
             Do
                 ' Scans up from the end, at most 100 lines, for the first line holding a comma,
@@ -207,7 +207,7 @@ Partial Public Class TabAccordions
         Dim accordions() As String
         If m_objAccordion.m_code <> "" Then
             Dim i As Integer = 0
-            accordions = Split(m_objAccordion.m_code, Chr(13) & Chr(10))
+            accordions = Split(m_objAccordion.m_code, vbCrLf)
             ' accordions(i) is a section name and accordions(i + n) is its page, in the layout
             ' written by ButOk_Click.
             Dim n As Integer = CInt(accordions(0))
@@ -409,20 +409,20 @@ Partial Public Class TabAccordions
         If n > 0 Then
             ' Same layout as ButOk_Click, with page names trimmed. This writes straight into
             ' m_code so that Panel2 paints the current settings.
-            m_objAccordion.m_code = n.ToString() & Chr(13) & Chr(10)
+            m_objAccordion.m_code = n.ToString() & vbCrLf
             For i = 0 To bellows.Count() - 1
-                m_objAccordion.m_code += sectionCBox.Items(i) & Chr(13) & Chr(10)
+                m_objAccordion.m_code += sectionCBox.Items(i) & vbCrLf
             Next
             Dim values() As String
 
             For i = 0 To bellows.Count - 1
                 values = bellows.GetValues(sectionCBox.Items(i))
                 values(0) = values(0).Trim
-                m_objAccordion.m_code += values(0) + Chr(13) & Chr(10)
+                m_objAccordion.m_code += values(0) + vbCrLf
             Next
-            m_objAccordion.m_code += heightNUD.Value & Chr(13) & Chr(10)
-            m_objAccordion.m_code += widthNUD.Value & Chr(13) & Chr(10)
-            m_objAccordion.m_code += Clf.fontcolorStr & Chr(13) & Chr(10)
+            m_objAccordion.m_code += heightNUD.Value & vbCrLf
+            m_objAccordion.m_code += widthNUD.Value & vbCrLf
+            m_objAccordion.m_code += Clf.fontcolorStr & vbCrLf
             m_objAccordion.m_code += tSize & ","
             m_objAccordion.m_code += passivelibcol.Couleur & ","
             m_objAccordion.m_code += activelibcol.Couleur & ","
