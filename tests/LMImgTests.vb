@@ -79,8 +79,13 @@ Public Class LMImgTests
         m.maskcolor.name = "GlobalColor1"
         mimg.m_masks = {m}
         mimg.m_srcfilename = Png(Path.Combine(dir, "s.png"), Color.Blue)
+        ' An image with no width has no picture to render, and keeps its shadow.
+        Dim flat As OBJImg = page.Insert("LMImg.OBJImg")
+        flat.m_shadow_check = True
+        page.WrapperOf(flat).w = 0
         Dim web As String = Path.Combine(dir, "web")
         Dim html As String = File.ReadAllText(page.Export(web))
+        Assert.True(flat.m_shadow_check)
         Dim css As String = File.ReadAllText(Path.Combine(web, "index.css"))
         Assert.True(File.Exists(Path.Combine(web, "images", "a.png")))
         Assert.True(File.Exists(Path.Combine(web, "images", "index_Img2.png")))

@@ -501,7 +501,17 @@ Public Class OBJImg
         finalShadowGra.FillPath(backbrush, Path)
         finalShadowGra.CompositingMode = Drawing2D.CompositingMode.SourceOver
 
-
+        ' Only finalshadowbmp is returned; the caller disposes it once drawn.
+        finalShadowGra.Dispose()
+        shadowgra.Dispose()
+        shadowbmp.Dispose()
+        backgra.Dispose()
+        backbmp.Dispose()
+        backbrush.Dispose()
+        shcol.Dispose()
+        shadowdist.Dispose()
+        ShadowPath.Dispose()
+        Path.Dispose()
         Return finalshadowbmp
     End Function
 
@@ -765,6 +775,7 @@ Public Class OBJImg
             Dim bmpshadow As Bitmap
             bmpshadow = Me.BuildShadow(wi, hi)
             graf.DrawImage(bmpshadow, xi, yi)
+            bmpshadow.Dispose()
         End If
 
         If Me.m_border_radius_check Or Me.m_shadow_check Then
@@ -1011,12 +1022,12 @@ Public Class OBJImg
 
             bmp1.Clear()
             bmp1 = Nothing
-
+        Catch ex As Exception
+            Return ""
+        Finally
             Me.m_shadow_check = bshadow
             Me.m_border_radius_check = bRoundCorner
             Me.m_border_style = borderstyle
-        Catch ex As Exception
-            Return ""
         End Try
 
         Return m_vbh.OptimiseFileCompare(m_kernel, strFullPng, strOutputPng)
