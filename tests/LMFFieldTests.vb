@@ -134,6 +134,25 @@ Public Class LMFFieldTests
         Next
     End Sub
 
+    ' Escape puts the stored value back in the box; turning multiple selection off unchecks the stored values too.
+    <Fact>
+    Public Sub EscapeRevertsTheBoxAndSingleSelectionUnchecksTheValues()
+        Dim page As New HostApp.HostPage(Path.Combine(Path.GetTempPath(), "ffield_" & Guid.NewGuid().ToString("N")))
+        Dim f As OBJFField = page.Insert("LMFField.OBJFField")
+        f.m_Value = "kept"
+        Dim box As TextBox = Tab(f).Controls("PanelTextField").Controls("TextBoxInputText")
+        box.Text = "typed"
+        box.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New KeyEventArgs(Keys.Escape)})
+        Assert.Equal({"kept", "kept"}, {f.m_Value, box.Text})
+
+        Dim l As OBJFField = page.Insert("LMFField.OBJFField")
+        l.m_type = OBJFField.EFormType.TYPE_INPUTLISTBOX
+        l.m_allowmultiselect = True
+        l.m_ListValue = {New OBJFField.CValue With {.m_value = "a", .m_selected = True}, New OBJFField.CValue With {.m_value = "b", .m_associatevalue = "x", .m_selected = True}}
+        CType(Tab(l).Controls("PanelListField").Controls("CheckBoxListMultipleSelection"), CheckBox).Checked = False
+        Assert.Equal("a||False|b|x|False", String.Join("|", l.m_ListValue.Select(Function(v) v.m_value & "|" & v.m_associatevalue & "|" & v.m_selected)))
+    End Sub
+
     ' Fields the page no longer holds, dropped by File > Open or deleted, don't count for it.
     <Fact>
     Public Sub DroppedFieldsNoLongerCountForThePage()

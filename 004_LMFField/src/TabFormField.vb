@@ -911,9 +911,10 @@ err:
 
         If m_blnInitDone = False Then Exit Sub
 
-        ' Turning multiple selection off clears every check in the list box.
+        ' Turning multiple selection off clears every check in the list box and in the stored values.
         If Me.CheckBoxListMultipleSelection.Checked = False Then
             Me.UnCheckAllForListBox()
+            Me.UpdateListBoxListValuesInElement()
         End If
         m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_formfield.m_allowmultiselect = Me.CheckBoxListMultipleSelection.Checked
@@ -1053,9 +1054,8 @@ err:
             TextBoxInputRadio_LostFocus(Nothing, Nothing)
         End If
         If e.KeyCode = System.Windows.Forms.Keys.Escape Then
-            ' Escape stores the text straight into m_Value without an undo entry. Because m_Value
-            ' then equals the text, the next LostFocus returns early and records nothing either.
-            m_formfield.m_Value = TextBoxInputRadio.Text
+            ' Escape puts the stored value back in the box, so the next LostFocus records nothing.
+            TextBoxInputRadio.Text = m_formfield.m_Value
             TextBoxInputRadio.SelectionStart = TextBoxInputRadio.Text.Length
         End If
     End Sub
@@ -1082,7 +1082,7 @@ err:
             TextBoxHidden_LostFocus(Nothing, Nothing)
         End If
         If e.KeyCode = System.Windows.Forms.Keys.Escape Then
-            m_formfield.m_Value = TextBoxHidden.Text
+            TextBoxHidden.Text = m_formfield.m_Value
             TextBoxHidden.SelectionStart = TextBoxHidden.Text.Length
         End If
     End Sub
@@ -1103,7 +1103,7 @@ err:
             TextBoxInputButton_LostFocus(Nothing, Nothing)
         End If
         If e.KeyCode = System.Windows.Forms.Keys.Escape Then
-            m_formfield.m_Value = TextBoxInputButton.Text
+            TextBoxInputButton.Text = m_formfield.m_Value
             TextBoxInputButton.SelectionStart = TextBoxInputButton.Text.Length
         End If
     End Sub
@@ -1138,7 +1138,7 @@ err:
             TextBoxInputText_LostFocus(Nothing, Nothing)
         End If
         If e.KeyCode = System.Windows.Forms.Keys.Escape Then
-            m_formfield.m_Value = TextBoxInputText.Text
+            TextBoxInputText.Text = m_formfield.m_Value
             TextBoxInputText.SelectionStart = TextBoxInputText.Text.Length
         End If
     End Sub
@@ -1186,7 +1186,7 @@ err:
             TextBoxInputMultiLinesText_LostFocus(Nothing, Nothing)
         End If
         If e.KeyCode = System.Windows.Forms.Keys.Escape Then
-            m_formfield.m_Value = TextBoxInputMultiLinesText.Text
+            TextBoxInputMultiLinesText.Text = m_formfield.m_Value
             TextBoxInputMultiLinesText.SelectionStart = TextBoxInputMultiLinesText.Text.Length
         End If
     End Sub
@@ -1206,7 +1206,7 @@ err:
             TextBoxInputCheck_LostFocus(Nothing, Nothing)
         End If
         If e.KeyCode = System.Windows.Forms.Keys.Escape Then
-            m_formfield.m_Value = TextBoxInputCheck.Text
+            TextBoxInputCheck.Text = m_formfield.m_Value
             TextBoxInputCheck.SelectionStart = TextBoxInputCheck.Text.Length
         End If
     End Sub
