@@ -79,6 +79,23 @@ Public Class LMAccordionTests
         Assert.StartsWith("3" & vbCrLf & "One" & vbCrLf & "Two" & vbCrLf & "Three" & vbCrLf, acc.m_code)
     End Sub
 
+    ' Deleting every section in the tab leaves none after saving and reopening.
+    <Fact>
+    Public Sub AllSectionsDeletedStayDeleted()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "acc_" & Guid.NewGuid().ToString("N"))
+        Dim page As HostApp.HostPage = Nothing
+        Dim acc As OBJAccordion = NewAccordion(page, dir)
+        Dim tp As New TabPage
+        acc.ShowTabElement(tp)
+        For i As Integer = 1 To 3
+            CType(tp.Controls(0).Controls("deleteBtn"), Button).PerformClick()
+        Next
+        page.Save(Path.Combine(dir, "p.pag"))
+        Dim page2 As New HostApp.HostPage(dir)
+        page2.Open(Path.Combine(dir, "p.pag"))
+        Assert.Equal("", CType(page2.Objects(0), OBJAccordion).m_code)
+    End Sub
+
     <Fact>
     Public Sub MovedThenRenamedSectionKeepsItsPage()
         Dim page As HostApp.HostPage = Nothing

@@ -468,6 +468,9 @@ Public Class TabAccordion
             m_objAccordion.m_code += passiveGradStylecbox.SelectedIndex & ","
             m_objAccordion.m_code += activeGradStylecbox.SelectedIndex & ","
             m_objAccordion.m_code &= hovergradstylecbox.SelectedIndex
+        Else
+            ' With no section left the object goes back to its empty state, as a new one starts.
+            m_objAccordion.m_code = ""
         End If
         m_objAccordion.CalculateDraw()
 

@@ -103,7 +103,7 @@ Partial Public Class TabAccordions
             adaptibility = 1
         End If
         FillLogfontStruct(lf)
-        ' With no sections, m_code is left as it was.
+        ' With no sections, m_code is emptied.
         If n > 0 Then
             ' The code string has one field per CRLF line: the count n, then n section names, then
             ' n page names, then height, width and the font string. A last comma line follows:
@@ -130,6 +130,8 @@ Partial Public Class TabAccordions
             m_objAccordion.m_code += hoverlibcol.Couleur & ","
             m_objAccordion.m_code += adaptibility & ","
             m_objAccordion.m_code += gradientlibcol.Couleur
+        Else
+            m_objAccordion.m_code = ""
         End If
         m_blnSaved = True
         Me.Close()
