@@ -31,6 +31,17 @@ Public Class LMUtilRes9Tests
         Assert.Equal(Color.FromArgb(129, 255, 255, 255), Colour(191, "Value:0"))
     End Sub
 
+    ' A 2x2 tile with one red pixel, drawn as a mosaic at (1,1) over 5x3, repeats across and down.
+    <Fact>
+    Public Sub DrawMosaicTilesTheArea()
+        Dim tile As New CBmp(2, 2, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
+        tile.m_bmp.SetPixel(0, 0, Color.Red)
+        Using b As New Bitmap(8, 8), g As Graphics = Graphics.FromImage(b)
+            Assert.True(tile.DrawMosaic(g, 1, 1, 5, 3))
+            Assert.Equal({255, 255, 255, 0, 0}, {b.GetPixel(1, 1).A, b.GetPixel(5, 1).A, b.GetPixel(5, 3).A, b.GetPixel(2, 1).A, b.GetPixel(7, 5).A})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub LogFontStringsRoundTrip()
         Dim lf As New CLogFont("Times New Roman", -13, 700)

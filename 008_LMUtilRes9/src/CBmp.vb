@@ -573,9 +573,9 @@ Public Class CBmp
          y = 0 - h1
          Do
             y = y + h1
-            If offsetx + x + w1 = 0 Then
-               If offsety + y + h1 = 0 Then
-                  Draw(gc, offsetx, offsety)
+            If offsetx + x + w1 > 0 Then
+               If offsety + y + h1 > 0 Then
+                  Draw(gc, offsetx + x, offsety + y)
                End If
             End If
          Loop While y + h1 < h
