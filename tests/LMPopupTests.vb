@@ -58,8 +58,20 @@ Public Class LMPopupTests
         c.CopyFrom(p2)
         Assert.Equal({"OBJ:Text1", "explode"}, {c.m_src, c.m_EffectClose})
 
-        Dim html As String = File.ReadAllText(page2.Export(Path.Combine(dir, "web")))
+        ' Opacities are written with a decimal point under a locale that writes a comma.
+        p1.m_modalopacity = 45
+        p2.m_BackgroundColor = "ARGB:80FF0000"
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Dim html As String
+        Try
+            html = File.ReadAllText(page2.Export(Path.Combine(dir, "web")))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
         Dim js As String = File.ReadAllText(Path.Combine(dir, "web", "index.js"))
+        Assert.Contains(".ui-widget-overlay"").css({'opacity':'0.45'", js)
+        Assert.Contains(".parent().parent().css({'opacity':'0.50", js)
         Dim css As String = File.ReadAllText(Path.Combine(dir, "web", "index.css"))
         Assert.Contains("<div id='Popup1'></div>", html)
         Assert.Contains("<div id='IframePopup1'>", html)

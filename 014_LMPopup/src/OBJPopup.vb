@@ -407,7 +407,7 @@ Public Class OBJPopup
         Else
             ' The selector reaches the dialog wrapper through the title element id that jQuery UI
             ' builds from the element id.
-            fiojs.WriteString("function SetBG" & oname & "(){$(""#ui-dialog-title-" & oname & """).parent().parent().css({'opacity':'" & tr & "','background':'none','background-Color':'#" & Right("00" & Hex(r), 2) & Right("00" & Hex(g), 2) & Right("00" & Hex(b), 2) & "'})}")
+            fiojs.WriteString("function SetBG" & oname & "(){$(""#ui-dialog-title-" & oname & """).parent().parent().css({'opacity':'" & tr.ToString(Globalization.CultureInfo.InvariantCulture) & "','background':'none','background-Color':'#" & Right("00" & Hex(r), 2) & Right("00" & Hex(g), 2) & Right("00" & Hex(b), 2) & "'})}")
         End If
 
         ' Open object code
@@ -497,7 +497,7 @@ Public Class OBJPopup
         End If
 
         ' set bg color with opacity
-        fiojs.WriteString("$("".ui-widget-overlay"").css({'opacity':'" & m_modalopacity / 100 & "','background':'none','background-Color':'#000000'})")
+        fiojs.WriteString("$("".ui-widget-overlay"").css({'opacity':'" & (m_modalopacity / 100).ToString(Globalization.CultureInfo.InvariantCulture) & "','background':'none','background-Color':'#000000'})")
 
 
         fiojs.WriteString("}")
