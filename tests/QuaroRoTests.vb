@@ -29,6 +29,13 @@ Public Class QuaroRoTests
         Dim png As String = Directory.GetFiles(Path.Combine(dir, "web"), "*_" & ln2.ObjectName & ".png", SearchOption.AllDirectories).Single()
         Assert.Contains(Path.GetFileName(png) & "');background-repeat:no-repeat;", File.ReadAllText(Path.ChangeExtension(html, ".css")))
         Assert.Contains("LMDiv(", File.ReadAllText(Path.ChangeExtension(html, ".js")))
+        ' On a mobile site the line is drawn from three pieces of its render, which the CSS names.
+        page2.Kernel.jQueryMobile = True
+        Dim css As String = File.ReadAllText(Path.ChangeExtension(page2.Export(Path.Combine(dir, "mweb")), ".css"))
+        For Each part As String In {"left", "middle", "right"}
+            png = Directory.GetFiles(Path.Combine(dir, "mweb"), "*_" & ln2.ObjectName & part & ".png", SearchOption.AllDirectories).Single()
+            Assert.Contains("images/" & Path.GetFileName(png) & "') repeat-x;", css)
+        Next
     End Sub
 
     <Fact>

@@ -165,6 +165,14 @@ Public Class OBJLine
             Draw(grf, 0, 0, w, h)
 
             bmp.Save(imgToDelete.Replace("\", Path.DirectorySeparatorChar))
+            If m_kernel.isjQueryMobileVersion() And strCSSFrame.Count <= 0 Then
+                ' The unframed mobile line is drawn from the render's 24 px left and right ends,
+                ' with a 24 px piece from its middle repeated between them.
+                For Each part As String In New String() {"left", "middle", "right"}
+                    Dim px As Integer = If(part = "left", 0, If(part = "right", w - 24, (w - 24) \ 2))
+                    bmp.Clone(New Rectangle(px, 0, 24, h), bmp.PixelFormat).Save(filename.Replace(".png", part + ".png").Replace("\", Path.DirectorySeparatorChar))
+                Next
+            End If
         Catch ex As Exception
         End Try
 
@@ -178,17 +186,17 @@ Public Class OBJLine
                 strCSSObj = strCSSObj.Replace("}", "background:url('" + imgToCopy + "');background-repeat:no-repeat;}")
 
                 ' The 20 px height matches the mobile default height in GetDefaultWH. The three
-                ' image paths are fixed and do not depend on the page or object name.
+                ' images are the pieces cut from the render above, named after the page and object.
                 Dim height As Integer = 20
 
                 Dim size_left As Integer = 24
-                Dim img_left As String = "./images/index_Line1left.png"
+                Dim img_left As String = imgToCopy.Replace(".png", "left.png")
 
                 Dim size_middle As Integer = 24
-                Dim img_middle As String = "./images/index_Line1middle.png"
+                Dim img_middle As String = imgToCopy.Replace(".png", "middle.png")
 
                 Dim size_right As Integer = 24
-                Dim img_right As String = "./images/index_Line1right.png"
+                Dim img_right As String = imgToCopy.Replace(".png", "right.png")
 
                 'Parent
                 strCSSObj = strCSSObj.Replace("}", "width: 100%; position: relative; height: " + CStr(height) + "px}")
